@@ -1,0 +1,135 @@
+Option Strict Off
+Option Explicit On
+
+Imports GUI
+Imports GBasic
+
+''' <summary>
+''' Module fields are set up once, on first use of the module, in the order they are written.
+''' </summary>
+Module UpgradeSupport
+    Private GBasicGBGlobal_definst As New GBasic.GBGlobal()
+    ''' <summary>
+    ''' Each value is read from the instance declared just above it. Moving it above that
+    ''' instance would read Nothing.
+    ''' </summary>
+    Friend GB As GBasic.GGBasic = GBasicGBGlobal_definst.GB
+
+    Private GDataGDGlobal_definst As New GData.GDGlobal()
+    Friend GD As GData.GGData = GDataGDGlobal_definst.GD
+
+    Private GDeviceGDevGlobal_definst As New GDevice.GDevGlobal()
+    Friend GDev As GDevice.GGDevice = GDeviceGDevGlobal_definst.GDev
+
+    Private GSafeGSGlobal_definst As New GSafe.GSGlobal()
+    Friend GSA As GSafe.GGSafe = GSafeGSGlobal_definst.GSA
+
+    Private GUIGUIGlobal_definst As New GUI.GUIGlobal()
+    Friend GU As GUI.GGUI = GUIGUIGlobal_definst.GU
+
+    Friend GGPL As New GPLApplication.GGPLApplication
+    Private MyGSDGlobal As New GSDControl.GSDGlobal
+    ''' <summary>
+    ''' GGSDC, GGSD370 and GGSDHS2 all come from the same MyGSDGlobal instance.
+    ''' </summary>
+    Friend GGSDC As GSDControl.GGSDControl = MyGSDGlobal.GGSDC
+
+    Friend GGSD370 As GSDControl.GGSD370 = MyGSDGlobal.GGSD370
+
+    Friend GGSDHS2 As GSDControl.GGSDHS2 = MyGSDGlobal.GGSDHS2
+End Module
+
+Module GDeclaration
+
+    ''' <summary>
+    ''' These values go unchanged to FindMessage, so renumbering one changes which messages are
+    ''' found. The values 25 and 27 are not used.
+    ''' </summary>
+    Public Enum EUIControlDomain
+        EUICDUIDataControl = 0
+        EUICDDataControl = 1
+        EUICDConnect = 2
+        EUICDACSkiCustomerTypeList = 3
+        EUICDNewACSkiCustomerType = 4
+        EUICDACSkiCustomerType = 5
+        EUICDACSkiValidityList = 6
+        EUICDNewACSkiValidity = 7
+        EUICDLawControl = 8
+        EUICDACSkiValidity = 9
+        EUICDACSkiTimeCredit = 10
+        EUICDRefUnit = 11
+        EUICDHourPeriod = 12
+        EUICDACSkiNoConsTimeCredit = 13
+        EUICDACSkiPointCredit = 14
+        EUICDACSkiCustomerTypeLinkList = 15
+        EUICDACSkiCustomerTypeLink = 16
+        EUICDACSkiValidityLinkList = 17
+        EUICDACSkiValidityLink = 18
+        EUICDEndValidity = 19
+        EUICDNewACSkiCompany = 20
+        EUICDACSkiTicketList = 21
+        EUICDNewACSkiTicket = 22
+        EUICDACSkiTicket = 23
+        EUICDConfig = 24
+        EUICDWritingDirection = 26
+        EUICDReportACSkiCustomerType = 28
+        EUICDReportACSkiValidity = 29
+        EUICDReportACSkiTicket = 30
+        EUICDReportACSkiCustomerTypeLink = 31
+        EUICDReportACSkiValidityLink = 32
+        EUICDSaveRestore = 33
+        EUICDACSkiHourCredit = 34
+        EUICDEncodeProc = 35
+        EUICDAutoGenerate = 36
+        EUICDACSkiSectionCredit = 37
+        EUICDDuringValidity = 38
+        EUICDUntilValidity = 39
+        EUICDACSkiMultiCredit = 40
+        EUICDStyle = 41
+        EUICDNoConsRefUnit = 42
+        EUICDHS2Data = 43
+        EUICDACSkiFreeTimeCredit = 44
+        EUIGGUI = 45
+        CommonDomain = 46
+        frmACDTA = 47
+        frmDTADisplay = 48
+        GGlobal = 49
+        frmOccCashDeskList = 50
+        ''' <summary>
+        ''' The domain FindMsg uses for this dialog's titles and labels.
+        ''' </summary>
+        mdiOccCashDesk = 51
+        frmSupportedChipType = 52
+        ConfigSecureMode = 53
+    End Enum
+
+    Public Enum EUIControlMode
+        EUICMConnect = 0
+        EUICMNoConnect = 1
+    End Enum
+
+    Public Enum CommonDomain
+        AllCompanies = 0
+        chkWithSuppliers = 1
+        lblFilterCompany = 2
+    End Enum
+
+    ''' <summary>
+    ''' Starts at 1, so a new DataToSave has Type 0, which matches no member.
+    ''' </summary>
+    Public Enum DataType
+        Insert = 1
+        Delete = 2
+        Update = 3
+    End Enum
+    ''' <summary>
+    ''' A structure, so assigning it copies all four fields.
+    ''' </summary>
+    Public Structure DataToSave
+        Public Type As DataType
+        Public Category As String
+        Public Code As String
+        Public Label As String
+    End Structure
+
+End Module
