@@ -1,0 +1,232 @@
+Imports System.Globalization
+
+''' <summary>
+''' A value that may be NULL, as a database column holds it: Value is DBNull.Value when NULL.
+''' </summary>
+Public MustInherit Class GBValue
+    Protected mValue As Object = DBNull.Value
+
+    Public Overridable Property Value As Object
+        Get
+            Return mValue
+        End Get
+        Set(ByVal V As Object)
+            If V Is Nothing OrElse IsDBNull(V) Then mValue = DBNull.Value Else mValue = Convert(V)
+        End Set
+    End Property
+
+    Public ReadOnly Property IsNull As Boolean
+        Get
+            Return IsDBNull(mValue)
+        End Get
+    End Property
+
+    Public Sub SetNull()
+        mValue = DBNull.Value
+    End Sub
+
+    ''' <summary>
+    ''' Reads a column value as the database returns it.
+    ''' </summary>
+    Public Sub SQLToVB(ByVal SQLValue As Object)
+        Value = SQLValue
+    End Sub
+
+    Protected MustOverride Function Convert(ByVal V As Object) As Object
+
+    ''' <summary>
+    ''' The value as SQL text: NULL, or its literal.
+    ''' </summary>
+    Public Overridable Function VBtoSQL(Optional ByVal BaseType As GDeclaration.EDBDriverType = GDeclaration.EDBDriverType.DBTNative) As String
+        If IsNull Then Return "NULL"
+        Return CType(mValue, IConvertible).ToString(CultureInfo.InvariantCulture)
+    End Function
+
+    ''' <summary>
+    ''' An equality test to append to a column name: =value, or IS NULL.
+    ''' </summary>
+    Public Function VBtoSQLEgal(Optional ByVal BaseType As GDeclaration.EDBDriverType = GDeclaration.EDBDriverType.DBTNative) As String
+        If IsNull Then Return " IS NULL"
+        Return "=" & VBtoSQL(BaseType)
+    End Function
+
+    Public Function VBtoSQLDiff(Optional ByVal BaseType As GDeclaration.EDBDriverType = GDeclaration.EDBDriverType.DBTNative) As String
+        If IsNull Then Return " IS NOT NULL"
+        Return "<>" & VBtoSQL(BaseType)
+    End Function
+
+    Public Overrides Function ToString() As String
+        If IsNull Then Return ""
+        Return CStr(mValue)
+    End Function
+End Class
+
+Public Class GBString
+    Inherits GBValue
+
+    Public Sub New()
+    End Sub
+
+    Public Sub New(ByVal V As Object)
+        Value = V
+    End Sub
+
+    Protected Overrides Function Convert(ByVal V As Object) As Object
+        Return CStr(V)
+    End Function
+
+    Public Overrides Function VBtoSQL(Optional ByVal BaseType As GDeclaration.EDBDriverType = GDeclaration.EDBDriverType.DBTNative) As String
+        If IsNull Then Return "NULL"
+        Return "'" & CStr(mValue).Replace("'", "''") & "'"
+    End Function
+
+    Public Overloads Shared Function VBtoSQLEgal(ByVal V As String) As String
+        Return New GBString(V).VBtoSQLEgal()
+    End Function
+
+    Public Shared Function ConvertFromSQL(ByVal SQLValue As Object) As String
+        If SQLValue Is Nothing OrElse IsDBNull(SQLValue) Then Return ""
+        Return CStr(SQLValue)
+    End Function
+
+    ''' <summary>
+    ''' The value as a quoted LIKE pattern: * and ? become % and _; AddPercent appends %.
+    ''' </summary>
+    Public Function TranslateLikeCriteria(ByVal AddPercent As Boolean) As String
+        Return TranslateLikeCriteria(ToString(), AddPercent)
+    End Function
+
+    Public Shared Function TranslateLikeCriteria(ByVal Criteria As String, ByVal AddPercent As Boolean) As String
+        Dim Pattern As String = Criteria.Replace("'", "''").Replace("*", "%").Replace("?", "_")
+        If AddPercent AndAlso Not Pattern.EndsWith("%") Then Pattern &= "%"
+        Return "'" & Pattern & "'"
+    End Function
+End Class
+
+Public Class GBBoolean
+    Inherits GBValue
+
+    Public Sub New()
+    End Sub
+
+    Public Sub New(ByVal V As Object)
+        Value = V
+    End Sub
+
+    Protected Overrides Function Convert(ByVal V As Object) As Object
+        If TypeOf V Is String Then Return CStr(V) = "1" OrElse CStr(V).ToLower = "true"
+        Return CBool(V)
+    End Function
+
+    Public Overrides Function VBtoSQL(Optional ByVal BaseType As GDeclaration.EDBDriverType = GDeclaration.EDBDriverType.DBTNative) As String
+        If IsNull Then Return "NULL"
+        Return If(CBool(mValue), "1", "0")
+    End Function
+End Class
+
+Public Class GBInteger
+    Inherits GBValue
+
+    Public Sub New()
+    End Sub
+
+    Public Sub New(ByVal V As Object)
+        Value = V
+    End Sub
+
+    Protected Overrides Function Convert(ByVal V As Object) As Object
+        Return CInt(V)
+    End Function
+End Class
+
+Public Class GBLong
+    Inherits GBValue
+
+    Public Sub New()
+    End Sub
+
+    Public Sub New(ByVal V As Object)
+        Value = V
+    End Sub
+
+    Protected Overrides Function Convert(ByVal V As Object) As Object
+        Return CLng(V)
+    End Function
+End Class
+
+Public Class GBDouble
+    Inherits GBValue
+
+    Public Sub New()
+    End Sub
+
+    Public Sub New(ByVal V As Object)
+        Value = V
+    End Sub
+
+    Protected Overrides Function Convert(ByVal V As Object) As Object
+        If TypeOf V Is String Then Return Double.Parse(CStr(V), CultureInfo.InvariantCulture)
+        Return CDbl(V)
+    End Function
+End Class
+
+''' <summary>
+''' A date and time; in SQL it is written 'yyyy-MM-dd HH:mm:ss'.
+''' </summary>
+Public Class GBDate
+    Inherits GBValue
+
+    Private Const SQLFormat As String = "yyyy-MM-dd HH:mm:ss"
+
+    Public Sub New()
+    End Sub
+
+    Public Sub New(ByVal V As Object)
+        Value = V
+    End Sub
+
+    Protected Overrides Function Convert(ByVal V As Object) As Object
+        If TypeOf V Is String Then Return Date.Parse(CStr(V), CultureInfo.InvariantCulture)
+        Return CDate(V)
+    End Function
+
+    Public ReadOnly Property DateIsNull As Boolean
+        Get
+            Return IsNull
+        End Get
+    End Property
+
+    Public Sub SetDateTimeNull()
+        SetNull()
+    End Sub
+
+    Public Function DateTimeVBtoSQL(ByVal BaseType As GDeclaration.EDBDriverType) As String
+        If IsNull Then Return "NULL"
+        Return DateTimeVBtoSQL(CDate(mValue), BaseType)
+    End Function
+
+    Public Function DateVBtoSQL(ByVal BaseType As GDeclaration.EDBDriverType) As String
+        If IsNull Then Return "NULL"
+        Return DateVBtoSQL(CDate(mValue), BaseType)
+    End Function
+
+    Public Shared Function DateTimeVBtoSQL(ByVal D As Date, ByVal BaseType As GDeclaration.EDBDriverType) As String
+        Return "'" & D.ToString(SQLFormat, CultureInfo.InvariantCulture) & "'"
+    End Function
+
+    Public Shared Function DateVBtoSQL(ByVal D As Date, ByVal BaseType As GDeclaration.EDBDriverType) As String
+        Return DateTimeVBtoSQL(D.Date, BaseType)
+    End Function
+
+    Public Overrides Function VBtoSQL(Optional ByVal BaseType As GDeclaration.EDBDriverType = GDeclaration.EDBDriverType.DBTNative) As String
+        Return DateTimeVBtoSQL(BaseType)
+    End Function
+End Class
+
+''' <summary>
+''' A period between two dates, as the list filters take it.
+''' </summary>
+Public Class GBTimePeriod
+    Public StartDate As New GBDate
+    Public EndDate As New GBDate
+End Class

@@ -1,0 +1,103 @@
+''' <summary>
+''' A message database: a text file (the named file with the extension .txt) whose lines are
+''' "group;number;text". Lines starting with # are comments.
+''' </summary>
+Public Class GMMessage
+    Private ReadOnly mMessages As New List(Of GMessage)
+    Private mGroup As Integer
+    Private mIndex As Integer
+
+    Public Function Init(ByVal FileName As String) As Boolean
+        mMessages.Clear()
+        FileName = IO.Path.ChangeExtension(FileName.Replace("\"c, IO.Path.DirectorySeparatorChar), ".txt")
+        If Not IO.File.Exists(FileName) Then Return False
+        For Each Line As String In IO.File.ReadAllLines(FileName)
+            Dim Parts() As String = Line.Split(New Char() {";"c}, 3)
+            If Parts.Length = 3 AndAlso Not Line.StartsWith("#") Then mMessages.Add(New GMessage(CInt(Parts(0)), CInt(Parts(1)), Parts(2)))
+        Next
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' The text of a message, or "group-number ?" when it is missing.
+    ''' </summary>
+    Public Function FindMessage(ByVal Group As Integer, ByVal Number As Integer) As String
+        Return FindMessageObject(Group, Number).Message
+    End Function
+
+    Public Function FindMessageObject(ByVal Group As Integer, ByVal Number As Integer) As GMessage
+        For Each M As GMessage In mMessages
+            If M.Group = Group AndAlso M.Code = Number Then Return M
+        Next
+        Return New GMessage(Group, Number, Group & "-" & Number & " ?")
+    End Function
+
+    ''' <summary>
+    ''' Message takes the first message of the group, in file order; False when it has none.
+    ''' </summary>
+    Public Function FindFirstMessage(ByVal Group As Integer, ByRef Message As GMessage) As Boolean
+        mGroup = Group
+        mIndex = -1
+        Return FindNextMessage(Message)
+    End Function
+
+    Public Function FindNextMessage(ByRef Message As GMessage) As Boolean
+        mIndex += 1
+        While mIndex < mMessages.Count
+            If mMessages(mIndex).Group = mGroup Then
+                Message = mMessages(mIndex)
+                Return True
+            End If
+            mIndex += 1
+        End While
+        Return False
+    End Function
+End Class
+
+Public Class GMessage
+    Public Group As Integer
+    Public Code As Integer
+    Public Message As String = ""
+
+    Public Sub New()
+    End Sub
+
+    Public Sub New(ByVal Code As Integer, ByVal Message As String)
+        Me.Code = Code
+        Me.Message = Message
+    End Sub
+
+    Public Sub New(ByVal Group As Integer, ByVal Code As Integer, ByVal Message As String)
+        Me.New(Code, Message)
+        Me.Group = Group
+    End Sub
+
+    Public Overrides Function ToString() As String
+        Return Message
+    End Function
+End Class
+
+''' <summary>
+''' The help file of a program; a topic is a page of the help folder.
+''' </summary>
+Public Class GMHelp
+    Public FileName As String = ""
+
+    Public Function Display() As Boolean
+        Return Open(FileName)
+    End Function
+
+    Public Function DisplayTopic(ByVal Handle As Integer, ByVal Topic As String) As Boolean
+        Return Open(IO.Path.Combine(IO.Path.GetDirectoryName(FileName), Topic))
+    End Function
+
+    Private Function Open(ByVal Path As String) As Boolean
+        Try
+            Process.Start(Path)
+            Return True
+        Catch ex As Exception
+            GBGlobal.GB.Error.InitWithString("Cannot open the help", GDeclaration.EErrorLevel.ELError, "GMHelp", "Open", Path, ex.Message)
+            Return False
+        End Try
+    End Function
+End Class

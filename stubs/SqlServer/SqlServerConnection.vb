@@ -1,0 +1,111 @@
+' Stands in for a SQL Server connection (SqlConnection): the database is the SQLite file named by
+' "Data Source"; on first connect it is created and the "Schema" scripts (paths joined by |) are run.
+
+''' <summary>
+''' Connection string: Data Source=&lt;sqlite file&gt;[;Schema=&lt;sql file&gt;|&lt;sql file&gt;...].
+''' </summary>
+Public Class SqlServerConnection
+    Inherits DbConnection
+
+    Friend ReadOnly Inner As New SqliteConnection
+    Private mConnectionString As String = ""
+    Private mDataSource As String = ""
+    Private mSchema As String = ""
+
+    Shared Sub New()
+        SqliteFunction.RegisterFunction(GetType(LeftStrFunction))
+        SqliteFunction.RegisterFunction(GetType(LenFunction))
+        SqliteFunction.RegisterFunction(GetType(GetDateFunction))
+    End Sub
+
+    Public Overrides Property ConnectionString As String
+        Get
+            Return mConnectionString
+        End Get
+        Set(value As String)
+            Dim b As New DbConnectionStringBuilder With {.ConnectionString = value}
+            mConnectionString = value
+            mDataSource = If(b.ContainsKey("Data Source"), CStr(b("Data Source")), "")
+            mSchema = If(b.ContainsKey("Schema"), CStr(b("Schema")), "")
+        End Set
+    End Property
+
+    Public Overrides ReadOnly Property Database As String
+        Get
+            Return Path.GetFileNameWithoutExtension(mDataSource)
+        End Get
+    End Property
+
+    Public Overrides ReadOnly Property DataSource As String
+        Get
+            Return mDataSource
+        End Get
+    End Property
+
+    Public Overrides ReadOnly Property ServerVersion As String
+        Get
+            Return Inner.ServerVersion
+        End Get
+    End Property
+
+    Public Overrides ReadOnly Property State As ConnectionState
+        Get
+            Return Inner.State
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Opens the file; a new file gets the schema scripts, and is removed again if one fails.
+    ''' </summary>
+    Public Overrides Sub Open()
+        Dim isNew As Boolean = Not File.Exists(mDataSource)
+        Inner.ConnectionString = (New DbConnectionStringBuilder From {{"Data Source", mDataSource}}).ConnectionString
+        Inner.Open()
+        If Not isNew OrElse mSchema = "" Then Return
+        Try
+            For Each script As String In mSchema.Split("|"c)
+                Using c As New SqlServerCommand With {.Connection = Me, .CommandText = File.ReadAllText(script)}
+                    c.ExecuteNonQuery()
+                End Using
+            Next
+        Catch
+            Inner.Close()
+            File.Delete(mDataSource)
+            Throw
+        End Try
+    End Sub
+
+    Public Overrides Sub Close()
+        Inner.Close()
+    End Sub
+
+    Public Overrides Sub ChangeDatabase(databaseName As String)
+        Throw New NotSupportedException("SqlServer stand-in: ChangeDatabase")
+    End Sub
+
+    Protected Overrides Function BeginDbTransaction(isolationLevel As IsolationLevel) As DbTransaction
+        Return Inner.BeginTransaction(isolationLevel)
+    End Function
+
+    Protected Overrides Function CreateDbCommand() As DbCommand
+        Return New SqlServerCommand With {.Connection = Me}
+    End Function
+
+    ''' <summary>
+    ''' "Databases" lists the .db files beside the connected one (column database_name).
+    ''' </summary>
+    Public Overrides Function GetSchema(collectionName As String) As DataTable
+        If collectionName <> "Databases" Then Return MyBase.GetSchema(collectionName)
+        Dim t As New DataTable(collectionName)
+        t.Columns.Add("database_name")
+        For Each f As String In Directory.GetFiles(Path.GetDirectoryName(Path.GetFullPath(mDataSource)), "*.db")
+            t.Rows.Add(Path.GetFileNameWithoutExtension(f))
+        Next
+        Return t
+    End Function
+
+    Protected Overrides Sub Dispose(disposing As Boolean)
+        If disposing Then Inner.Dispose()
+        MyBase.Dispose(disposing)
+    End Sub
+End Class
