@@ -12,9 +12,12 @@ Public Class GMDB
     Private mTransactionLevel As Integer
     Private mTransactionResult As Boolean
 
+    ''' <summary>
+    ''' A DSN reaches a server database (SQL Server), as ODBC did.
+    ''' </summary>
     Public ReadOnly Property BaseType As GDeclaration.EDBDriverType
         Get
-            Return GDeclaration.EDBDriverType.DBTNative
+            Return GDeclaration.EDBDriverType.DBTODBC
         End Get
     End Property
 

@@ -100,8 +100,17 @@ Public Class SqlServerCommand
         Return Translated.ExecuteScalar()
     End Function
 
+    ''' <summary>
+    ''' The rows are read at once: like SqlClient without KeyInfo, the reader's schema then names no
+    ''' keys, unique or non-null columns, so DataTable.Load neither merges nor refuses rows of a join.
+    ''' </summary>
     Protected Overrides Function ExecuteDbDataReader(behavior As CommandBehavior) As DbDataReader
-        Return Translated.ExecuteReader(behavior)
+        Dim d As New DataSet
+        Using a As New SqliteDataAdapter(Translated)
+            a.Fill(d)
+        End Using
+        If d.Tables.Count = 0 Then d.Tables.Add()
+        Return d.CreateDataReader()
     End Function
 
     ''' <summary>
