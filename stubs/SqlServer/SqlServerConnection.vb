@@ -1,5 +1,5 @@
 ' Stands in for a SQL Server connection (SqlConnection): the database is the SQLite file named by
-' "Data Source"; on first connect it is created and the "Schema" scripts (paths joined by |) are run.
+' "Data Source"; it is created when missing, and the "Schema" scripts (paths joined by |) are run once each.
 
 ''' <summary>
 ''' Connection string: Data Source=&lt;sqlite file&gt;[;Schema=&lt;sql file&gt;|&lt;sql file&gt;...].
@@ -55,22 +55,36 @@ Public Class SqlServerConnection
     End Property
 
     ''' <summary>
-    ''' Opens the file; a new file gets the schema scripts, and is removed again if one fails.
+    ''' Opens the file and runs each schema script that exists and has not run on it yet (the
+    ''' table SchemaScript remembers them), so a script that another program ships is added when
+    ''' that program first connects. A new file is removed again if a script fails.
     ''' </summary>
     Public Overrides Sub Open()
         Dim isNew As Boolean = Not File.Exists(mDataSource)
         Inner.ConnectionString = (New DbConnectionStringBuilder From {{"Data Source", mDataSource}}).ConnectionString
         Inner.Open()
-        If Not isNew OrElse mSchema = "" Then Return
+        If mSchema = "" Then Return
         Try
+            Using c As New SqliteCommand("CREATE TABLE IF NOT EXISTS SchemaScript (Name TEXT PRIMARY KEY)", Inner)
+                c.ExecuteNonQuery()
+            End Using
             For Each script As String In mSchema.Split("|"c)
+                Dim name As String = Path.GetFileName(script)
+                Using c As New SqliteCommand("SELECT COUNT(*) FROM SchemaScript WHERE Name=@n", Inner)
+                    c.Parameters.AddWithValue("@n", name)
+                    If Not File.Exists(script) OrElse CLng(c.ExecuteScalar()) > 0 Then Continue For
+                End Using
                 Using c As New SqlServerCommand With {.Connection = Me, .CommandText = File.ReadAllText(script)}
+                    c.ExecuteNonQuery()
+                End Using
+                Using c As New SqliteCommand("INSERT INTO SchemaScript VALUES (@n)", Inner)
+                    c.Parameters.AddWithValue("@n", name)
                     c.ExecuteNonQuery()
                 End Using
             Next
         Catch
             Inner.Close()
-            File.Delete(mDataSource)
+            If isNew Then File.Delete(mDataSource)
             Throw
         End Try
     End Sub
