@@ -140,9 +140,9 @@ Public Class GGBasic
     ''' <summary>
     ''' The lock key that identifies this cash desk: the computer's name.
     ''' </summary>
-    Public Function LockKey(ByRef Lock As String) As Boolean
-        Lock = FSystem.GetComputerName
-        Return Lock <> ""
+    Public Function LockKey(ByVal Lock As GBString) As Boolean
+        Lock.Value = FSystem.GetComputerName
+        Return Lock.ToString <> ""
     End Function
 
     ''' <summary>

@@ -11,6 +11,7 @@ Public MustInherit Class GBValue
             Return mValue
         End Get
         Set(ByVal V As Object)
+            If TypeOf V Is GBValue Then V = CType(V, GBValue).Value
             If V Is Nothing OrElse IsDBNull(V) Then mValue = DBNull.Value Else mValue = Convert(V)
         End Set
     End Property

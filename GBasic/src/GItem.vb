@@ -16,6 +16,14 @@ Public Class GItem
         Me.Label = Label
     End Sub
 
+    ''' <summary>
+    ''' The label without the leading code that the list builders put before it.
+    ''' </summary>
+    Public Function GetLabelWithoutCode() As String
+        If Label.StartsWith(Code & " ") Then Return Label.Substring(Code.Length + 1)
+        Return Label
+    End Function
+
     Public Overrides Function ToString() As String
         Return Label
     End Function
