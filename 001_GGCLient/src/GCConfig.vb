@@ -348,7 +348,7 @@ Public Class GCConfig
                     ' above. Adding or moving a column means editing both lists in step.
                     ' CompanyCode is the only value taken from the caller.
                     mySQL &= ",NULL,NULL,NULL,NULL,NULL,NULL,NULL,NULL,NULL,NULL,NULL,-1,1,1,NULL,NULL,NULL,NULL,NULL,NULL,NULL,NULL,NULL," & _
-                             "NULL,NULL,NULL,NULL,NULL,NULL,NULL,0,0,1,NULL,NULL,NULL,NULL,NULL,NULL,NULL,1,NULL,NULL,NULL,0,0)"
+                             "NULL,NULL,NULL,NULL,NULL,NULL,0,0,1,NULL,NULL,NULL,NULL,NULL,NULL,NULL,1,NULL,NULL,NULL,0,0)"
                     myCheck = GGCI.ExecuteQuery(mySQL)
                     'Ajout 33927 08/07/2010
                     GGCI.Error.Init(GGlobal.MMessage, 16, 2, GBasic.GDeclaration.EErrorLevel.EPlanified, "GCConfig", "FindConfig")

@@ -2625,15 +2625,15 @@ LBL_IsPhotoExist:
             requete = "SELECT COUNT(*) FROM Client WHERE CompanyCode" & companyCode.VBtoSQLEgal
         ElseIf isMilesAccountLimitation Then
             'Restriction sur les clients n'ayant aucune carte fidélité propriétaire
-            requete = "SELECT COUNT(*) FROM Client WHERE CompanyCode" & companyCode.VBtoSQL
+            requete = "SELECT COUNT(*) FROM Client WHERE CompanyCode" & companyCode.VBtoSQLEgal
             requete &= " AND NOT EXISTS (SELECT * FROM BadgeHisto"
             requete &= " WHERE BadgeHisto.CompanyCode=Client.CompanyCode"
             requete &= " AND BadgeHisto.Client_Code=Client.Code"
             requete &= " AND BadgeHisto.CardType =" & CInt(GData.GDeclaration.ECardType.CTMiles)
             requete &= " AND BadgeHisto.MilesOwner_CompanyCode IS NULL"
             requete &= " AND BadgeHisto.MilesOwner_Code IS NULL)"
-            requete &= " AND MileHisto.CompanyCode=Client.CompanyCode"
-            requete &= " AND MileHisto.ClientCode=Client.Code"
+            requete &= " AND EXISTS (SELECT * FROM MileHisto WHERE MileHisto.CompanyCode=Client.CompanyCode"
+            requete &= " AND MileHisto.ClientCode=Client.Code)"
         Else
             'Restriction uniquement sur un client d'une seule famille
             requete = "SELECT COUNT(*) FROM Client AS c, [Member] AS m WHERE c.CompanyCode" & companyCode.VBtoSQLEgal

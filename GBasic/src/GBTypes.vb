@@ -33,6 +33,10 @@ Public MustInherit Class GBValue
         Value = SQLValue
     End Sub
 
+    Public Sub SQLToVB(ByVal Column As GMDBColumn)
+        Value = Column.Value
+    End Sub
+
     Protected MustOverride Function Convert(ByVal V As Object) As Object
 
     ''' <summary>
@@ -81,6 +85,13 @@ Public Class GBString
         Return "'" & CStr(mValue).Replace("'", "''") & "'"
     End Function
 
+    ''' <summary>
+    ''' Reads a text column; NULL is read as the empty text, as the callers test it (Value = "").
+    ''' </summary>
+    Public Overloads Sub SQLToVB(ByVal Column As GMDBColumn)
+        Value = If(IsDBNull(Column.Value), "", Column.Value)
+    End Sub
+
     Public Overloads Shared Function VBtoSQLEgal(ByVal V As String) As String
         Return New GBString(V).VBtoSQLEgal()
     End Function
@@ -118,6 +129,10 @@ Public Class GBBoolean
         If TypeOf V Is String Then Return CStr(V) = "1" OrElse CStr(V).ToLower = "true"
         Return CBool(V)
     End Function
+
+    Public Overloads Sub SQLToVB(ByVal Column As GMDBColumn, ByVal BaseType As GDeclaration.EDBDriverType)
+        Value = Column.Value
+    End Sub
 
     Public Overrides Function VBtoSQL(Optional ByVal BaseType As GDeclaration.EDBDriverType = GDeclaration.EDBDriverType.DBTNative) As String
         If IsNull Then Return "NULL"

@@ -42,8 +42,8 @@ Public Class GBasicFile
         End Get
     End Property
 
-    Public Function IsAccessible() As Boolean
-        Return IO.File.Exists(FullPath)
+    Public Function IsAccessible(Optional ByVal ForWriting As Boolean = False) As Boolean
+        Return GBGlobal.GB.FileIsAccessible(Path, ForWriting)
     End Function
 
     ''' <summary>

@@ -108,6 +108,11 @@ Public Class GMDB
         End Try
     End Function
 
+    Public Function ExecuteQueryWithResultNoNbr(ByVal Query As String, ByRef Result As GMDBResultSet, ByVal ParamArray Parameters() As Object) As Boolean
+        Dim Nbr As Integer
+        Return ExecuteQueryWithResult(Query, Result, Nbr, Parameters)
+    End Function
+
     ''' <summary>
     ''' Stores the content of a file in a binary column of the rows that Where selects.
     ''' </summary>
