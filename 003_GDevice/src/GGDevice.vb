@@ -250,7 +250,7 @@ Public Class GGDevice
            Dim comp As System.Collections.Specialized.StringCollection 'Collection of strings distinct
            [Error] = GB.Error
 
-           Path = GB.ConcatDirectoryFile(GB.GLocalPath, "Localini\" & GB.ActiveSeasonCode)
+           Path = GB.ConcatDirectoryFile(GB.GLocalPath, "LocalIni\" & GB.ActiveSeasonCode)
            Path = GB.ConcatDirectoryFile(Path, "GDevice.ini")
            Try
                ' False overwrites the whole file, written as UTF-16 (Encoding.Unicode). Nothing

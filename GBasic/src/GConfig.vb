@@ -37,6 +37,23 @@ Public Class GConfig
         Return True
     End Function
 
+    ''' <summary>
+    ''' The keys of Section, in file order (none when the file or section is missing).
+    ''' </summary>
+    Public Function ReadKeys(ByVal Section As String) As List(Of String)
+        Dim Keys As New List(Of String)
+        Dim InSection As Boolean
+        For Each Line As String In ReadLines(Nothing)
+            Line = Line.Trim
+            If Line.StartsWith("[") Then
+                InSection = String.Equals(Line.Trim("["c, "]"c), Section, StringComparison.OrdinalIgnoreCase)
+            ElseIf InSection AndAlso Line.Contains("=") Then
+                Keys.Add(Line.Substring(0, Line.IndexOf("="c)).Trim)
+            End If
+        Next
+        Return Keys
+    End Function
+
     Public Function WriteString(ByVal Section As String, ByVal Key As String, ByVal Value As String) As Boolean
         Dim Encoding As Text.Encoding = Nothing
         Dim Lines As List(Of String) = ReadLines(Encoding)

@@ -6,6 +6,8 @@ Imports System.Data.Common
 ''' with DbProviderFactories) and the connection string. Errors are kept in GB.Error.
 ''' </summary>
 Public Class GMDB
+    Implements IDisposable
+
     Private mFactory As DbProviderFactory
     Private mConnection As DbConnection
     Private mTransaction As DbTransaction
@@ -54,6 +56,10 @@ Public Class GMDB
     Public Sub Close()
         If mConnection IsNot Nothing Then mConnection.Close()
         mConnection = Nothing
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Close()
     End Sub
 
     Private Function CreateCommand(ByVal Query As String, ByVal Parameters() As Object) As DbCommand
@@ -141,18 +147,19 @@ Public Class GMDB
         End Try
     End Function
 
-    Public Sub EndTransaction(ByVal Result As Boolean)
-        If mTransactionLevel = 0 Then Exit Sub
+    Public Function EndTransaction(ByVal Result As Boolean) As Boolean
+        If mTransactionLevel = 0 Then Return False
         mTransactionResult = mTransactionResult And Result
         mTransactionLevel -= 1
-        If mTransactionLevel > 0 Then Exit Sub
+        If mTransactionLevel > 0 Then Return Result
+        EndTransaction = mTransactionResult
         Try
             If mTransactionResult Then mTransaction.Commit() Else mTransaction.Rollback()
         Catch ex As Exception
-            Failed("EndTransaction", "", ex)
+            EndTransaction = Failed("EndTransaction", "", ex)
         End Try
         mTransaction = Nothing
-    End Sub
+    End Function
 
     Private Function Failed(ByVal Method As String, ByVal Query As String, ByVal ex As Exception) As Boolean
         GBGlobal.GB.Error.InitWithString("Database error", GDeclaration.EErrorLevel.ELError, "GMDB", Method, Query, ex.Message)
