@@ -84,11 +84,25 @@ Public Class GGBasic
     End Sub
 
     ''' <summary>
-    ''' Joins a folder and a relative file name; backslashes become the system's separator.
+    ''' Joins a folder and a relative file name; backslashes become the system's separator and,
+    ''' as on Windows, names match existing files and folders whatever their case.
     ''' </summary>
     Public Function ConcatDirectoryFile(ByVal Directory As String, ByVal File As String) As String
         Dim S As Char = IO.Path.DirectorySeparatorChar
-        Return IO.Path.Combine(Directory.Replace("\"c, S), File.Replace("\"c, S).TrimStart(S))
+        Return ResolveCase(IO.Path.Combine(Directory.Replace("\"c, S), File.Replace("\"c, S).TrimStart(S)))
+    End Function
+
+    Private Shared Function ResolveCase(ByVal Path As String) As String
+        Dim Parent As String = IO.Path.GetDirectoryName(Path)
+        If IO.File.Exists(Path) OrElse IO.Directory.Exists(Path) OrElse String.IsNullOrEmpty(Parent) Then Return Path
+        Parent = ResolveCase(Parent)
+        Dim Name As String = IO.Path.GetFileName(Path)
+        If IO.Directory.Exists(Parent) Then
+            For Each Entry As String In IO.Directory.GetFileSystemEntries(Parent)
+                If String.Equals(IO.Path.GetFileName(Entry), Name, StringComparison.OrdinalIgnoreCase) Then Return Entry
+            Next
+        End If
+        Return IO.Path.Combine(Parent, Name)
     End Function
 
     Public Function FileIsAccessible(ByVal Path As String, ByVal ForWriting As Boolean) As Boolean

@@ -105,6 +105,13 @@ Public Class GBasicTests
     End Sub
 
     <Fact>
+    Public Sub PathsTakeBackslashesAndAnyCase()
+        Dim GB As GGBasic = GBGlobal.GB
+        Assert.Equal(IO.Path.Combine(mSite, "ini", "GBasic.ini"), GB.ConcatDirectoryFile(GB.GPath, "Ini\GBASIC.ini"))
+        Assert.Equal(IO.Path.Combine(mSite, "Local", "New", "a.txt"), GB.ConcatDirectoryFile(GB.GLocalPath, "New\a.txt"))
+    End Sub
+
+    <Fact>
     Public Sub MessagesAreFoundByGroupAndNumber()
         Dim File As String = IO.Path.Combine(mSite, "Message", "GMTest.txt")
         IO.File.WriteAllLines(File, {"# test", "3;1;One", "3;2;Two; with semicolon", "4;1;Other"})
