@@ -61,6 +61,7 @@ Public Class SqlServerConnection
     ''' </summary>
     Public Overrides Sub Open()
         Dim isNew As Boolean = Not File.Exists(mDataSource)
+        If isNew Then Directory.CreateDirectory(Path.GetDirectoryName(Path.GetFullPath(mDataSource)))
         Inner.ConnectionString = (New DbConnectionStringBuilder From {{"Data Source", mDataSource}}).ConnectionString
         Inner.Open()
         If mSchema = "" Then Return
