@@ -130,7 +130,7 @@ Public Class GDeviceTests
         Assert.True(GDev.StartPausePrint(2))
         Assert.True(GDev.GetPausePrint())
         Assert.False(GDev.FindRequestWait(New GRequest))
-        Assert.True(GDev.GetRequest(IO.Path.Combine(mSite, "Local", "PRINT", "WAIT", "Q1_1_2_0.req"), Found))
+        Assert.True(GDev.GetRequest(GB.ConcatDirectoryFile(GB.GLocalPath, "PRINT\WAIT\Q1_1_2_0.req"), Found))
         Assert.Equal("Paused", GDev.GetStatus(Found.Status))
         GDev.StopPausePrint(2)
         Assert.True(GDev.FindRequestWait(New GRequest))
@@ -138,7 +138,7 @@ Public Class GDeviceTests
         Assert.Equal(1, GDev.CountRequestWait("Q1_*"))
         GDev.CancelRequest("Q1_*")
 
-        Dim Photos As String = IO.Path.Combine(mSite, "Local", "PRINT", "PHOTO")
+        Dim Photos As String = IO.Path.Combine(GB.GLocalPath, GGDevice.PathPhoto)
         IO.Directory.CreateDirectory(Photos)
         IO.File.WriteAllText(IO.Path.Combine(Photos, "C1_1.jpg"), "")
         IO.File.WriteAllText(IO.Path.Combine(Photos, "C2_1.jpg"), "")
