@@ -23,7 +23,7 @@ namespace Torvozo.Application
     /// <summary>
     /// Core implementation class (i.e., manager) for ObjectPads; core implementation contains business-specific object handling other than storable object handling
     /// </summary>
-    public class ObjectPadWindowManager : Torvozo.PresentationLayer.ObjectPadWindowManager
+    public partial class ObjectPadWindowManager : Torvozo.PresentationLayer.ObjectPadWindowManager
     {
         /// <summary>
         /// Constructor
@@ -256,7 +256,7 @@ namespace Torvozo.Application
             return null;
         }
 
-        public override PropertySheetControl GetPropertySheetControl(object id, out Size propertySheetSize)
+        public override TorvoZo.Windows.Forms.PropertySheetControl GetPropertySheetControl(object id, out Size propertySheetSize)
         {
             propertySheetSize = PresentationLayerHelper.cStandardWindowSize;
 
