@@ -221,9 +221,9 @@ Friend Class frmSupportList
 		
 		Text = FindMsg(ELabel.ETitle)
 		
-		cmdOK.Text = GU.Translator.GetGlobalMessage(GDeclaration.EGGUIDglobalMessages.MOk) 'Message "OK"
-		cmdCancel.Text = GU.Translator.GetGlobalMessage(GDeclaration.EGGUIDglobalMessages.MCancel) 'Message "Annuler"
-		cmdHelp.Text = GU.Translator.GetGlobalMessage(GDeclaration.EGGUIDglobalMessages.MHelp) 'Message "Aide"
+		cmdOK.Text = GU.Translator.GetGlobalMessage(GUI.GDeclaration.EGGUIDglobalMessages.MOk) 'Message "OK"
+		cmdCancel.Text = GU.Translator.GetGlobalMessage(GUI.GDeclaration.EGGUIDglobalMessages.MCancel) 'Message "Annuler"
+		cmdHelp.Text = GU.Translator.GetGlobalMessage(GUI.GDeclaration.EGGUIDglobalMessages.MHelp) 'Message "Aide"
 		
 		_tabPrint.Text = FindMsg(ELabel.tabPrint)
 		_tabCancel.Text = FindMsg(ELabel.tabCancel)
@@ -312,7 +312,7 @@ Friend Class frmSupportList
         If Modify Then
             ' Only a No answer keeps the dialog open. Any other answer closes it without saving
             ' here.
-            If GMessageBox.Display(GDeclaration.ETypeMessageBox.MsgSaveExit) = MsgBoxResult.No Then
+            If GMessageBox.Display(GUI.GDeclaration.ETypeMessageBox.MsgSaveExit) = MsgBoxResult.No Then
                 e.Cancel = True
                 Exit Sub
             End If

@@ -102,6 +102,8 @@ Friend Class mdiPrinterDist
             PrinterDist.Param = ""
             If Create = True Then
                 PrinterDist.AddNew()
+            Else
+                GDevice.GPrinter.GetPrinter(CShort(Code)).Update(PrinterDist)
             End If
         End If
         ' Clearing this makes Closing skip the question and go straight to Save when something

@@ -10,8 +10,11 @@ Public Class GDirectory
         End Get
     End Property
 
-    Public Function IsAccessible() As Boolean
-        Return IO.Directory.Exists(Path)
+    ''' <summary>
+    ''' True when the folder exists and, ForWriting, is not read-only.
+    ''' </summary>
+    Public Function IsAccessible(Optional ByVal ForWriting As Boolean = False) As Boolean
+        Return IO.Directory.Exists(Path) AndAlso Not (ForWriting AndAlso (IO.File.GetAttributes(Path) And IO.FileAttributes.ReadOnly) <> 0)
     End Function
 
     Public Function Create() As Boolean

@@ -83,7 +83,10 @@ End Class
 Public Class GMHelp
     Public FileName As String = ""
 
-    Public Function Display() As Boolean
+    ''' <summary>
+    ''' Opens the help file; Handle is the window asking for it.
+    ''' </summary>
+    Public Function Display(Optional ByVal Handle As Integer = 0) As Boolean
         Return Open(FileName)
     End Function
 

@@ -25,10 +25,12 @@ Namespace VB6
         ''' VB6 List(Index): the text shown for an item.
         ''' </summary>
         Public Function GetItemString(ByVal Lst As ListBox, ByVal Index As Integer) As String
+            If Index < 0 OrElse Index >= Lst.Items.Count Then Return ""
             Return Lst.GetItemText(Lst.Items(Index))
         End Function
 
         Public Function GetItemString(ByVal Cbo As ComboBox, ByVal Index As Integer) As String
+            If Index < 0 OrElse Index >= Cbo.Items.Count Then Return ""
             Return Cbo.GetItemText(Cbo.Items(Index))
         End Function
 
