@@ -79,7 +79,7 @@ Module GGlobal
                 ' Arguments are read in order and each one overwrites CurrentMode, so the last
                 ' argument decides the mode. Any argument starting with "auto" (any case) also
                 ' turns on autorun and is kept as the run mode.
-                For Each str In My.Application.CommandLineArgs
+                For Each str As String In My.Application.CommandLineArgs
                     If str = CNCDATABASE Then ' DATABASE 
 
                         UI.CurrentMode = EUICMNoConnect
@@ -224,7 +224,7 @@ Module GGlobal
         If cm.ToLower = "autob2b" Or cm.ToLower = "auto" Then
             If autoinit.GDTAImp.ConnectContact Then
                 Dim contcust As New GData.GContractCustomer
-                ret = GD.FindFirstContractCustomer(UI.Company, True, contcust)
+                ret = GD.FindFirstContractCustomer(autoinit.GDTAImp.Company, True, contcust)
                 Do While ret
                     If String.IsNullOrEmpty(contcust.ExternalRef.Value) Then ret = autoinit.GDTAImp.Exporter.TransfertAndUpdate(contcust)
                     If ret Then ret = GD.FindNextContractCustomer(contcust)

@@ -226,19 +226,19 @@ Public Class frmACDTAConfig
         LblServerRoot.Text = FindMsg(ELabel.lblServerRoot)
 
     End Sub
-    Private Sub txtShortName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtShortName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtShortName.TextChanged
 
         bModified = True
         Call UpdateContext()
 
     End Sub
 
-    Private Sub txtUserName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtUserName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtUserName.TextChanged
         bModified = True
         Call UpdateContext()
     End Sub
 
-    Private Sub txtPassword_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtPassword_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPassword.TextChanged
         bModified = True
         Call UpdateContext()
     End Sub

@@ -313,9 +313,9 @@ Partial Friend Class frmACSkiMultiCredit
       ' failed: ECEECdnCreate for the first, ECEECdnFind for the second.
       If Done Then
         Done = UpgradeSupport.GGSD370.UpdateMultiCredit(ACSkiMultiCredit, False)
-        If Not Done Then err = GDeclaration.EControlError.ECEECdnFind
+        If Not Done Then err = GSDControl.GDeclaration.EControlError.ECEECdnFind
       Else
-        err = GDeclaration.EControlError.ECEECdnCreate
+        err = GSDControl.GDeclaration.EControlError.ECEECdnCreate
       End If
 
       UpgradeSupport.GGSDC.EndTransaction(Done)
@@ -405,9 +405,9 @@ Partial Friend Class frmACSkiMultiCredit
       ' These defaults keep every max-days field non-empty. The pool check in UpdateContext then
       ' passes whether a pool reads "0" or empty.
       mskUnit.Text = "0"
-      GEcboRef.BoundText = GDeclaration.ESDRefUnit.ESDRUDay
-      GEcboPeriod1.BoundText = GDeclaration.ESDEndValidity.ESDEVMonth
-      GEcboPeriod2.BoundText = GDeclaration.ESDUntilValidity.ESDUVWithout
+      GEcboRef.BoundText = GSDControl.GDeclaration.ESDRefUnit.ESDRUDay
+      GEcboPeriod1.BoundText = GSDControl.GDeclaration.ESDEndValidity.ESDEVMonth
+      GEcboPeriod2.BoundText = GSDControl.GDeclaration.ESDUntilValidity.ESDUVWithout
 
       mskDay1.Text = "0"
       mskInitDay1.Text = ""

@@ -911,7 +911,7 @@ ErrStat:
 						
 						' *** Parcours tous les internalref contenu dans le TSDInternalRefs pour trouver celui de la fiche ticket de ski
 						For compt = 0 To Child.TSDInternalRefs.Count - 1
-							If CType(Child.TSDInternalRefs.Item(Str(compt)), GBasic.GBLong).Value = MyInternalRef Then
+							If Child.TSDInternalRefs.Item(compt) = MyInternalRef Then
 								' Elle donne le retour
 								IsOpen = Child
 								' This leaves only the inner loop. The scan goes on, so when

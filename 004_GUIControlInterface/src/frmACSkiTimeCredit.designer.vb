@@ -1,7 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class frmACSkiTimeCredit
 #Region "Windows Form Designer generated code "
-	<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 	Public Sub New()
 		MyBase.New()
 		'This call is required by the Windows Form Designer.
@@ -9,7 +8,6 @@ Partial Class frmACSkiTimeCredit
 		
 	End Sub
 	'Form overrides dispose to clean up the component list.
-	<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 	Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)
 	    If Disposing Then
 	        If Not components Is Nothing Then

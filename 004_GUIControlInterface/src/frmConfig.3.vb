@@ -94,6 +94,20 @@ Partial Friend Class frmConfig
 
     End Enum
 
+    ''' <summary>
+    ''' The columns of X, the bar-code array, in the order LoadListBarCode fills them.
+    ''' </summary>
+    Private Enum EXBarColumn
+        exbc_PrinterType
+        exbc_PaperSource
+        exbc_XPos
+        exbc_YPos
+        exbc_XDim
+        exbc_YDim
+        exbc_WritingDirection
+        exbc_style
+    End Enum
+
     Private Function SaveBarCode() As Boolean
         Dim I As Short
         Dim BBarCode As Boolean
@@ -150,6 +164,14 @@ Partial Friend Class frmConfig
         GGSDC.EndTransaction(BBarCode)
 
         Return BBarCode
+    End Function
+
+    ''' <summary>
+    ''' The DTA link takes the HS2 settings just written (WriteConfig): GDta reads its configuration
+    ''' again. False, with the error kept by GDta, when it cannot.
+    ''' </summary>
+    Private Function SaveDtaConfig() As Boolean
+        Return GDta.GGDta.Init()
     End Function
 
     Private Sub txtHS2ApplicationID_Change(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtHS2ApplicationID.Change

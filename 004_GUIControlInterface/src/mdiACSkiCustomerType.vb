@@ -259,9 +259,9 @@ Partial Friend Class mdiACSkiCustomerType
         chkReload.Text = FindMsg(ELabel.ELchkReload)
         lblLabel.Text = FindMsg(ELabel.ELlblLabel)
         lblOccUserType.Text = FindMsg(ELabel.lblOccUserType)
-        cmdOK.Text = GU.Translator.GetGlobalMessage(GDeclaration.EGGUIDglobalMessages.EGGUIDMOK)
-        cmdCancel.Text = GU.Translator.GetGlobalMessage(GDeclaration.EGGUIDglobalMessages.EGGUIDMCancel)
-        cmdHelp.Text = GU.Translator.GetGlobalMessage(GDeclaration.EGGUIDglobalMessages.EGGUIDMHelp)
+        cmdOK.Text = GU.Translator.GetGlobalMessage(GUI.GDeclaration.EGGUIDglobalMessages.EGGUIDMOK)
+        cmdCancel.Text = GU.Translator.GetGlobalMessage(GUI.GDeclaration.EGGUIDglobalMessages.EGGUIDMCancel)
+        cmdHelp.Text = GU.Translator.GetGlobalMessage(GUI.GDeclaration.EGGUIDglobalMessages.EGGUIDMHelp)
         BadRight = FindMsg(ELabel.EmsgBadRight)
         BadRightTitle = FindMsg(ELabel.EmsgBadRightTitle)
 

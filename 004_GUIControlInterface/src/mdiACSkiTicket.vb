@@ -108,7 +108,7 @@ Partial Friend Class mdiACSkiTicket
     ''' Looks up a label text by its ELabel number.
     ''' </summary>
     Private Shared Function FindMsg(ByVal num As ELabel) As String
-        FindMsg = GGlobal.MMessage.FindMessage(frmMessage.EMType.EMTLabel, num)
+        FindMsg = GGlobal.MMessage.FindMessage(EUIControlDomain.EUICDACSkiTicket, num)
     End Function
 
     ''' <summary>
@@ -996,17 +996,17 @@ Partial Friend Class mdiACSkiTicket
 
     End Sub
 
-	Private Sub mskHourValue_Change(ByVal eventSender As System.Object, ByVal eventArgs As GXNumeric.GNumeric.ChangeEventArgs)
+	Private Sub mskHourValue_Change(ByVal eventSender As System.Object, ByVal eventArgs As GXNumeric.GNumeric.ChangeEventArgs) Handles mskHourValue.Change
 		Modify = True
 		UpdateContext()
 	End Sub
 
-	Private Sub mskMinAmount_Change(ByVal eventSender As System.Object, ByVal eventArgs As GXNumeric.GNumeric.ChangeEventArgs)
+	Private Sub mskMinAmount_Change(ByVal eventSender As System.Object, ByVal eventArgs As GXNumeric.GNumeric.ChangeEventArgs) Handles mskMinAmount.Change
 		Modify = True
 		UpdateContext()
 	End Sub
 
-	Private Sub mskPointCredit_Change(ByVal eventSender As System.Object, ByVal eventArgs As GXNumeric.GNumeric.ChangeEventArgs)
+	Private Sub mskPointCredit_Change(ByVal eventSender As System.Object, ByVal eventArgs As GXNumeric.GNumeric.ChangeEventArgs) Handles mskPointCredit.Change
 		Modify = True
 		UpdateContext()
 	End Sub

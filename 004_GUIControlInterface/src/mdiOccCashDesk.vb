@@ -66,6 +66,7 @@ End Function
 
   Private Sub mdiOccCashDesk_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
       GGlobal.MDIMainWindow.CenterMDI(Me)
+      LoadMessages()
       ' _freeSDCashDesks must not be Nothing, or ToArray throws here.
       cboWorkstationId.Items.AddRange(_freeSDCashDesks.ToArray())
 
@@ -183,7 +184,7 @@ End Function
       GGlobal.MDIMainWindow.MDIs.Remove(MDIKey)
 
       If GGlobal.UI.ReturnList Then
-          If Not GGlobal.MDIMainWindow.IsOpen("mdiOcccashDesk") Then
+          If Not GGlobal.MDIMainWindow.IsOpen("mdiOccCashDesk") Then
               Me.Hide()
               Dim frmOccCashDeskList As frmOccCashDeskList = New frmOccCashDeskList()
               frmOccCashDeskList.ShowDialog()

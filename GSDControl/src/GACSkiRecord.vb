@@ -105,7 +105,9 @@ Public MustInherit Class GACSkiRecord
         For Each Field As FieldInfo In ColumnsOf(Obj)
             If Not Row.Table.Columns.Contains(Field.Name) Then Continue For
             Dim V As Object = Row(Field.Name)
-            If TypeOf Field.GetValue(Obj) Is GBValue Then
+            If TypeOf Field.GetValue(Obj) Is GBString AndAlso IsDBNull(V) Then
+                CType(Field.GetValue(Obj), GBString).Value = ""
+            ElseIf TypeOf Field.GetValue(Obj) Is GBValue Then
                 CType(Field.GetValue(Obj), GBValue).SQLToVB(V)
             ElseIf IsDBNull(V) Then
                 Field.SetValue(Obj, If(Field.FieldType Is GetType(String), "", Nothing))
