@@ -92,6 +92,13 @@ Public Class GBString
         Value = If(IsDBNull(Column.Value), "", Column.Value)
     End Sub
 
+    ''' <summary>
+    ''' Replaces every Find in the value by Replacement; a NULL value stays NULL.
+    ''' </summary>
+    Public Sub Replace(ByVal Find As String, ByVal Replacement As String)
+        If Not IsNull Then Value = CStr(mValue).Replace(Find, Replacement)
+    End Sub
+
     Public Overloads Shared Function VBtoSQLEgal(ByVal V As String) As String
         Return New GBString(V).VBtoSQLEgal()
     End Function
@@ -168,6 +175,12 @@ Public Class GBLong
     Protected Overrides Function Convert(ByVal V As Object) As Object
         Return CLng(V)
     End Function
+
+    Public ReadOnly Property LongIsNull As Boolean
+        Get
+            Return IsNull
+        End Get
+    End Property
 End Class
 
 Public Class GBDouble
@@ -184,6 +197,12 @@ Public Class GBDouble
         If TypeOf V Is String Then Return Double.Parse(CStr(V), CultureInfo.InvariantCulture)
         Return CDbl(V)
     End Function
+
+    Public ReadOnly Property DoubleIsNull As Boolean
+        Get
+            Return IsNull
+        End Get
+    End Property
 End Class
 
 ''' <summary>
