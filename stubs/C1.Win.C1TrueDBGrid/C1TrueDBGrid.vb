@@ -155,6 +155,14 @@ Public Class C1TrueDBGrid
     End Property
 
     ''' <summary>
+    ''' A designer sets RowHeight before the font: the minimum is applied again for the new font.
+    ''' </summary>
+    Protected Overrides Sub OnFontChanged(ByVal e As EventArgs)
+        MyBase.OnFontChanged(e)
+        RowHeight = RowHeight
+    End Sub
+
+    ''' <summary>
     ''' The design-time layout. Read from it: each C1DataColumn element (attributes Caption,
     ''' DataField, NumberFormat; a ValueItems child with Translate="True"), then, in the same
     ''' order, the C1DisplayColumn elements (children Visible, Width, Button, Locked).
