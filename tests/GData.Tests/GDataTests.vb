@@ -8,9 +8,7 @@ Public Class GDataTests
     Private ReadOnly Company As New GCompany
 
     Private Shared Function Setup() As Boolean
-        Dim Config As New GConfig
-        Config.Init(IO.Path.Combine(TestSite.Prepare(), "ini", "DSN.ini"))
-        Config.WriteString("G7", "ConnectionString", "Data Source={GPath}/Database/G7.db;Schema={AppDir}/G7.sql")
+        TestSite.Prepare()
         Dim MDB As New GMDB
         Assert.True(MDB.Init("G7"))
         For Each Query As String In {"INSERT INTO Company (Code, Name) VALUES ('02', 'Supplier')", "INSERT INTO ConfigSupplier VALUES ('01', '02')",
