@@ -3558,11 +3558,11 @@ LBL_IsPhotoExist:
         Dim result As Boolean = True
         ' Both parts of the client identity are required. Otherwise the WHERE clauses would not
         ' restrict to one client.
-        If Not String.IsNullOrEmpty(ClientCompanyCode.Value) AndAlso Not String.IsNullOrEmpty(ClientCode.Value) Then
+        If Not String.IsNullOrEmpty(ClientCompanyCode.ToString) AndAlso Not String.IsNullOrEmpty(ClientCode.ToString) Then
             Dim tempRequest As String = String.Empty
             ' No new owner means this client owns the miles account. The new contract goes onto
             ' its own owner cards and onto every miles card linked to it as owner.
-            If String.IsNullOrEmpty(newOwnerCompanyCode.Value) OrElse String.IsNullOrEmpty(newOwnerCode.Value) Then
+            If String.IsNullOrEmpty(newOwnerCompanyCode.ToString) OrElse String.IsNullOrEmpty(newOwnerCode.ToString) Then
                 tempRequest = "UPDATE BadgeHisto SET ContractCode=" & newContractCode.VBtoSQL
                 tempRequest &= " WHERE CardType=" & CInt(GData.GDeclaration.ECardType.CTMiles)
                 tempRequest &= " AND (("

@@ -226,7 +226,7 @@ Module GGlobal
                 Dim contcust As New GData.GContractCustomer
                 ret = GD.FindFirstContractCustomer(autoinit.GDTAImp.Company, True, contcust)
                 Do While ret
-                    If String.IsNullOrEmpty(contcust.ExternalRef.Value) Then ret = autoinit.GDTAImp.Exporter.TransfertAndUpdate(contcust)
+                    If String.IsNullOrEmpty(contcust.ExternalRef.ToString) Then ret = autoinit.GDTAImp.Exporter.TransfertAndUpdate(contcust)
                     If ret Then ret = GD.FindNextContractCustomer(contcust)
                 Loop
             End If

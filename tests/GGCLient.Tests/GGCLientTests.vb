@@ -235,6 +235,28 @@ Public Class GGCLientTests
     End Sub
 
     <Fact>
+    Public Sub MilesCardsFollowTheirOwnersContract()
+        Dim Owner As GClient = NewClient("MI", "C1", "Roux"), Linked As GClient = NewClient("MI", "C2", "Roux")
+        Dim OwnerCard As New GBadgeHisto With {.CardType = GData.GDeclaration.ECardType.CTMiles}
+        OwnerCard.CompanyCode.Value = "MI"
+        OwnerCard.Client_Code.Value = Owner.Code.Value
+        OwnerCard.NumBadge.Value = "M1"
+        OwnerCard.ContractCode.Value = "K1"
+        Assert.True(M.AddNewBadgeHisto(OwnerCard, True, GGCI.MDB))
+        Dim LinkedCard As New GBadgeHisto With {.CardType = GData.GDeclaration.ECardType.CTMiles}
+        LinkedCard.CompanyCode.Value = "MI"
+        LinkedCard.Client_Code.Value = Linked.Code.Value
+        LinkedCard.NumBadge.Value = "M2"
+        LinkedCard.MilesOwner_CompanyCode.Value = "MI"
+        LinkedCard.MilesOwner_Code.Value = Owner.Code.Value
+        Assert.True(M.AddNewBadgeHisto(LinkedCard, True, GGCI.MDB))
+        Assert.True(M.FindBadgeHistoFromClientAndSerialNumber(Owner.CompanyCode, New GBString("M1"), Owner.Code, True, OwnerCard))
+        OwnerCard.ContractCode.Value = "K2"
+        Assert.True(M.UpdateBadgeHisto(OwnerCard, True))
+        Assert.Equal(2, Count("SELECT COUNT(*) FROM BadgeHisto WHERE CompanyCode='MI' AND ContractCode='K2'"))
+    End Sub
+
+    <Fact>
     Public Sub DeleteRemovesEverythingOfTheClient()
         Dim C As GClient = NewClient("DL", "C1", "Morel")
         NewBadge(C, "D1", True)

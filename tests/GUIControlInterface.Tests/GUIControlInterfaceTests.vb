@@ -325,6 +325,8 @@ Public Class GUIControlInterfaceTests
         Next
         Assert.True(RunProgram("autoimport", Site))
         Assert.Equal(3, CountIn(Site & "/Database/G7.db", "SELECT COUNT(*) FROM ContractCustomer"))
+        ' A customer entered at a cash desk has no external reference yet: NULL.
+        CountIn(Site & "/Database/G7.db", "UPDATE ContractCustomer SET ExternalRef=NULL")
         Assert.True(RunProgram("autob2b", Site))
         Assert.Equal(3, CountIn(Site & "/Database/Contact.db", "SELECT COUNT(*) FROM Contact"))
         Assert.Equal(0, CountIn(Site & "/Database/G7.db", "SELECT COUNT(*) FROM ContractCustomer WHERE ExternalRef IS NULL OR ExternalRef=''"))
