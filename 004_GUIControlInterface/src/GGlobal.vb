@@ -291,6 +291,13 @@ Module GGlobal
     ''' <returns></returns>
     Public Function GetAllCodeTypes() As GBasic.GMessage()
         Return (New List(Of GBasic.GMessage)(New GBasic.GMessage() {
+                    MMessage.FindMessageObject(35, GSDControl.GDeclaration.EGCodeType.EGCodeTypeStandard),
+                    MMessage.FindMessageObject(35, GSDControl.GDeclaration.EGCodeType.EGCodeTypeTempoSki),
+                    MMessage.FindMessageObject(35, GSDControl.GDeclaration.EGCodeType.EGCodeTypeFreeTime),
+                    MMessage.FindMessageObject(35, GSDControl.GDeclaration.EGCodeType.EGCodeTypeCheckRight),
+                    MMessage.FindMessageObject(35, GSDControl.GDeclaration.EGCodeType.EGCodeTypeCardControl),
+                    MMessage.FindMessageObject(35, GSDControl.GDeclaration.EGCodeType.EGCodeTypeFml5),
+                    MMessage.FindMessageObject(35, GSDControl.GDeclaration.EGCodeType.EGCodeTypeCheckRightS5),
                     MMessage.FindMessageObject(35, GSDControl.GDeclaration.EGCodeType.PhoneLive),
                     MMessage.FindMessageObject(35, GSDControl.GDeclaration.EGCodeType.TicketNumber)
                 })).ToArray()
