@@ -55,6 +55,11 @@ Friend Class GGUIControlInterface
             ok = GD.Init
         End If
 
+        'init device module (chip types)
+        If ok Then
+            ok = GDev.Init
+        End If
+
         'Init SDControl Module
         If ok Then
             ok = GGSDC.Init
