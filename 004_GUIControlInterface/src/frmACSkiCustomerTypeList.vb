@@ -396,17 +396,20 @@ JumpMoveLastBookmark:
 	''' The list's query from the domain, code and right-code criteria and the sort column.
 	''' </summary>
 	Private Function MakeReq() As String
-		Dim L_Code As New GBasic.GBString
+		Dim Parameters As New List(Of Object) From {CInt(CShort(GcboDomain.BoundText))}
 		Dim LeftReq As String = "SELECT SDInternalRef,SDCode,SDRightCode,SDLabel FROM ACSkiCustomerType"
-		LeftReq &= " WHERE SDDomainCode=" & CInt(CShort(GcboDomain.BoundText))
+		LeftReq &= " WHERE SDDomainCode=@p0"
 
+		' The code criterion is a LIKE pattern: * and ? stand for % and _.
 		If Trim(mskCode.Text) <> "" Then
-			L_Code.Value = Trim(mskCode.Text)
-			LeftReq &= " AND SDCode LIKE " & L_Code.TranslateLikeCriteria(False)
+			Parameters.Add(Trim(mskCode.Text).Replace("*", "%").Replace("?", "_"))
+			LeftReq &= " AND SDCode LIKE @p" & Parameters.Count - 1
 		End If
 		If Trim(mskRight.Text) <> "" Then
-			LeftReq &= " AND SDRightCode=" & CInt(Trim(mskRight.Text))
+			Parameters.Add(CInt(Trim(mskRight.Text)))
+			LeftReq &= " AND SDRightCode=@p" & Parameters.Count - 1
 		End If
+		MyList.ReqParameters = Parameters.ToArray
 
 		Dim Fields() As String = {"SDInternalRef", "SDCode", "SDRightCode", "SDLabel"}
 		LeftReq &= " ORDER BY " & Fields(colOrder) & IIf(descOrder, " DESC", " ASC")
@@ -421,13 +424,15 @@ JumpMoveLastBookmark:
 	Private Function CountReq() As Integer
 		Dim rd As GMDBResultSet = Nothing
 		Dim nc As Integer
+		Dim MDB As New GMDB
 		CountReq = 0
-		If GGSDC.ExecuteQueryWithResult("SELECT COUNT(*) AS Nbr FROM ACSkiCustomerType WHERE SDDomainCode=" & CInt(CShort(GcboDomain.BoundText)), rd, nc) Then
+		If MDB.Init(GGSDC.DSN) AndAlso MDB.ExecuteQueryWithResult("SELECT COUNT(*) AS Nbr FROM ACSkiCustomerType WHERE SDDomainCode=@p0", rd, nc, CInt(CShort(GcboDomain.BoundText))) Then
 			CountReq = rd.rdoColumns("Nbr").Value
 		End If
 		If rd IsNot Nothing Then
 			rd.Close()
 		End If
+		MDB.Close()
 	End Function
 
 	Private Sub frmACSkiCustomerTypeList_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles Me.Closing

@@ -7,6 +7,10 @@ Public Class GTDBGrid
     Public List As C1TrueDBGrid
     Public Req As String = ""
     ''' <summary>
+    ''' The values of Req's parameters @p0, @p1 ...
+    ''' </summary>
+    Public ReqParameters() As Object = {}
+    ''' <summary>
     ''' The number of rows of the last fill; -1 when its query failed (the error is in GB.Error).
     ''' </summary>
     Public RowCount As Integer = -1
@@ -30,7 +34,7 @@ Public Class GTDBGrid
         Dim Table As DataTable = Nothing
         RowCount = -1
         If Not MDB.Init(mDSN) Then Return False
-        Dim Ok As Boolean = MDB.ExecuteQueryWithResultNoNbr(Req, Table)
+        Dim Ok As Boolean = MDB.ExecuteQueryWithResultNoNbr(Req, Table, ReqParameters)
         MDB.Close()
         If Not Ok Then Return False
         List.SetDataBinding(Table, "", True)
