@@ -380,6 +380,13 @@ Public Class GACSkiTicket
     Public Overrides Function Delete(Optional ByVal GCommit As Boolean = True) As Boolean
         Return Commit(False, GCommit, Function() DeleteAllCodeParameters(False) AndAlso Remove(False))
     End Function
+
+    ''' <summary>
+    ''' Writes the ticket, its code type included, in the control database and on SD370.
+    ''' </summary>
+    Public Overrides Function Update(Optional ByVal GCommit As Boolean = True) As Boolean
+        Return Commit(False, GCommit, Function() Save(False) AndAlso Save(True))
+    End Function
 End Class
 
 ''' <summary>
@@ -394,6 +401,17 @@ Public Class GACSkiTicketCodeFreetime
     Public Sub New()
         MyBase.New("ACSkiTicketCodeFreetime", "Ticket")
     End Sub
+
+    ''' <summary>
+    ''' Adds the point credit in the control database and writes it in the ticket's row on SD370.
+    ''' </summary>
+    Public Overrides Function AddNew(Optional ByVal GCommit As Boolean = True) As Boolean
+        Return Commit(False, GCommit, Function() Insert(False) AndAlso Save(True))
+    End Function
+
+    Public Overrides Function Update(Optional ByVal GCommit As Boolean = True) As Boolean
+        Return Commit(False, GCommit, Function() Save(False) AndAlso Save(True))
+    End Function
 
     Public Overloads Function Find(ByVal SDInternalRef As Integer) As Boolean
         Return Find(False, SDInternalRef)
