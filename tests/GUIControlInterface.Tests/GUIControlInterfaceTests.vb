@@ -53,6 +53,20 @@ Public Class GUIControlInterfaceTests
         T.Start()
     End Sub
 
+    ''' <summary>
+    ''' Runs Fill on the next window of type T that shows, while the caller waits in a modal loop.
+    ''' </summary>
+    Private Shared Sub WhenShown(Of T As Form)(ByVal Fill As Action(Of T))
+        Dim Tick As New Timer With {.Interval = 200}
+        AddHandler Tick.Tick, Sub()
+                                  Dim F As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(W) W.Visible)
+                                  If F Is Nothing Then Exit Sub
+                                  Tick.Dispose()
+                                  Fill(F)
+                              End Sub
+        Tick.Start()
+    End Sub
+
     Private Shared Function FindButton(ByVal Parent As Control, ByVal Text As String) As Button
         For Each C As Control In Parent.Controls
             If TypeOf C Is Button AndAlso C.Text.Replace("&", "") = Text AndAlso C.Enabled Then Return CType(C, Button)
@@ -165,8 +179,14 @@ Public Class GUIControlInterfaceTests
 
     <Fact>
     Public Sub C10_C11_ValidityListNewValidityAndLeftCodeRule()
-        Dim Ref As Integer = NewValidity(ELawControl.ELCTime, 30)
+        Dim Ref As Integer = NewValidity(ELawControl.ELCFreeTime, 30)
         Assert.Equal(1, Count("SELECT COUNT(*) FROM Validity WHERE SDInternalRef=" & Ref & " AND SDLeftCode=30", "SD370"))
+        ' Its free-time credit, through the validity's law-control button.
+        frmACSkiValidityList.OpenMdiACSkiValidity(Ref, False)
+        WhenShown(Of frmACSkiFreeTimeCredit)(Sub(F) F.cmdOK.PerformClick())
+        LastOpen(Of mdiACSkiValidity)().cmdLawControl.PerformClick()
+        LastOpen(Of mdiACSkiValidity)().Close()
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM FreeTimeCredit WHERE ACSkiValidity_SDInternalRef=" & Ref, "SD370"))
         Dim L As New frmACSkiValidityList
         L.Show()
         L.mskLeft.Text = "30"
@@ -203,6 +223,28 @@ Public Class GUIControlInterfaceTests
             Assert.Equal(1, Count("SELECT COUNT(*) FROM ACSki" & Table & " WHERE ACSkiValidity_SDInternalRef=" & Ref))
             Assert.Equal(1, Count("SELECT COUNT(*) FROM " & Table & " WHERE ACSkiValidity_SDInternalRef=" & Ref, "SD370"))
         Next
+        ' A multi credit, through the law-control button of a validity from the server: its days
+        ' fields lie inside the tab page.
+        Dim Multi As New GACSkiValidity With {.SDInternalRef = 20012, .SDDomainCode = 1, .SDLeftCode = 12, .SDLawControl = ELawControl.ELCMulti}
+        Multi.SDCode.Value = "M12"
+        Multi.SDLabel.Value = "Multi"
+        Assert.True(Multi.AddNew() AndAlso GGSD370.AddNewValidity(Multi))
+        frmACSkiValidityList.OpenMdiACSkiValidity(20012, False)
+        Dim Inside As Boolean
+        WhenShown(Of frmACSkiMultiCredit)(Sub(M)
+                                              Inside = M.TableLayoutPanel2.Right <= M._SSTab1_TabPage0.ClientSize.Width
+                                              M.GcboPool1.BoundText = "1"
+                                              M.mskDay1.Text = "3"
+                                              For Each Pool As GXCombo.GCombo In {M.GcboPool2, M.GcboPool3, M.GcboPool4, M.GcboPool5}
+                                                  Pool.BoundText = "0"
+                                              Next
+                                              M.mskUnit.Text = "2"
+                                              M.cmdOK.PerformClick()
+                                          End Sub)
+        LastOpen(Of mdiACSkiValidity)().cmdLawControl.PerformClick()
+        LastOpen(Of mdiACSkiValidity)().Close()
+        Assert.True(Inside)
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM MultiCredit WHERE SDPool1=1 AND SDDays1=3 AND ACSkiValidity_SDInternalRef=20012", "SD370"))
     End Sub
 
     ''' <summary>
@@ -270,6 +312,27 @@ Public Class GUIControlInterfaceTests
         Dim Refs As String = String.Join(",", T.TSDInternalRefs)
         Assert.Equal(2, Count("SELECT COUNT(*) FROM ACSkiTicket WHERE ACSkiPeriodGroup_SDInternalRef IS NULL AND SDInternalRef IN (" & Refs & ")"))
         Assert.Equal(2, Count("SELECT COUNT(*) FROM Ticket WHERE ACSkiPeriodGroup_SDInternalRef IS NULL AND SDInternalRef IN (" & Refs & ")", "SD370"))
+        ' One ticket made free time: its frame shows and its point credit is saved in both databases.
+        L = New frmACSkiTicketList
+        L.Show()
+        L.TDBGrid1.SelectedRows.Add(0)
+        L.cmdOpen.PerformClick()
+        T = LastOpen(Of mdiACSkiTicket)()
+        T.cboCodeType.SelectedItem = T.cboCodeType.Items.Cast(Of GBasic.GMessage).First(Function(M) M.Code = EGCodeType.EGCodeTypeFreeTime)
+        Assert.True(T.fraFreeTime.Visible)
+        T.mskPointCredit.Text = "2.5"
+        T.cmdOK.PerformClick()
+        Dim Ref As Integer = T.TSDInternalRefs(0)
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM ACSkiTicketCodeFreetime WHERE SDPointCredit=25 AND SDInternalRef=" & Ref))
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM Ticket WHERE GCodeType=5 AND SDPointCredit=25 AND SDInternalRef=" & Ref, "SD370"))
+        ' The report's captions.
+        L = New frmACSkiTicketList
+        L.Show()
+        L.cmdPrint.PerformClick()
+        Dim Viewer As Object = Application.OpenForms.OfType(Of GUI.GReportViewer).Last(Function(F) F.Text = "Tickets").Controls(0)
+        Assert.Equal("'Ticket'", Viewer.ReportSource.FormulaFields("FHRTicket"))
+        Assert.Equal("'Law control'", Viewer.ReportSource.FormulaFields("FHRLawControl"))
+        L.Close()
     End Sub
 
     <Fact>
@@ -423,6 +486,7 @@ Public Class GUIControlInterfaceTests
     Public Sub C21_SupportedChipTypesAreSaved()
         Dim F As New frmSupportedChipType
         F.Show()
+        Assert.Equal(" 1 Flexspace", F.lstChipTypeList.Items(0).ToString)
         F.lstChipTypeList.SelectedIndex = 0
         F.cmdAddChipType.PerformClick()
         F.cmdOK.PerformClick()
