@@ -4,6 +4,7 @@ Imports System.Globalization
 ''' A value that may be NULL, as a database column holds it: Value is DBNull.Value when NULL.
 ''' </summary>
 Public MustInherit Class GBValue
+    Implements IConvertible, IFormattable
     Protected mValue As Object = DBNull.Value
 
     Public Overridable Property Value As Object
@@ -64,6 +65,87 @@ Public MustInherit Class GBValue
         If IsNull Then Return ""
         Return CStr(mValue)
     End Function
+
+#Region "IConvertible, IFormattable: Visual Basic's conversions and Format take the value held"
+    Private Function ToStringWithFormat(ByVal Format As String, ByVal Provider As IFormatProvider) As String Implements IFormattable.ToString
+        If TypeOf mValue Is IFormattable Then Return CType(mValue, IFormattable).ToString(Format, Provider)
+        Return Held.ToString(Provider)
+    End Function
+
+    Private ReadOnly Property Held As IConvertible
+        Get
+            Return CType(mValue, IConvertible)
+        End Get
+    End Property
+
+    Private Function GetTypeCodeOfValue() As TypeCode Implements IConvertible.GetTypeCode
+        Return Held.GetTypeCode
+    End Function
+
+    Private Function ToBooleanOfValue(ByVal Provider As IFormatProvider) As Boolean Implements IConvertible.ToBoolean
+        Return Held.ToBoolean(Provider)
+    End Function
+
+    Private Function ToByteOfValue(ByVal Provider As IFormatProvider) As Byte Implements IConvertible.ToByte
+        Return Held.ToByte(Provider)
+    End Function
+
+    Private Function ToCharOfValue(ByVal Provider As IFormatProvider) As Char Implements IConvertible.ToChar
+        Return Held.ToChar(Provider)
+    End Function
+
+    Private Function ToDateTimeOfValue(ByVal Provider As IFormatProvider) As Date Implements IConvertible.ToDateTime
+        Return Held.ToDateTime(Provider)
+    End Function
+
+    Private Function ToDecimalOfValue(ByVal Provider As IFormatProvider) As Decimal Implements IConvertible.ToDecimal
+        Return Held.ToDecimal(Provider)
+    End Function
+
+    Private Function ToDoubleOfValue(ByVal Provider As IFormatProvider) As Double Implements IConvertible.ToDouble
+        Return Held.ToDouble(Provider)
+    End Function
+
+    Private Function ToInt16OfValue(ByVal Provider As IFormatProvider) As Short Implements IConvertible.ToInt16
+        Return Held.ToInt16(Provider)
+    End Function
+
+    Private Function ToInt32OfValue(ByVal Provider As IFormatProvider) As Integer Implements IConvertible.ToInt32
+        Return Held.ToInt32(Provider)
+    End Function
+
+    Private Function ToInt64OfValue(ByVal Provider As IFormatProvider) As Long Implements IConvertible.ToInt64
+        Return Held.ToInt64(Provider)
+    End Function
+
+    Private Function ToSByteOfValue(ByVal Provider As IFormatProvider) As SByte Implements IConvertible.ToSByte
+        Return Held.ToSByte(Provider)
+    End Function
+
+    Private Function ToSingleOfValue(ByVal Provider As IFormatProvider) As Single Implements IConvertible.ToSingle
+        Return Held.ToSingle(Provider)
+    End Function
+
+    Private Function ToStringOfValue(ByVal Provider As IFormatProvider) As String Implements IConvertible.ToString
+        Return Held.ToString(Provider)
+    End Function
+
+    Private Function ToTypeOfValue(ByVal ConversionType As Type, ByVal Provider As IFormatProvider) As Object Implements IConvertible.ToType
+        Return Held.ToType(ConversionType, Provider)
+    End Function
+
+    Private Function ToUInt16OfValue(ByVal Provider As IFormatProvider) As UShort Implements IConvertible.ToUInt16
+        Return Held.ToUInt16(Provider)
+    End Function
+
+    Private Function ToUInt32OfValue(ByVal Provider As IFormatProvider) As UInteger Implements IConvertible.ToUInt32
+        Return Held.ToUInt32(Provider)
+    End Function
+
+    Private Function ToUInt64OfValue(ByVal Provider As IFormatProvider) As ULong Implements IConvertible.ToUInt64
+        Return Held.ToUInt64(Provider)
+    End Function
+#End Region
 End Class
 
 Public Class GBString
