@@ -336,13 +336,13 @@ Public Class C1TrueDBGrid
 
     ''' <summary>
     ''' A value entered in a cell: BeforeColUpdate may refuse or change it (through the column's
-    ''' Value), then it is written and AfterColUpdate follows. Chosen from the value list, it is
-    ''' first announced by ComboSelect and Change.
+    ''' Value: the text typed, "" when empty), then it is written and AfterColUpdate follows.
+    ''' Chosen from the value list, it is first announced by ComboSelect and Change.
     ''' </summary>
     Private Sub CommitValue(ByVal row As Integer, ByVal col As C1DataColumn, ByVal value As Object, ByVal fromList As Boolean)
         Dim idx As Integer = mColumns.IndexOf(col)
         Dim b As New BeforeColUpdateEventArgs(idx, GetValue(row, col))
-        col.EditValue = value
+        col.EditValue = If(fromList, value, Convert.ToString(value))
         col.Editing = True
         Try
             If fromList Then

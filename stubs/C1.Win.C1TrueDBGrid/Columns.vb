@@ -7,10 +7,11 @@ Imports System.Collections.ObjectModel
 ''' A grid column: the field it shows and how its values are translated.
 ''' </summary>
 Public Class C1DataColumn
-    Friend ReadOnly Column As New DataGridViewTextBoxColumn With {.SortMode = DataGridViewColumnSortMode.NotSortable}
+    ' Cells are typed in as text: BeforeColUpdate checks the text (see C1TrueDBGrid.CommitValue).
+    Friend ReadOnly Column As New DataGridViewTextBoxColumn With {.SortMode = DataGridViewColumnSortMode.NotSortable, .ValueType = GetType(String)}
     Friend ReadOnly Display As C1DisplayColumn
     Friend Grid As C1TrueDBGrid
-    ' While a value entered is being checked and written, Value is that value.
+    ' While a value entered is being checked and written, Value is that value (typed: its text).
     Friend Editing As Boolean
     Friend EditValue As Object
 
