@@ -1164,7 +1164,8 @@ Partial Friend Class frmConfig
 		'
 		'frmConfig
 		'
-		Me.AutoScaleBaseSize = New System.Drawing.Size(6, 16)
+		Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 16.0!)
+		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
 		Me.BackColor = System.Drawing.SystemColors.Control
 		Me.ClientSize = New System.Drawing.Size(791, 506)
 		Me.Controls.Add(Me.SSTab1)
