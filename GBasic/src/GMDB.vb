@@ -24,9 +24,23 @@ Public Class GMDB
     End Property
 
     Public Function Init(ByVal DSN As String) As Boolean
+        Return Init(DSN, "", "")
+    End Function
+
+    ''' <summary>
+    ''' Connects to the database Database of the server Server through the DSN's provider: they
+    ''' take the place of the connection string's Server and Database when they are not empty.
+    ''' </summary>
+    Public Function Init(ByVal DSN As String, ByVal Server As String, ByVal Database As String) As Boolean
         Try
             Dim ConnectionString As String = ""
             mFactory = GetFactory(DSN, ConnectionString)
+            If Server <> "" OrElse Database <> "" Then
+                Dim Builder As New DbConnectionStringBuilder With {.ConnectionString = ConnectionString}
+                If Server <> "" Then Builder("Server") = Server
+                If Database <> "" Then Builder("Database") = Database
+                ConnectionString = Builder.ConnectionString
+            End If
             mConnection = mFactory.CreateConnection()
             mConnection.ConnectionString = ConnectionString
             mConnection.Open()

@@ -19,7 +19,8 @@ Public Class GGSD370
     End Function
 
     ''' <summary>
-    ''' Connects to the database of an access-control server; the DSN decides how it is reached.
+    ''' Connects to the database Database of the access-control server Server through the DSN's
+    ''' provider.
     ''' </summary>
     Public Function InitSD370(ByVal Server As String, ByVal Database As String, ByVal Password As String) As Boolean
         MDB = Nothing
@@ -28,7 +29,7 @@ Public Class GGSD370
             Return False
         End If
         Dim Connection As New GMDB
-        If Not Connection.Init(DSN) Then Return False
+        If Not Connection.Init(DSN, Trim(Server), Trim(Database)) Then Return False
         MDB = Connection
         Return True
     End Function

@@ -1,8 +1,10 @@
 ' Stands in for a SQL Server connection (SqlConnection): the database is the SQLite file named by
 ' "Data Source"; it is created when missing, and the "Schema" scripts (paths joined by |) are run once each.
+' The server is this machine: a "Server" must name it, and a "Database" other than the Data Source's
+' is the file of that name beside it, which must exist.
 
 ''' <summary>
-''' Connection string: Data Source=&lt;sqlite file&gt;[;Schema=&lt;sql file&gt;|&lt;sql file&gt;...].
+''' Connection string: Data Source=&lt;sqlite file&gt;[;Schema=&lt;sql file&gt;|&lt;sql file&gt;...][;Server=&lt;this machine&gt;][;Database=&lt;name&gt;].
 ''' </summary>
 Public Class SqlServerConnection
     Inherits DbConnection
@@ -11,6 +13,8 @@ Public Class SqlServerConnection
     Private mConnectionString As String = ""
     Private mDataSource As String = ""
     Private mSchema As String = ""
+    Private mServer As String = ""
+    Private mMustExist As Boolean
 
     Shared Sub New()
         SqliteFunction.RegisterFunction(GetType(LeftStrFunction))
@@ -27,6 +31,13 @@ Public Class SqlServerConnection
             mConnectionString = value
             mDataSource = If(b.ContainsKey("Data Source"), CStr(b("Data Source")), "")
             mSchema = If(b.ContainsKey("Schema"), CStr(b("Schema")), "")
+            mServer = If(b.ContainsKey("Server"), CStr(b("Server")), "")
+            Dim database As String = If(b.ContainsKey("Database"), CStr(b("Database")), "")
+            mMustExist = database <> "" AndAlso Not database.Equals(Path.GetFileNameWithoutExtension(mDataSource), StringComparison.OrdinalIgnoreCase)
+            If mMustExist Then
+                mDataSource = Path.Combine(Path.GetDirectoryName(mDataSource), database & ".db")
+                mSchema = ""
+            End If
         End Set
     End Property
 
@@ -60,7 +71,13 @@ Public Class SqlServerConnection
     ''' that program first connects. A new file is removed again if a script fails.
     ''' </summary>
     Public Overrides Sub Open()
+        If mServer <> "" AndAlso Array.IndexOf({"localhost", ".", "(local)", "127.0.0.1", Environment.MachineName.ToLower}, mServer.ToLower) < 0 Then
+            Throw New InvalidOperationException("SQL Server """ & mServer & """ was not found or was not accessible: this machine is the only server.")
+        End If
         Dim isNew As Boolean = Not File.Exists(mDataSource)
+        If isNew AndAlso mMustExist Then
+            Throw New InvalidOperationException("Cannot open database """ & Database & """ requested by the login. The login failed.")
+        End If
         If isNew Then Directory.CreateDirectory(Path.GetDirectoryName(Path.GetFullPath(mDataSource)))
         Inner.ConnectionString = (New DbConnectionStringBuilder From {{"Data Source", mDataSource}}).ConnectionString
         Inner.Open()
