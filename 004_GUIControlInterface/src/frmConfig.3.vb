@@ -167,11 +167,14 @@ Partial Friend Class frmConfig
     End Function
 
     ''' <summary>
-    ''' The DTA link takes the HS2 settings just written (WriteConfig): GDta reads its configuration
-    ''' again. False, with the error kept by GDta, when it cannot.
+    ''' Saves the DTA settings with the HS2 settings just written (WriteConfig), and the DTA link
+    ''' reads them again. False, with the error in GB.Error, when they cannot be read or written.
     ''' </summary>
     Private Function SaveDtaConfig() As Boolean
-        Return GDta.GGDta.Init()
+        Dim DtaConfig As New GACDTA.GCConfig
+        If Not (DtaConfig.Find() AndAlso DtaConfig.Update()) Then Return False
+        GACDTA.GDataProxy.Reset()
+        Return True
     End Function
 
     Private Sub txtHS2ApplicationID_Change(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtHS2ApplicationID.Change
