@@ -272,21 +272,68 @@ Public Class GUIControlInterfaceTests
         Assert.Equal(2, Count("SELECT COUNT(*) FROM Ticket WHERE ACSkiPeriodGroup_SDInternalRef IS NULL AND SDInternalRef IN (" & Refs & ")", "SD370"))
     End Sub
 
+    ''' <summary>
+    ''' Saves HS2 settings that send to the HS2 server on this machine at Port.
+    ''' </summary>
+    Private Shared Sub SaveHS2Config(ByVal Port As Integer)
+        With GGlobal.UI.HS2
+            .HS2CompanyID = 1
+            .HS2ApplicationID = 1
+            .HS2IssuerID = 1
+            .HS2ReceiverID = 1
+            .HS2TransmitType = GHandShake.GGlobal.EACHS2TransmitType.HS2Transmit_TCPIP
+            .HS2ServerName.Value = "127.0.0.1"
+            .HS2ServerPort = Port
+            .DayChange.Value = #4:00:00 AM#
+            Assert.True(.WriteConfig(GGlobal.UI.Company.Code))
+        End With
+    End Sub
+
     <Fact>
     Public Sub C07_ConfigurationSavesTheIniTheBarCodesAndTheCompany()
+        ' A site with HS2 too, whose saved settings the window shows; OK saves them with the DTA
+        ' settings (SIEI right).
+        SaveHS2Config(19083)
+        GGlobal.bControlSDHS2Activated = True
         Dim F As New frmConfig
         F.Show()
+        GGlobal.bControlSDHS2Activated = False
+        Assert.Equal("04:00", F.mskDayChange.Text)
+        ' Under Mono the bar-code frame once grew past the window, taking these buttons with it.
+        Dim Inside = Function(B As Button) F.ClientRectangle.Contains(F.RectangleToClient(B.RectangleToScreen(B.ClientRectangle)))
+        Assert.True(Inside(F.cmdDelete))
+        F.SSTab1.SelectedTab = F.TabPageHS2
+        Assert.True(Inside(F.cmdHS2Test))
+        ' A database that the server does not hold fails the test, the shipped one passes it.
+        F.SSTab1.SelectedTab = F.TabPageSki
+        F.cmbDAZDatabase.Text = "NoDb"
+        Answer("OK")
+        F.cmdSkiTestConnection.PerformClick()
+        Assert.Contains("NoDb", GB.Error.System)
+        F.cmbDAZDatabase.Text = "SD370"
+        Answer("OK")
+        F.cmdSkiTestConnection.PerformClick()
         F.tvDomains.Nodes(0).Checked = True
+        F.SSTab1.SelectedTab = F.TabPageControl
         F.chkBarCodeControl.CheckState = CheckState.Checked
         F.cmdNew.PerformClick()
+        With F.TDBGBarCodes
+            .CurrentCell = .Item(2, .Bookmark)
+            .BeginEdit(True)
+            .EditingControl.Text = "27"
+            .EndEdit()
+        End With
+        F.txtHS2ServerPort.Text = "19084"
         F.txtWebServer.Text = "web.example"
         F.chkReturnList.CheckState = CheckState.Checked
         F.cmdOK.PerformClick()
         Dim Value As Integer
         Assert.True(GGlobal.Config.ReadInteger("Parameters", "ReturnList", 0, Value))
         Assert.Equal(1, Value)
-        Assert.True(Count("SELECT COUNT(*) FROM ACSkiBarCode") > 0)
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM ACSkiBarCode WHERE GXPos=27"))
         Assert.Equal(1, Count("SELECT COUNT(*) FROM ACSkiCompany WHERE WebServerName='web.example'"))
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM ACHS2G7Config WHERE HS2ServerPort=19084"))
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM DTAConfig", "GDta"))
         GGlobal.UI.ReturnList = False
     End Sub
 
@@ -360,17 +407,7 @@ Public Class GUIControlInterfaceTests
         Dim Record As String = IO.Path.Combine(TestSite.Prepare(), "hs2.txt")
         Dim Server As New HS2Server.HS2Server(19082, Record)
         Server.Start()
-        With GGlobal.UI.HS2
-            .HS2CompanyID = 1
-            .HS2ApplicationID = 1
-            .HS2IssuerID = 1
-            .HS2ReceiverID = 1
-            .HS2TransmitType = GHandShake.GGlobal.EACHS2TransmitType.HS2Transmit_TCPIP
-            .HS2ServerName.Value = "127.0.0.1"
-            .HS2ServerPort = 19082
-            .DayChange.Value = #4:00:00 AM#
-            Assert.True(.WriteConfig(GGlobal.UI.Company.Code))
-        End With
+        SaveHS2Config(19082)
         Dim F As New frmHS2Data
         F.Show()
         F.TreeView1.Nodes.Find("Price_Group-PG", True)(0).Checked = True
@@ -383,17 +420,19 @@ Public Class GUIControlInterfaceTests
 
     <Fact>
     Public Sub C19_DTAConfigurationIsCheckedOnlineAndContractorsAreImported()
-        Dim Server As New DTAServer.DTAServer(8095)
+        Dim Server As New DTAServer.DTAServer(8095, "dta", "dta")
         Server.Start()
         GGSDC.CommonConfig.AccessControlType = GAccessControl.AccessControlTypeEnum.SDTA
         Dim F As New frmACDTAConfig
         F.Show()
-        F.txtUserName.Text = "desk"
+        F.txtPassword.Text = "wrong"
         Answer("OK")
         F.cmdCheckOnlineServer.PerformClick()
         GGSDC.CommonConfig.AccessControlType = GAccessControl.AccessControlTypeEnum.SDSKI
         Server.Stop()
-        Assert.Equal(1, Count("SELECT COUNT(*) FROM DTAConfig WHERE UserName='desk'", "GDta"))
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM DTAConfig WHERE Password='wrong'", "GDta"))
+        ' The server refused the login (401), the settings are kept.
+        Assert.Contains("401", GB.Error.System)
         Dim D As New frmDTADisplay With {.Destination = frmDTADisplay.Usage.ContractorImport}
         D.Show()
         Answer("Yes")

@@ -14,7 +14,7 @@ Public Class DTATests
     Public Sub OnlineCheckNeedsTheServerAndALogin()
         TestSite.Prepare()
         Dim Port As Integer = HS2Tests.FreePort()
-        Dim Server As New DTAServer.DTAServer(Port)
+        Dim Server As New DTAServer.DTAServer(Port, "dta", "dta")
         Server.Start()
         Try
             Dim Config As GCConfig = New GAccessControlDTA().FindConfig
@@ -22,7 +22,7 @@ Public Class DTATests
             Assert.True(Config.Update)
             GDataProxy.Reset()
             Assert.True(New GAccessControlDTA().CheckOnlineServer("").Value)
-            Config.Password = ""
+            Config.Password = "wrong"
             Assert.True(Config.Update)
             GDataProxy.Reset()
             Assert.False(New GAccessControlDTA().CheckOnlineServer("").Value)
