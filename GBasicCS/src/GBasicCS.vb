@@ -76,8 +76,14 @@ Public Class HandleException
 End Class
 
 Public Class Tool
+    ''' <summary>
+    ''' The system's serial ports under the names the devices are saved with, COM1, COM2 ...: on
+    ''' Windows the system's own names; elsewhere the system's ports (/dev/ttyS0 ...) in order.
+    ''' </summary>
     Public Shared Function GetSerialPortNames() As String()
-        Return IO.Ports.SerialPort.GetPortNames()
+        Dim Names() As String = IO.Ports.SerialPort.GetPortNames()
+        If Environment.OSVersion.Platform <> PlatformID.Unix Then Return Names
+        Return Enumerable.Range(1, Names.Length).Select(Function(N) "COM" & N).ToArray
     End Function
 
     ''' <summary>

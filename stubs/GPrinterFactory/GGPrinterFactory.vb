@@ -33,7 +33,7 @@ Public NotInheritable Class DeviceFiles
     ''' </summary>
     Public Shared Function SerialFile(ByVal Param As String, ByRef ErrMsg As String) As String
         Dim Port As String = Param.Split(","c)(0)
-        If IO.Ports.SerialPort.GetPortNames.Contains(Port) Then Return IO.Path.Combine(DevicesFolder("Serial"), SafeName(Port) & ".txt")
+        If GBasicCS.Tool.GetSerialPortNames.Contains(Port) Then Return IO.Path.Combine(DevicesFolder("Serial"), SafeName(Port) & ".txt")
         ErrMsg = "Serial port not found: " & Port
         Return Nothing
     End Function

@@ -40,7 +40,7 @@ Public Class SimulatedTerminal
         Dim Channel As String = Configuration.CommunicationChannel
         Dim Parts() As String = Channel.Split(":"c)
         Dim Port As Integer
-        If Not (IO.Ports.SerialPort.GetPortNames.Contains(Channel) OrElse IO.Directory.Exists(Channel) OrElse
+        If Not (GBasicCS.Tool.GetSerialPortNames.Contains(Channel) OrElse IO.Directory.Exists(Channel) OrElse
                 (Parts.Length = 2 AndAlso Parts(0) <> "" AndAlso Integer.TryParse(Parts(1), Port) AndAlso Port > 0 AndAlso Port < 65536)) Then
             Say(TraceLevel.Error, "Channel not found: " & Channel)
             Return False

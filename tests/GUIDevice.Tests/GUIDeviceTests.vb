@@ -258,6 +258,28 @@ Public Class GUIDeviceTests
         Dim Section As String = "Printer" & Printer("DESK").LocalPrinterCode
         Assert.Equal("DISC," & Folder, DeviceIni(Section, "Param"))
         Assert.Equal("0", DeviceIni(Section, "cut"))
+
+        ' A printer on the system's first serial port, COM1, reopens on it.
+        P = NewDiscPrinter("TILL", Folder)
+        P._optConnect_0.Checked = True
+        For Each C As ComboBox In {P.CmbSpeed, P.CmbParity, P.CmbWordLenght, P.CmbStopbit}
+            C.SelectedIndex = 0
+        Next
+        P.CmbPortS.SelectedItem = "COM1"
+        P.SSTab1.SelectedIndex = 1
+        P.cmdConfigureAndTest.PerformClick()
+        Assert.StartsWith("TEST TILL", IO.File.ReadAllText(IO.Path.Combine(mSite, "Local", "Devices", "Serial", "COM1.txt")))
+        P.CmdOk.PerformClick()
+        Dim L As New frmPhysicalPrinterList
+        L.Show()
+        L.TDBGridPrinter.Bookmark = Printer("TILL").LocalPrinterCode - 1
+        L.cmdOpen.PerformClick()
+        P = CType(GGlobal.FormToShow, mdiPrinter)
+        ShowMdi(P)
+        Assert.True(P._optConnect_0.Checked)
+        Assert.Equal("COM1", P.CmbPortS.Text)
+        P.Close()
+        L.Close()
     End Sub
 
     <Fact>
