@@ -10,7 +10,10 @@ Public Class GMMessage
     Public Function Init(ByVal FileName As String) As Boolean
         mMessages.Clear()
         FileName = IO.Path.ChangeExtension(FileName.Replace("\"c, IO.Path.DirectorySeparatorChar), ".txt")
-        If Not IO.File.Exists(FileName) Then Return False
+        If Not IO.File.Exists(FileName) Then
+            GBGlobal.GB.Error.InitWithString(GGBasic.MessageForInit(GGBasic.EInitMessages.eimMessage), GDeclaration.EErrorLevel.ELError, "GMMessage", "Init", FileName)
+            Return False
+        End If
         For Each Line As String In IO.File.ReadAllLines(FileName)
             Dim Parts() As String = Line.Split(New Char() {";"c}, 3)
             If Parts.Length = 3 AndAlso Not Line.StartsWith("#") Then mMessages.Add(New GMessage(CInt(Parts(0)), CInt(Parts(1)), Parts(2)))
@@ -91,12 +94,20 @@ Public Class GMHelp
     End Function
 
     Public Function DisplayTopic(ByVal Handle As Integer, ByVal Topic As String) As Boolean
-        Return Open(IO.Path.Combine(IO.Path.GetDirectoryName(FileName), Topic))
+        Return Open(GBGlobal.GB.ConcatDirectoryFile(IO.Path.GetDirectoryName(FileName), Topic))
     End Function
 
+    ''' <summary>
+    ''' Shows the page with the system's opener: the shell on Windows, xdg-open elsewhere.
+    ''' </summary>
     Private Function Open(ByVal Path As String) As Boolean
         Try
-            Process.Start(Path)
+            If Not IO.File.Exists(Path) Then Throw New IO.FileNotFoundException("File not found", Path)
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                Process.Start(New ProcessStartInfo("xdg-open", """" & Path & """") With {.UseShellExecute = False})
+            Else
+                Process.Start(Path)
+            End If
             Return True
         Catch ex As Exception
             GBGlobal.GB.Error.InitWithString("Cannot open the help", GDeclaration.EErrorLevel.ELError, "GMHelp", "Open", Path, ex.Message)
