@@ -880,7 +880,7 @@ Public Class GMClient
         ' The photo file is deleted only when every database step so far succeeded. A missing or
         ' inaccessible file is not treated as a failure.
         If DeleteClient Then
-            FichiersOp.Path = GGlobal.GGCI.PathPhoto & "\" & Client.Code.Value & ".jpg"
+            FichiersOp.Path = GBasicGBGlobal_definst.GB.ConcatDirectoryFile(GGlobal.GGCI.PathPhoto, Client.Code.Value & ".jpg")
             If FichiersOp.IsAccessible(False) Then
                 FichiersOp.Delete()
             End If
@@ -1209,9 +1209,9 @@ Public Class GMClient
         ' rename is a file-system operation and is not part of the database transaction ended just
         ' below.
         If Res Then
-            If GBasicGBGlobal_definst.GB.FileIsAccessible(GGlobal.GGCI.PathPhoto & "\" & OldCode.Value & ".jpg", False) Then
-                Rename(GGlobal.GGCI.PathPhoto & "\" & OldCode.Value & ".jpg",
-                        GGlobal.GGCI.PathPhoto & "\" & NewCode.Value & ".jpg")
+            If GBasicGBGlobal_definst.GB.FileIsAccessible(GBasicGBGlobal_definst.GB.ConcatDirectoryFile(GGlobal.GGCI.PathPhoto, OldCode.Value & ".jpg"), False) Then
+                Rename(GBasicGBGlobal_definst.GB.ConcatDirectoryFile(GGlobal.GGCI.PathPhoto, OldCode.Value & ".jpg"),
+                        GBasicGBGlobal_definst.GB.ConcatDirectoryFile(GGlobal.GGCI.PathPhoto, NewCode.Value & ".jpg"))
             End If
         End If
         ' The overall outcome is handed to EndTransaction, so one failed statement decides the
@@ -2190,7 +2190,7 @@ Public Class GMClient
         If Right(RealFileName, 1) <> "\" Then
             RealFileName = RealFileName & "\"
         End If
-        RealFileName = RealFileName & ClientCode.Value & ".jpg"
+        RealFileName = GBasicGBGlobal_definst.GB.ConcatDirectoryFile(RealFileName, ClientCode.Value & ".jpg")
 
         ' Dir raises an error for unusable paths. That case is reported as "no photo".
         On Error GoTo LBL_IsPhotoExist
@@ -2214,7 +2214,7 @@ LBL_IsPhotoExist:
             If Right(Path, 1) <> "\" Then
                 Path &= "\"
             End If
-            ClientPhotoPath = Path & ClientCode.Value & ".jpg"
+            ClientPhotoPath = GBasicGBGlobal_definst.GB.ConcatDirectoryFile(Path, ClientCode.Value & ".jpg")
         Else
             ClientPhotoPath = ""
         End If
@@ -2325,7 +2325,7 @@ LBL_IsPhotoExist:
             AddNewPicture = GGlobal.GGCI.UpdateBlob("Client",
                                                     "Photo",
                                                     "WHERE Code" & Client.Code.VBtoSQLEgal,
-                                                    GGlobal.GGCI.PathPhoto & "\" & Client.Code.Value & ".jpg")
+                                                    GBasicGBGlobal_definst.GB.ConcatDirectoryFile(GGlobal.GGCI.PathPhoto, Client.Code.Value & ".jpg"))
         End If
 
     End Function
@@ -2621,7 +2621,7 @@ LBL_IsPhotoExist:
                                             ByVal isMilesAccountLimitation As Boolean) As Integer
         Dim requete As String
         Dim restrictionOnFamily As Boolean = (Not familyCodeAndCompany Is Nothing AndAlso Not String.IsNullOrEmpty(familyCodeAndCompany.Code) AndAlso Not String.IsNullOrEmpty(familyCodeAndCompany.CompanyCode))
-        If (Not restrictionOnFamily) OrElse (Not isMilesAccountLimitation) Then
+        If (Not restrictionOnFamily) AndAlso (Not isMilesAccountLimitation) Then
             requete = "SELECT COUNT(*) FROM Client WHERE CompanyCode" & companyCode.VBtoSQLEgal
         ElseIf isMilesAccountLimitation Then
             'Restriction sur les clients n'ayant aucune carte fidélité propriétaire

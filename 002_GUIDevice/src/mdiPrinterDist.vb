@@ -248,7 +248,7 @@ Friend Class mdiPrinterDist
         If Connect <> "" Then
             Dim Conf As New GBasic.GConfig
 
-            Conf.Init(IO.Path.Combine(Connect, "INI\GSeason.ini"))
+            Conf.Init(GBasicGBGlobal_definst.GB.ConcatDirectoryFile(Connect, "INI\GSeason.ini"))
             Dim str_val As String = ""
             Conf.ReadString("Season", "Code", "", str_val, False)
             ' A site with no season code, or with the same code as the active season, is rejected
@@ -258,7 +258,7 @@ Friend Class mdiPrinterDist
             Else
                 ' The printer file is looked up under this program's active season code, not the
                 ' code read from the site.
-                LPrinters = GDevice.GGDevice.FindAllDistantPrinters(IO.Path.Combine(Connect, "LocalIni\" & GBasicGBGlobal_definst.GB.ActiveSeasonCode & "\GDevice.ini"))
+                LPrinters = GDevice.GGDevice.FindAllDistantPrinters(GBasicGBGlobal_definst.GB.ConcatDirectoryFile(Connect, "LocalIni\" & GBasicGBGlobal_definst.GB.ActiveSeasonCode & "\GDevice.ini"))
 
                 For Each LPrinter As GDevice.GPrinter In LPrinters
                     Dim LtxtTmp As String

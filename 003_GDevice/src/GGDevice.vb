@@ -191,10 +191,10 @@ Public Class GGDevice
 
            Try
                'create directories
-               System.IO.Directory.CreateDirectory(System.IO.Path.Combine(GB.GLocalPath, "Print\InProcess"))
-               System.IO.Directory.CreateDirectory(System.IO.Path.Combine(GB.GLocalPath, "Print\Out"))
-               System.IO.Directory.CreateDirectory(System.IO.Path.Combine(GB.GLocalPath, "Print\Wait"))
-               System.IO.Directory.CreateDirectory(System.IO.Path.Combine(GB.GLocalPath, "Print\Photo"))
+               System.IO.Directory.CreateDirectory(GB.ConcatDirectoryFile(GB.GLocalPath, "Print\InProcess"))
+               System.IO.Directory.CreateDirectory(GB.ConcatDirectoryFile(GB.GLocalPath, "Print\Out"))
+               System.IO.Directory.CreateDirectory(GB.ConcatDirectoryFile(GB.GLocalPath, "Print\Wait"))
+               System.IO.Directory.CreateDirectory(GB.ConcatDirectoryFile(GB.GLocalPath, "Print\Photo"))
            Catch ex As Exception
                GB.ErrorInitMessage($"CreateDirectory Error: {ex.ToString()}", Me.GetType.Name, System.Reflection.MethodInfo.GetCurrentMethod().Name)
                Return False
@@ -250,7 +250,7 @@ Public Class GGDevice
            Dim comp As System.Collections.Specialized.StringCollection 'Collection of strings distinct
            [Error] = GB.Error
 
-           Path = GB.ConcatDirectoryFile(GB.GLocalPath, "LocalIni\" & GB.ActiveSeasonCode)
+           Path = GB.ConcatDirectoryFile(GB.GLocalPath, "Localini\" & GB.ActiveSeasonCode)
            Path = GB.ConcatDirectoryFile(Path, "GDevice.ini")
            Try
                ' False overwrites the whole file, written as UTF-16 (Encoding.Unicode). Nothing
@@ -538,7 +538,7 @@ Public Class GGDevice
        Public Sub DeletePhoto(critere As String)
            ' Any error ends deletion silently, and files after the failing one remain.
            Try
-               For Each file As String In System.IO.Directory.GetFiles(System.IO.Path.Combine(GB.GLocalPath, PathPhoto), critere)
+               For Each file As String In System.IO.Directory.GetFiles(GB.ConcatDirectoryFile(GB.GLocalPath, PathPhoto), critere)
                    System.IO.File.Delete(file)
                Next
            Catch ex As Exception

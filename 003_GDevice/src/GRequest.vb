@@ -60,7 +60,7 @@ Public Class GRequest
             RequestDate = S.RequestDate
             Data = S.Data
             Me.Path = Path
-            If IO.Path.GetDirectoryName(Path).EndsWith("INPROCESS") Then
+            If IO.Path.GetDirectoryName(Path).EndsWith("INPROCESS", StringComparison.OrdinalIgnoreCase) Then
                 Status = GDeclaration.ERequestStatus.ERSInProcess
             ElseIf GGlobal.MRequest.IsPaused(LocalPrinterCode) Then
                 Status = GDeclaration.ERequestStatus.ERSPause

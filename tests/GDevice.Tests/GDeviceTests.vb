@@ -136,10 +136,13 @@ Public Class GDeviceTests
         Assert.True(GDev.FindRequestWait(New GRequest))
         GDev.CancelRequest("Q1_1_*")
         Assert.Equal(1, GDev.CountRequestWait("Q1_*"))
+        ' The print engine takes the other request into the folder that Init made.
+        IO.File.Move(GB.ConcatDirectoryFile(GB.GLocalPath, "PRINT\WAIT\Q1_2_2_0.req"), IO.Path.Combine(mSite, "Local", "Print", "InProcess", "Q1_2_2_0.req"))
+        Assert.True(GDev.FindRequestInProcess(New GBString("Q1"), New GBString("2"), 2, 0, Found))
+        Assert.Equal("In process", GDev.GetStatus(Found.Status))
         GDev.CancelRequest("Q1_*")
 
-        Dim Photos As String = IO.Path.Combine(GB.GLocalPath, GGDevice.PathPhoto)
-        IO.Directory.CreateDirectory(Photos)
+        Dim Photos As String = IO.Path.Combine(mSite, "Local", "Print", "Photo")
         IO.File.WriteAllText(IO.Path.Combine(Photos, "C1_1.jpg"), "")
         IO.File.WriteAllText(IO.Path.Combine(Photos, "C2_1.jpg"), "")
         GDev.DeletePhoto("C1_*")

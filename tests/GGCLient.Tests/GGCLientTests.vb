@@ -148,7 +148,7 @@ Public Class GGCLientTests
         Assert.False(M.IsPhotoExist(C.Code))
         IO.File.WriteAllBytes(IO.Path.Combine(GGCI.PathPhoto, "PHOTO6.jpg"), {255, 216, 255, 217})
         Assert.True(M.IsPhotoExist(C.Code))
-        Assert.True(IO.File.Exists(M.ClientPhotoPath(C.Code)))
+        Assert.Equal(IO.Path.Combine(GGCI.PathPhoto, "PHOTO6.jpg"), M.ClientPhotoPath(C.Code))
         Assert.True(M.AddNewPicture(C))
         Assert.Equal(1, Count("SELECT COUNT(*) FROM Client WHERE Code=@p0 AND Photo IS NOT NULL", C.Code))
         Assert.True(M.DeletePicture(C, True))
@@ -170,6 +170,7 @@ Public Class GGCLientTests
         Assert.True(GGCI.ExecuteQuery("INSERT INTO [Member] (CompanyCode, Client_Code, Family_Code) VALUES ('L7', 'C2', 'F7')"))
         Assert.True(M.UpdateObjectsPadTable(New GBString("L7"), ByName("Name", "Name*"), Nothing, Nothing, Ascending, 1, Table, Filtered, New GCodeAndCompany("F7", "L7"), False))
         Assert.Equal("Name2", Assert.Single(Table.Rows.Cast(Of DataRow)())("Name"))
+        Assert.Equal(1, M.GetTotalObjectsNumber(New GBString("L7"), New GCodeAndCompany("F7", "L7"), False))
         Assert.True(GGCI.ExecuteQuery("INSERT INTO MileHisto (CompanyCode, ClientCode, InternalRef, Quantity) VALUES ('L7', 'C1', 1, 10)"))
         Assert.Equal(1, M.GetTotalObjectsNumber(New GBString("L7"), New GCodeAndCompany("F7", "L7"), True))
     End Sub
