@@ -80,7 +80,27 @@ namespace TorvozoApplicationExample
 
             PropertySheetControl sheet = new PropertySheetControl(login, service, customers) { WorkingObject = new Storable("3") };
             Console.WriteLine("  report sheet of customer 3: " + sheet.GetReportSheet().ReportTitle);
+
+            Console.WriteLine("Sponsor picked in the object pad's window");
+            PickingPad picking = new PickingPad(login, service) { Picker = new ObjectPadWindowManager(login, new ObjectPadServiceManager(Customers()), null) };
+            HelperClass.GetControlFromAttributeType(picking, new ObjectPadAttributeTypeView { Id = "Sponsor", StringRepresentation = "Sponsor" }, out IDataControlManager sponsor);
+            Application.Idle += PickSecondRow;
+            ((IObjectPadDataControlManager)sponsor).SelectNewValue();
+            Console.WriteLine("  Sponsor = " + (sponsor.Value is ListItem picked ? picked.Id + " " + picked.Name : "none"));
             return 0;
+        }
+
+        /// <summary>
+        /// The user's part in the picker window: a click on the second row, then OK.
+        /// </summary>
+        private static void PickSecondRow(object sender, EventArgs e)
+        {
+            Form window = Application.OpenForms.OfType<SecondaryWindowForm>().FirstOrDefault();
+            if (window == null) return;
+            Application.Idle -= PickSecondRow;
+            DataGridView grid = window.Controls.OfType<DataGridView>().Single();
+            grid.CurrentCell = grid.Rows[1].Cells[0];
+            ((Button)window.AcceptButton).PerformClick();
         }
 
         private static string Text(object value)
@@ -94,6 +114,16 @@ namespace TorvozoApplicationExample
             table.Columns.Add("Town", typeof(string));
             for (int n = 1; n <= 120; n++) table.Rows.Add(n.ToString(), "Customer " + n.ToString("000"), n % 3 == 0 ? "Chamonix" : "Megeve");
             return table;
+        }
+
+        /// <summary>
+        /// The host's pad whose object-pad attributes are picked in a pad of customers.
+        /// </summary>
+        private class PickingPad : ObjectPadWindowManager
+        {
+            public PickingPad(LoginView login, ObjectPadServiceManager service) : base(login, service, null) { }
+            public ObjectPadWindowManager Picker { get; set; }
+            public override ObjectPadWindowManager GetObjectPadWindowManagerFromAttribute(ObjectPadAttributeTypeView objectPadAttribute) => Picker;
         }
 
         private class Storable : IStorableObject

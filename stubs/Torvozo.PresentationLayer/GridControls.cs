@@ -177,6 +177,8 @@ namespace TorvoZo.Windows.Forms.GridControls
             DataSource = pad.ObjectTable;
             SelectionChanged += (sender, e) =>
             {
+                // Off its window (closed and disposed), Mono clears the selection: the user's pick stays.
+                if (FindForm() == null) return;
                 pad.SelectedIds = SelectedRows.Cast<DataGridViewRow>().Select(row => (object)Id(pad, row)).ToArray();
                 pad.FocusedId = CurrentRow == null ? null : Id(pad, CurrentRow);
             };

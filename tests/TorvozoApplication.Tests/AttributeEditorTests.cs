@@ -179,16 +179,21 @@ namespace TorvozoApplication.Tests
         }
 
         [Fact]
-        public void T2_Object_pad_picker_takes_the_first_selected_object()
+        public void T2_Object_pad_picker_takes_the_object_picked_in_its_window()
         {
             LoginView login = new LoginView("ann");
             PickingPad owner = new PickingPad(login, new ObjectPadServiceManager(Customers(3))) { Picker = new ObjectPadWindowManager(login, new ObjectPadServiceManager(Customers(3)), null) };
-            owner.SecondaryWindowRequired += (sender, e) =>
+            EventHandler pick = null;
+            pick = (sender, e) =>
             {
-                ObjectPadWindowManager pad = (ObjectPadWindowManager)e.WindowManager;
-                pad.SelectedIds = new object[] { "2", "3" };
-                pad.DialogResult = DialogResult.OK;
+                Form window = Application.OpenForms.OfType<SecondaryWindowForm>().FirstOrDefault();
+                if (window == null) return;
+                Application.Idle -= pick;
+                DataGridView grid = window.Controls.OfType<DataGridView>().Single();
+                grid.CurrentCell = grid.Rows[1].Cells[0];
+                ((Button)window.AcceptButton).PerformClick();
             };
+            Application.Idle += pick;
             Control control = HelperClass.GetControlFromAttributeType(owner, View(new ObjectPadAttributeTypeView(), "Customer", Mandatory), out IDataControlManager manager);
             Assert.IsType<ControlObjectPadData>(control);
 
