@@ -28,6 +28,14 @@ Module GDeclaration
         EUIDfrmCashDrawer = 23 'Formulaire de configuration des tiroir caisses
         EUIDfrmFiscalDevice = 24 'Formulaire de configuration des imprimantes fiscales
     End Enum
+    ''' <summary>
+    ''' The customer display's message groups: its window's labels, and the display types of
+    ''' GDevice's message file.
+    ''' </summary>
+    Public Enum EGDevMessage
+        EGDdisplay = EUIDeviceDomain.EUIDisplay
+        EGDdisplayType = 11
+    End Enum
     Public Enum EPaymentTerminalMode
         ''' <summary>
         ''' Undefined is zero, the value an unset field of this type holds.

@@ -122,13 +122,13 @@ Friend Class frmDisplay
 
     Private Sub LoadMessage()
         'Title
-        Me.Text = MMessage.FindMessage(MyDomain, frmDisplay.ELabel.ETitle)
+        Me.Text = MMessage.FindMessage(GDeclaration.EGDevMessage.EGDdisplay, frmDisplay.ELabel.ETitle)
         cmdOK.Text = GUIGUIGlobal_definst.GU.Translator.GetGlobalMessage(GUI.GDeclaration.EGGUIDglobalMessages.EConfirm)
         cmdCancel.Text = GUIGUIGlobal_definst.GU.Translator.GetGlobalMessage(GUI.GDeclaration.EGGUIDglobalMessages.ECancel)
-        chkDisplay.Text = MMessage.FindMessage(MyDomain, frmDisplay.ELabel.EchkDisplay)
-        lblType.Text = MMessage.FindMessage(MyDomain, frmDisplay.ELabel.ElblType)
-        lblPort.Text = MMessage.FindMessage(MyDomain, frmDisplay.ELabel.ElblPort)
-        lblMessage.Text = MMessage.FindMessage(MyDomain, frmDisplay.ELabel.ElblMess)
+        chkDisplay.Text = MMessage.FindMessage(GDeclaration.EGDevMessage.EGDdisplay, frmDisplay.ELabel.EchkDisplay)
+        lblType.Text = MMessage.FindMessage(GDeclaration.EGDevMessage.EGDdisplay, frmDisplay.ELabel.ElblType)
+        lblPort.Text = MMessage.FindMessage(GDeclaration.EGDevMessage.EGDdisplay, frmDisplay.ELabel.ElblPort)
+        lblMessage.Text = MMessage.FindMessage(GDeclaration.EGDevMessage.EGDdisplay, frmDisplay.ELabel.ElblMess)
         cmdHelp.Text = GUIGUIGlobal_definst.GU.Translator.GetGlobalMessage(GUI.GDeclaration.EGGUIDglobalMessages.EHelp)
     End Sub
 	
@@ -217,7 +217,7 @@ Friend Class frmDisplay
     Private Sub loadTypes()
         cmbType.Language = GBasicGBGlobal_definst.GB.Language
         cmbType.DatabaseName = GBasicGBGlobal_definst.GB.G7Path + "\" + GDeviceGDevGlobal_definst.GDev.PathMessage
-        cmbType.Domain = 11 ' GDevice's display types, as GGDevice.GetDisplayTypeLabel reads them
+        cmbType.Domain = GDeclaration.EGDevMessage.EGDdisplayType
     End Sub
 
     Private Sub cmdTest_Click(sender As Object, e As EventArgs) Handles cmdTest.Click

@@ -8,7 +8,9 @@ Imports GData.GDeclaration
 Friend Class frmHS2Data
 
 	Inherits System.Windows.Forms.Form
-    Private ReadOnly Cashier As GData.GCashier = UI.Cashier, Company As GData.GCompany = UI.Company, HS2 As GSDControl.GACHS2G7Config = UI.HS2
+    Private ReadOnly Cashier As GData.GCashier = UI.Cashier
+    Private ReadOnly Company As GData.GCompany = UI.Company
+    Private ReadOnly HS2 As GSDControl.GACHS2G7Config = UI.HS2
     Private Const MyDomain As Integer = 43
     ''' <summary>
     ''' The values are message numbers looked up with MyDomain, so they must stay as they are.

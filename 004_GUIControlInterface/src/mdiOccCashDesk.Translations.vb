@@ -106,15 +106,47 @@ Module GDeclaration
     ''' <summary>
     ''' Other names the windows give to message groups of EUIControlDomain (the GECombo lists too).
     ''' </summary>
-    Public Enum Eform : ACSkiTimeCredit = EUIControlDomain.EUICDACSkiTimeCredit : End Enum
-    Public Enum EDialog : ACSKISECTION = EUIControlDomain.EUICDACSkiSectionCredit : End Enum
-    Public Enum EMDIMessages : MDIMSACSkiDomainMenu = EUIControlDomain.EUICDLawControl : End Enum
-    Public Enum EGGUIDMessages : EMPart4 = EUIControlDomain.EUICDNewACSkiCustomerType : End Enum
-    Public Enum EGGUIDMessage4 : EGM4NewCusttType : EGM4NewCusttTypeID : EGM4NewCusttTypeDOM : End Enum
-    Public Enum EDataDomain : EACSkiRefUnit = EUIControlDomain.EUICDRefUnit : End Enum
-    Public Enum EDomainCode : EDCUnit = EUIControlDomain.EUICDRefUnit : EDCGeneralValidity = EUIControlDomain.EUICDEndValidity : End Enum
-    Public Enum EDomain : ESDUnit = EUIControlDomain.EUICDNoConsRefUnit : ESDEndValidity = EUIControlDomain.EUICDEndValidity : End Enum
-    Public Enum EComboDomain : ECDDuration = EUIControlDomain.EUICDDuringValidity : ECDValidityPeriod1 = EUIControlDomain.EUICDEndValidity : ECDValidityPeriod2 = EUIControlDomain.EUICDUntilValidity : End Enum
+    Public Enum Eform
+        ACSkiTimeCredit = EUIControlDomain.EUICDACSkiTimeCredit
+    End Enum
+
+    Public Enum EDialog
+        ACSKISECTION = EUIControlDomain.EUICDACSkiSectionCredit
+    End Enum
+
+    Public Enum EMDIMessages
+        MDIMSACSkiDomainMenu = EUIControlDomain.EUICDLawControl
+    End Enum
+
+    Public Enum EGGUIDMessages
+        EMPart4 = EUIControlDomain.EUICDNewACSkiCustomerType
+    End Enum
+
+    Public Enum EGGUIDMessage4
+        EGM4NewCusttType
+        EGM4NewCusttTypeID
+        EGM4NewCusttTypeDOM
+    End Enum
+
+    Public Enum EDataDomain
+        EACSkiRefUnit = EUIControlDomain.EUICDRefUnit
+    End Enum
+
+    Public Enum EDomainCode
+        EDCUnit = EUIControlDomain.EUICDRefUnit
+        EDCGeneralValidity = EUIControlDomain.EUICDEndValidity
+    End Enum
+
+    Public Enum EDomain
+        ESDUnit = EUIControlDomain.EUICDNoConsRefUnit
+        ESDEndValidity = EUIControlDomain.EUICDEndValidity
+    End Enum
+
+    Public Enum EComboDomain
+        ECDDuration = EUIControlDomain.EUICDDuringValidity
+        ECDValidityPeriod1 = EUIControlDomain.EUICDEndValidity
+        ECDValidityPeriod2 = EUIControlDomain.EUICDUntilValidity
+    End Enum
 
     Public Enum EUIControlMode
         EUICMConnect = 0
