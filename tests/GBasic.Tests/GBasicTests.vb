@@ -125,5 +125,6 @@ Public Class GBasicTests
         Assert.Equal(2, Message.Code)
         Assert.False(MMessage.FindNextMessage(Message))
         Assert.False(New GMMessage().Init(IO.Path.Combine(mSite, "Message\None.mdb")))
+        Assert.Contains("None.txt", GBGlobal.GB.Error.ToString)
     End Sub
 End Class
