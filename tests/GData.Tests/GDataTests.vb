@@ -45,22 +45,6 @@ Public Class GDataTests
     End Function
 
     <Fact>
-    Public Sub SignsInWithThePasswordAndDisconnects()
-        Dim Cashier As New GCashier, CashDesk As New GCashDesk, Result As GMDBResultSet = Nothing
-        Assert.Equal(2, GD.NumberOfCompany)
-        Assert.False(Connect("ADMIN", "4321", Cashier))
-        Assert.Equal("Wrong cashier code or password", GD.Error.Description)
-        Assert.True(Connect("admin", "1234", Cashier, CashDesk))
-        Assert.Equal("Administrator", Cashier.Name.Value)
-        Assert.Equal("Desk 1", CashDesk.Label.Value)
-        Assert.Equal("01", GD.CompanyCode.Value)
-        Assert.True(Cashier.IsAdmin AndAlso Cashier.Allow("SDTA"))
-        Assert.True(GD.ExecuteQueryWithResultNoNbr("SELECT Connected FROM Cashier WHERE Code='ADMIN'", Result) AndAlso CBool(Result.rdoColumns("Connected").Value))
-        Assert.True(Cashier.Disconnect())
-        Assert.True(GD.ExecuteQueryWithResultNoNbr("SELECT Connected FROM Cashier WHERE Code='ADMIN'", Result) AndAlso Not CBool(Result.rdoColumns("Connected").Value))
-    End Sub
-
-    <Fact>
     Public Sub RightsComeFromTheCashiersRows()
         Dim Cashier As New GCashier
         Assert.True(Connect("USER", "1111", Cashier))

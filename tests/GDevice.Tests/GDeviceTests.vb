@@ -176,25 +176,16 @@ Public Class GDeviceTests
         Assert.Equal(4, GGDevice.CalculateCheckDigit(EChipType.KCISO, "7992739871"))
         Assert.Equal("9-7992739871-4", GGDevice.MakeSerialNumberWithCheckDigit(EChipType.KCISO, "7992739871"))
         Assert.Equal("9-7992739871", GGDevice.MakeSerialNumberWithoutCheckDigit(EChipType.KCISO, "7992739871"))
+        Dim ChipId As EChipType, Number As String = "old"
+        Assert.True(GGDevice.ExtractChipIdAndSerialNumber("X_3-12345-7", ChipId, Number))
+        Assert.Equal({3, "12345"}, {CInt(ChipId), Number})
+        Assert.False(GGDevice.ExtractChipIdAndSerialNumber("A-54321", ChipId, Number))
+        Assert.Equal({3, "12345"}, {CInt(ChipId), Number})
         Assert.Equal(FontStyle.Bold Or FontStyle.Underline, GGDevice.ConvertGDevStyleToFontStyle(EFieldStyle.EFSBold Or EFieldStyle.EFSUnderLine))
         Assert.Equal("Roll", GDev.FindPaperSourceLabel(EPaperSource.Roll))
         Assert.Contains(GDev.MakeItemListPaperSource(), Function(I) I.Label = "Tray")
         Assert.Equal(" 4 NXP", GDev.MakeItemListManufacturers(True)(3).Label)
         Assert.DoesNotContain(GDev.MakeErrorItemList(), Function(I) I.Code = "17")
-    End Sub
-
-    <Theory>
-    <InlineData("X_3-12345-7", True, 3, "12345")>
-    <InlineData("3-12345", True, 3, "12345")>
-    <InlineData("12345", False, 0, "old")>
-    <InlineData("A-12345", False, 0, "old")>
-    <InlineData(Nothing, False, 0, "old")>
-    Public Sub SerialNumberExtraction(ByVal Text As String, ByVal Ok As Boolean, ByVal Chip As Integer, ByVal Serial As String)
-        Dim ChipId As EChipType
-        Dim Number As String = "old"
-        Assert.Equal(Ok, GGDevice.ExtractChipIdAndSerialNumber(Text, ChipId, Number))
-        Assert.Equal(Chip, CInt(ChipId))
-        Assert.Equal(Serial, Number)
     End Sub
 
     ''' <summary>

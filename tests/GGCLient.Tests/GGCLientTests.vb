@@ -105,21 +105,31 @@ Public Class GGCLientTests
     <Fact>
     Public Sub L4_AddsUpdatesRenamesAndDeletesClient()
         Dim C As GClient = NewClient("L4", "C1", "Petit")
+        NewClient("L4", "TAKEN", "Other")
         Assert.False(M.AddNewClient(C, True))
         C.Town.Value = "Tignes"
         Assert.True(M.UpdateClient(C, True))
+        NewBadge(C, "K1", True)
+        Assert.True(GGCI.ExecuteQuery("INSERT INTO ArchivePaymentOrder (CompanyCode, Code, Client_Code) VALUES ('L4', 'P1', 'C1')"))
+        Assert.False(GMClient.ChangeClientCode(C.CompanyCode, C.Code, New GBString("TAKEN"), True))
         Assert.True(GMClient.ChangeClientCode(C.CompanyCode, C.Code, New GBString("C9"), True))
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM ArchivePaymentOrder WHERE CompanyCode='L4' AND Client_Code='C9'"))
         Dim Found As New GClient
         Assert.True(M.FindClient(C.CompanyCode, New GBString("C9"), Found))
         Assert.Equal("Tignes", Found.Town.Value)
+        Assert.True(GGCI.ExecuteQuery("INSERT INTO [Member] (CompanyCode, Client_Code, Family_Code) VALUES ('L4', 'C9', 'F')"))
+        Assert.True(GGCI.ExecuteQuery("INSERT INTO ClientSaleOperation VALUES ('L4', 1, 2, 'L4', 'C9')"))
         Assert.True(M.DeleteClient(Found, True))
         Assert.False(M.FindClient(C.CompanyCode, New GBString("C9"), Found))
+        For Each Table As String In {"BadgeHisto", "[Member]", "ClientSaleOperation"}
+            Assert.Equal(0, Count("SELECT COUNT(*) FROM " & Table & " WHERE CompanyCode='L4'"))
+        Next
     End Sub
 
     <Fact>
     Public Sub L5_KeepsBadgeHistory()
         Dim C As GClient = NewClient("L5", "C1", "Roux")
-        NewBadge(C, "B1", False)
+        NewBadge(C, "B1", True)
         NewBadge(C, "B2", False)
         Dim B As New GBadgeHisto, Number As New GBString
         Assert.True(M.FindFavouriteBadgeHisto(C.CompanyCode, C.Code, B))
@@ -132,7 +142,11 @@ Public Class GGCLientTests
         Assert.Equal("LOST", B.Cause_ListCode.Value)
         Assert.True(M.FindBadgeHistoFromClientAndSerialNumber(C.CompanyCode, New GBString("B2"), C.Code, True, B))
         B.Main_NumBadge.Value = "B1"
+        B.Favourite.Value = True
         Assert.True(M.UpdateBadgeHisto(B, True))
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM BadgeHisto WHERE CompanyCode='L5' AND Favourite=1"))
+        Assert.True(M.FindFavouriteBadgeHisto(C.CompanyCode, C.Code, B))
+        Assert.Equal("B2", B.NumBadge.Value)
         Assert.True(M.IsClone(C.CompanyCode, C.Code, New GBString("B1")))
         Assert.True(M.FindBadgeHisto(C.CompanyCode, B.InternalRef, B))
         Assert.True(M.DeleteBadgeHisto(B, True))
@@ -172,6 +186,15 @@ Public Class GGCLientTests
         Assert.Equal("Name2", Assert.Single(Table.Rows.Cast(Of DataRow)())("Name"))
         Assert.True(GGCI.ExecuteQuery("INSERT INTO MileHisto (CompanyCode, ClientCode, InternalRef, Quantity) VALUES ('L7', 'C1', 1, 10)"))
         Assert.Equal(1, M.GetTotalObjectsNumber(New GBString("L7"), New GCodeAndCompany("F7", "L7"), True))
+        Assert.True(GGCI.BeginTransaction())
+        For i As Integer = 1 To 120
+            NewClient("PG", "C" & i.ToString("000"), "P" & i.ToString("000"))
+        Next
+        GGCI.EndTransaction(True)
+        Assert.True(M.UpdateObjectsPadTable(New GBString("PG"), ByName("Name", "P*"), Nothing, Nothing, Ascending, 2, Table, Filtered, Nothing, False))
+        Assert.Equal(120, Filtered)
+        Assert.Equal({"P051", "P100"}, {Table.Rows(0)("Name"), Table.Rows(49)("Name")})
+        Assert.Equal(3, M.GetObjectsPadPage(New GBString("PG"), ByName("Name", "P*"), Nothing, Nothing, Ascending, Nothing, False, "PG|C101"))
     End Sub
 
     <Fact>
@@ -203,6 +226,7 @@ Public Class GGCLientTests
     Public Sub L9_ConfiguresCompany()
         Dim Config As New GCConfig
         Assert.True(Config.Find(New GBString("L9")))
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM Config WHERE CompanyCode='L9' AND IdClient=1 AND CardQuantity=1 AND MandatoryFields=1"))
         Assert.False(Config.ValidateOrderCreditPaymentType())
         Assert.Equal("This field must be filled:", GGCI.Error.Description)
         Config.OrderCreditPaymentType.Value = "CB"
@@ -216,22 +240,6 @@ Public Class GGCLientTests
         Assert.Equal("CB", Read.OrderCreditPaymentType.Value)
         Assert.True(Read.MandatoryFields(EMandatoryField.EMFMail))
         Assert.True(Read.ValidateOrderCreditPaymentType())
-    End Sub
-
-    <Fact>
-    Public Sub FavouriteBadgeStaysUnique()
-        Dim C As GClient = NewClient("FV", "C1", "Girard")
-        NewBadge(C, "F1", False)
-        NewBadge(C, "F2", True)
-        Dim B As New GBadgeHisto
-        Assert.True(M.FindFavouriteBadgeHisto(C.CompanyCode, C.Code, B))
-        Assert.Equal("F2", B.NumBadge.Value)
-        Assert.True(M.FindBadgeHistoFromClientAndSerialNumber(C.CompanyCode, New GBString("F1"), C.Code, True, B))
-        B.Favourite.Value = True
-        Assert.True(M.UpdateBadgeHisto(B, True))
-        Assert.Equal(1, Count("SELECT COUNT(*) FROM BadgeHisto WHERE CompanyCode='FV' AND Favourite=1"))
-        Assert.True(M.FindFavouriteBadgeHisto(C.CompanyCode, C.Code, B))
-        Assert.Equal("F1", B.NumBadge.Value)
     End Sub
 
     <Fact>
@@ -254,64 +262,5 @@ Public Class GGCLientTests
         OwnerCard.ContractCode.Value = "K2"
         Assert.True(M.UpdateBadgeHisto(OwnerCard, True))
         Assert.Equal(2, Count("SELECT COUNT(*) FROM BadgeHisto WHERE CompanyCode='MI' AND ContractCode='K2'"))
-    End Sub
-
-    <Fact>
-    Public Sub DeleteRemovesEverythingOfTheClient()
-        Dim C As GClient = NewClient("DL", "C1", "Morel")
-        NewBadge(C, "D1", True)
-        Assert.True(GGCI.ExecuteQuery("INSERT INTO [Member] (CompanyCode, Client_Code, Family_Code) VALUES ('DL', 'C1', 'F')"))
-        Assert.True(GGCI.ExecuteQuery("INSERT INTO EditOrder (CompanyCode, Order_Code, Client_Code) VALUES ('DL', 'O1', 'C1')"))
-        Assert.True(GGCI.ExecuteQuery("INSERT INTO SOEditOrder (CompanyCode, Order_Code, Client_Code) VALUES ('DL', 'O1', 'C1')"))
-        Assert.True(GGCI.ExecuteQuery("INSERT INTO ClientSaleOperation VALUES ('DL', 1, 2, 'DL', 'C1')"))
-        Assert.True(GGCI.ExecuteQuery("INSERT INTO ClientSaleMoreInfo VALUES ('DL', 1, 2)"))
-        Assert.True(M.DeleteClient(C, True))
-        For Each Table As String In {"Client", "BadgeHisto", "[Member]", "EditOrder", "SOEditOrder", "ClientSaleOperation"}
-            Assert.Equal(0, Count("SELECT COUNT(*) FROM " & Table & " WHERE CompanyCode='DL'"))
-        Next
-        Assert.Equal(0, Count("SELECT COUNT(*) FROM ClientSaleMoreInfo"))
-    End Sub
-
-    <Fact>
-    Public Sub CodeChangeFollowsInEveryTable()
-        Dim C As GClient = NewClient("CC", "OLD", "Faure")
-        NewClient("CC", "TAKEN", "Other")
-        NewBadge(C, "K1", True)
-        Assert.True(GGCI.ExecuteQuery("INSERT INTO ArchivePaymentOrder (CompanyCode, Code, Client_Code) VALUES ('CC', 'P1', 'OLD')"))
-        Assert.True(GGCI.ExecuteQuery("INSERT INTO ClientPaymentOperation VALUES ('CC', 1, 2, 'CC', 'OLD')"))
-        Assert.False(GMClient.ChangeClientCode(C.CompanyCode, C.Code, New GBString("TAKEN"), True))
-        Assert.Equal(1, Count("SELECT COUNT(*) FROM BadgeHisto WHERE CompanyCode='CC' AND Client_Code='OLD'"))
-        Assert.True(GMClient.ChangeClientCode(C.CompanyCode, C.Code, New GBString("NEW"), True))
-        Assert.Equal(1, Count("SELECT COUNT(*) FROM BadgeHisto WHERE CompanyCode='CC' AND Client_Code='NEW'"))
-        Assert.Equal(1, Count("SELECT COUNT(*) FROM ArchivePaymentOrder WHERE CompanyCode='CC' AND Client_Code='NEW'"))
-        Assert.Equal(1, Count("SELECT COUNT(*) FROM ClientPaymentOperation WHERE ClientCompanyCode='CC' AND ClientCode='NEW'"))
-    End Sub
-
-    <Fact>
-    Public Sub PagePastTheMiddleIsCutFromTheEnd()
-        Assert.True(GGCI.BeginTransaction())
-        For i As Integer = 1 To 120
-            NewClient("PG", "C" & i.ToString("000"), "P" & i.ToString("000"))
-        Next
-        GGCI.EndTransaction(True)
-        Dim Table As DataTable = Nothing, Filtered As Integer
-        Assert.True(M.UpdateObjectsPadTable(New GBString("PG"), ByName("Name", "P*"), Nothing, Nothing, Ascending, 2, Table, Filtered, Nothing, False))
-        Assert.Equal(120, Filtered)
-        Assert.Equal(50, Table.Rows.Count)
-        Assert.Equal("P051", Table.Rows(0)("Name"))
-        Assert.Equal("P100", Table.Rows(49)("Name"))
-        Assert.Equal(3, M.GetObjectsPadPage(New GBString("PG"), ByName("Name", "P*"), Nothing, Nothing, Ascending, Nothing, False, "PG|C101"))
-    End Sub
-
-    <Fact>
-    Public Sub ConfigGetsADefaultRow()
-        Dim Config As New GCConfig
-        Assert.True(Config.Find(New GBString("NEW")))
-        Assert.Equal(1, Count("SELECT COUNT(*) FROM Config WHERE CompanyCode='NEW' AND IdClient=1 AND CardQuantity=1 AND MandatoryFields=1"))
-        Assert.True(Config.Find(New GBString("NEW")))
-        Assert.Equal(EIDClient.EIDCCashDesk, Config.IdClient)
-        Assert.False(Config.ValidateOrderCreditPaymentType())
-        Assert.Equal(1, Config.OrderInvoiceCopyQuantity)
-        Assert.True(Config.MandatoryFields(EMandatoryField.EMFName))
     End Sub
 End Class

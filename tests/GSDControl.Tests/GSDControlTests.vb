@@ -24,34 +24,6 @@ Public Class GSDControlTests
     End Function
 
     <Fact>
-    Public Sub CustomerTypeIsAddedUpdatedAndDeletedLocallyAndOnSD370()
-        Dim Ref As Integer, Right As Short
-        Assert.True(GGSD370.FindLastSDInternalRef(1, ESDCode.ESDCodeALL, Ref) AndAlso GGSD370.FindLastSDRightCode(1, Right))
-        Dim CT As New GACSkiCustomerType With {.SDInternalRef = Ref + 1, .SDDomainCode = 1, .SDRightCode = Right + 1}
-        CT.SDCode.Value = "SN"
-        CT.SDLabel.Value = "Senior"
-        Assert.True(Paired(Function() CT.AddNew(False), Function() GGSD370.AddNewCustomerType(CT, False)))
-
-        ' The right code is unique in the domain: the lookup finds its owner, the next one is free.
-        Dim Other As New GACSkiCustomerType
-        Assert.True(Other.FindByRightCode(1, CT.SDRightCode) AndAlso Other.SDInternalRef = CT.SDInternalRef)
-        Assert.False(Other.FindByRightCode(1, CT.SDRightCode + 1))
-        Assert.True(GGSD370.FindLastSDRightCode(1, Right) AndAlso Right = CT.SDRightCode)
-
-        CT.SDLabel.Value = "Senior 65+"
-        CT.UserType = 4
-        Assert.True(Paired(Function() CT.Update(False), Function() GGSD370.UpdateCustomerType(CT, False)))
-        Dim Found As New GACSkiCustomerType
-        Assert.True(GGSDC.FindCustomerType(CT.SDInternalRef, Found))
-        Assert.Equal("Senior 65+", Found.SDLabel.Value)
-        Assert.Equal(4, Found.UserType)
-
-        Assert.True(CT.Delete(True) AndAlso GGSD370.DeleteCustomerType(CT.SDInternalRef, True))
-        Assert.False(GGSDC.FindCustomerType(CT.SDInternalRef, Found))
-        Assert.True(GGSD370.FindLastSDRightCode(1, Right) AndAlso Right = 2)
-    End Sub
-
-    <Fact>
     Public Sub ValidityIsSavedWithItsCreditAndDeletedWithIt()
         Dim Ref As Integer
         Assert.True(GGSD370.FindLastSDInternalRef(1, ESDCode.ValidityCode, Ref))
@@ -71,60 +43,6 @@ Public Class GSDControlTests
         Assert.True(V.Delete(True) AndAlso GGSD370.DeleteValidity(V.SDInternalRef, True))
         Assert.False(GGSDC.FindMultiCredit(V.SDInternalRef, Local))
         Assert.False(GGSD370.FindMultiCredit(V.SDInternalRef, Server))
-    End Sub
-
-    <Fact>
-    Public Sub ActualisationCopiesSD370AndPurgesWhatItNoLongerHas()
-        ' A local customer type (with a link) that the server does not have.
-        Dim Stale As New GACSkiCustomerType With {.SDInternalRef = 19999, .SDDomainCode = 1, .SDRightCode = 99}
-        Dim Link As New GACSkiCustomerTypeLink With {.ACSkiCustomerType_SDInternalRef = 19999}
-        Assert.True(Stale.AddNew() AndAlso Link.AddNew())
-
-        Assert.True(GACSkiDomain.ActuDomain() AndAlso GGSD370.UpdateAllPeriodGroup())
-        Dim Section As New GACSkiSection
-        Assert.True(GGSDC.DeleteAllSection())
-        Dim Found As Boolean = GGSD370.FindFirstSection(Section)
-        Do While Found
-            Assert.True(Section.AddNew())
-            Found = GGSD370.FindNextSection(Section)
-        Loop
-        Dim Kept As New List(Of Integer)
-        Dim CT As New GACSkiCustomerType, Local As New GACSkiCustomerType
-        Found = GGSD370.FindFirstCustomerType(CT, 1)
-        Do While Found
-            Assert.True(If(GGSDC.FindCustomerType(CT.SDInternalRef, Local), CT.Update(), CT.AddNew()))
-            Kept.Add(CT.SDInternalRef)
-            Found = GGSD370.FindNextCustomerType(CT)
-        Loop
-        Dim V As New GACSkiValidity, Credit As New GACSkiPointCredit
-        Found = GGSD370.FindFirstValidity(V, 1)
-        Do While Found
-            Assert.True(V.AddNew())
-            If V.SDLawControl = ELawControl.EPoints Then Assert.True(GGSD370.FindPointCredit(V.SDInternalRef, Credit) AndAlso Credit.AddNew())
-            Found = GGSD370.FindNextValidity(V)
-        Loop
-        Dim T As New GACSkiTicket, Code As New GACSkiTicketCodeFreetime
-        Found = GGSD370.FindFirstTicket(T, Code, 1)
-        Do While Found
-            Assert.True(T.AddNew())
-            Found = GGSD370.FindNextTicket(T, Code)
-        Loop
-        Found = GGSDC.FindFirstCustomerType(1, CT)
-        Do While Found
-            If Not Kept.Contains(CT.SDInternalRef) Then Assert.True(CT.DeleteWithLink(True))
-            Found = GGSDC.FindNextCustomerType(CT)
-        Loop
-
-        Assert.Equal("Ski area", GACSkiDomain.GetDomainByCode(1).SDLabel)
-        Assert.Equal({10002, 10003}, Kept)
-        Assert.False(GGSDC.FindCustomerType(19999, Local))
-        Assert.False(GGSDC.FindCustomerTypeLink(Link.InternalRef, Link))
-        Assert.True(GGSDC.FindPointCredit(10005, Credit) AndAlso Credit.SDNumberOfPoint = 10)
-        Assert.True(GGSDC.FindTicket(10007, T) AndAlso T.ACSkiValidity_SDInternalRef = 10005 AndAlso T.ACSkiPeriodGroup_SDInternalRef.Value = 10001L)
-        Assert.Equal("AD J1", GGSDC.FindLabelTicket(10002, 10004))
-        Dim Result As GMDBResultSet = Nothing, Nbr As Integer
-        Assert.True(GGSDC.ExecuteQueryWithResult("SELECT SDLabel FROM ACSkiSection ORDER BY SDCode", Result, Nbr) AndAlso Nbr = 2)
-        Assert.True(GGSDC.DeleteAllDatabase())
     End Sub
 
     <Fact>

@@ -93,9 +93,16 @@ Public Class GUIControlInterfaceTests
 
     <Fact>
     Public Sub C05_ActualisationCopiesTheServerData()
+        ' A local customer type, with a link, that the server does not have is purged.
+        Dim Stale As New GACSkiCustomerType With {.SDInternalRef = 19999, .SDDomainCode = 1, .SDRightCode = 99}
+        Dim Link As New GACSkiCustomerTypeLink With {.ACSkiCustomerType_SDInternalRef = 19999}
+        Assert.True(Stale.AddNew() AndAlso Link.AddNew())
         Assert.True(GGlobal.UI.ActuAll)
-        Assert.True(Count("SELECT COUNT(*) FROM ACSkiCustomerType") > 0)
-        Assert.True(Count("SELECT COUNT(*) FROM ACSkiValidity") > 0)
+        Assert.Equal(0, Count("SELECT COUNT(*) FROM ACSkiCustomerType WHERE SDInternalRef=19999"))
+        Assert.Equal(0, Count("SELECT COUNT(*) FROM ACSkiCustomerTypeLink WHERE ACSkiCustomerType_SDInternalRef=19999"))
+        Assert.Equal(Count("SELECT COUNT(*) FROM CustomerType", "SD370"), Count("SELECT COUNT(*) FROM ACSkiCustomerType"))
+        Assert.Equal(Count("SELECT COUNT(*) FROM PointCredit", "SD370"), Count("SELECT COUNT(*) FROM ACSkiPointCredit"))
+        Assert.Equal(Count("SELECT COUNT(*) FROM Ticket", "SD370"), Count("SELECT COUNT(*) FROM ACSkiTicket"))
         Assert.True(IO.File.Exists(IO.Path.Combine(GB.GLocalPath, "Log", "Actu.log")))
     End Sub
 
@@ -473,18 +480,31 @@ Public Class GUIControlInterfaceTests
         L.Close()
     End Sub
 
-    <Fact>
-    Public Sub RuleCashierWithoutTheRightIsRefused()
-        Dim Signed As GGUIControlInterface = GGlobal.UI
+    ''' <summary>
+    ''' Signs in through a new frmConnect; Refused answers the message that a refusal shows.
+    ''' </summary>
+    Private Shared Function SignIn(ByVal User As String, ByVal Password As String, ByVal Refused As Boolean) As frmConnect
         GGlobal.UI = New GGUIControlInterface
         Dim F As New frmConnect
         F.Show()
-        F.mskUserCode.Text = "USER"
-        F.mskPassword.Text = "1111"
-        Answer("OK")
+        F.mskUserCode.Text = User
+        F.mskPassword.Text = Password
+        If Refused Then Answer("OK")
         F.cmdOK.PerformClick()
+        Return F
+    End Function
+
+    <Fact>
+    Public Sub C03_SignInChecksThePasswordTheRightAndTheServer()
+        Dim Signed As GGUIControlInterface = GGlobal.UI
+        Dim F As frmConnect = SignIn("ADMIN", "wrong", True)
+        Assert.Equal("Wrong cashier code or password", GGSDC.Error.Description)
+        Assert.True(F.Visible)
         F.Close()
+        SignIn("USER", "1111", True).Close()
         Assert.Null(GGlobal.UI)
+        Assert.Equal(DialogResult.OK, SignIn("ADMIN", "1234", False).DialogResult)
+        Assert.Equal(EUIControlMode.EUICMConnect, GGlobal.UI.CurrentMode)
         GGlobal.UI = Signed
     End Sub
 

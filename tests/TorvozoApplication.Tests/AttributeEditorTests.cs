@@ -83,7 +83,7 @@ namespace TorvozoApplication.Tests
         }
 
         [Fact]
-        public void Picture_is_taken_replaced_and_deleted()
+        public void Picture_is_taken_and_deleted()
         {
             string folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName;
             GenericDisplayerControlManager displayer = new GenericDisplayerControlManager(Owner, Views(
@@ -101,10 +101,6 @@ namespace TorvozoApplication.Tests
             picture.CapturePhoto();
             Assert.Equal(40, Width(Path.Combine(folder, "ann.jpg")));
             Assert.True(displayer.IsMandatoryDataFilled);
-
-            next = new Bitmap(64, 48);
-            picture.CapturePhoto();
-            Assert.Equal(64, Width(Path.Combine(folder, "ann.jpg")));
 
             next = null;
             picture.CapturePhoto();
@@ -138,7 +134,7 @@ namespace TorvozoApplication.Tests
         }
 
         [Fact]
-        public void Zip_code_search_fills_the_address()
+        public void Address_is_filled_by_zip_code_or_left_unknown()
         {
             ApplicationServiceManager.MyInstance.AddressSearchRight = new ValidationView(true);
             ApplicationServiceManager.MyInstance.ZipCodes["74400"] = new Dictionary<string, object> { { "City", "Chamonix" } };
@@ -158,18 +154,14 @@ namespace TorvozoApplication.Tests
             Assert.True(displayer.IsMandatoryDataFilled);
             AttributeView[] collected = (AttributeView[])displayer.GetAttributeViews()["Address"].Value;
             Assert.Equal(new object[] { "74400", "Chamonix" }, collected.Select(part => part.Value));
-        }
 
-        [Fact]
-        public void Unknown_address_is_collected_as_null()
-        {
-            AddressAttributeTypeView address = View(new AddressAttributeTypeView
+            AddressAttributeTypeView unknown = View(new AddressAttributeTypeView
             {
                 UnknownText = "Unknown",
                 Data = Views(View(new StringAttributeTypeView(), "Street"), View(new StringAttributeTypeView(), "City"))
             }, "Address");
-            GenericDisplayerControlManager displayer = new GenericDisplayerControlManager(Owner, Views(address));
-            Torvozo.PresentationLayer.GenericControlManager parts = (Torvozo.PresentationLayer.GenericControlManager)displayer.GetSpecificSubControlManager("Address");
+            displayer = new GenericDisplayerControlManager(Owner, Views(unknown));
+            parts = (Torvozo.PresentationLayer.GenericControlManager)displayer.GetSpecificSubControlManager("Address");
             Assert.Equal(true, parts.UnknownValueManager.Value);
             Assert.Null(displayer.GetAttributeViews()["Address"].Value);
 

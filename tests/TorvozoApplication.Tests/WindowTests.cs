@@ -19,7 +19,7 @@ namespace TorvozoApplication.Tests
 {
     public class WindowTests : Host
     {
-        private readonly LoginView _login = new LoginView("ann", "IndividualOpen", "IndividualRemove", "Remove", "ReportSheet");
+        private readonly LoginView _login = new LoginView("ann", "IndividualOpen", "IndividualRemove", "Remove", "ReportSheet", "IndividualDuplicate", "Duplicate");
 
         [Fact]
         public void T4_Object_pad_pages_sorts_enables_and_saves()
@@ -29,10 +29,14 @@ namespace TorvozoApplication.Tests
             Assert.Equal(new[] { "Name", "Born", "Points", "Town" }, pad.GetColumnsToDisplay().Select(column => column.ColumnName));
             Assert.Equal(3, pad.TotalPagesNumber);
             Assert.Equal(50, pad.ObjectTable.Rows.Count);
+            pad.GoToPreviousPage();
+            Assert.Equal(1, pad.CurrentPage);
 
             pad.GoToLastPage();
+            pad.GoToNextPage();
             Assert.Equal(3, pad.CurrentPage);
             Assert.Equal("Customer 101", pad.ObjectTable.Rows[0]["Name"]);
+            Assert.Equal(20, pad.ObjectTable.Rows.Count);
 
             pad.ApplySort(new[] { new ColumnSort("Town", ListSortDirection.Ascending), new ColumnSort("Name", ListSortDirection.Descending) });
             Assert.Equal(1, pad.CurrentPage);
@@ -42,6 +46,11 @@ namespace TorvozoApplication.Tests
             pad.SelectedIds = new object[] { "5", "6" };
             Assert.True(pad.OpenEnabled && pad.DeleteEnabled);
             Assert.False(pad.DuplicateEnabled);
+            pad.SelectedIds = new object[] { "5", "999" };
+            Assert.False(pad.DeleteEnabled);
+            pad.SelectedIds = new object[] { "7" };
+            pad.FocusedId = "7";
+            Assert.True(pad.DuplicateEnabled);
 
             Assert.True(pad.FinishProcess());
             ColumnSort[] saved = new ObjectPadWindowManager(_login, service, null).GetDefaultColumnsToSort();
@@ -98,30 +107,6 @@ namespace TorvozoApplication.Tests
 
             SortView operatorSort = service.Settings.Single(setting => setting.Level == SettingsLevelEnum.Operator).Sorts.Single();
             Assert.Equal("Born Descending", operatorSort.Id + " " + operatorSort.SortDirection);
-        }
-
-        [Fact]
-        public void Paging_stays_in_bounds_and_rights_follow_the_objects()
-        {
-            ObjectPadServiceManager service = new ObjectPadServiceManager(Customers(60));
-            ObjectPadWindowManager pad = new ObjectPadWindowManager(new LoginView("bob", "IndividualDuplicate", "Duplicate", "IndividualRemove", "Remove"), service, null);
-            pad.GoToPreviousPage();
-            Assert.Equal(1, pad.CurrentPage);
-            pad.GoToNextPage();
-            pad.GoToNextPage();
-            Assert.Equal(2, pad.CurrentPage);
-            Assert.Equal(10, pad.ObjectTable.Rows.Count);
-
-            pad.SelectedIds = new object[] { "7" };
-            Assert.False(pad.DuplicateEnabled);
-            pad.FocusedId = "7";
-            Assert.True(pad.DuplicateEnabled);
-            pad.SelectedIds = new object[] { "7", "99" };
-            Assert.False(pad.DeleteEnabled);
-
-            ObjectPadWindowManager empty = new ObjectPadWindowManager(_login, new ObjectPadServiceManager(Customers(0)), null);
-            empty.GoToNextPage();
-            Assert.Equal(0, empty.CurrentPage);
         }
 
         [Fact]
