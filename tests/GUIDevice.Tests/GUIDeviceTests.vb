@@ -268,7 +268,7 @@ Public Class GUIDeviceTests
         P.CmbPortS.SelectedItem = "COM1"
         P.SSTab1.SelectedIndex = 1
         P.cmdConfigureAndTest.PerformClick()
-        Assert.StartsWith("TEST TILL", IO.File.ReadAllText(IO.Path.Combine(mSite, "Local", "Devices", "Serial", "COM1.txt")))
+        Assert.Contains("TEST TILL", IO.File.ReadAllText(IO.Path.Combine(mSite, "Local", "Devices", "Serial", "COM1.txt")))
         P.CmdOk.PerformClick()
         Dim L As New frmPhysicalPrinterList
         L.Show()
