@@ -36,6 +36,16 @@ Module GDeclaration
         EGDdisplay = EUIDeviceDomain.EUIDisplay
         EGDdisplayType = 11
     End Enum
+    ''' <summary>
+    ''' The photo device's message group and its labels.
+    ''' </summary>
+    Public Enum EGDomain
+        EConfigurationDevice = EUIDeviceDomain.EUIPhotoDevice
+    End Enum
+    Public Enum EConfigDeviceMessage
+        ECPhotoDevice = 0
+        ECPhotoDeviceUse = 3
+    End Enum
     Public Enum EPaymentTerminalMode
         ''' <summary>
         ''' Undefined is zero, the value an unset field of this type holds.

@@ -170,10 +170,10 @@ Friend Class frmPhotoDevice
 
 
     Private Sub LoadMessage()
-		Me.Text = GGlobal.MMessage.FindMessage(MyDomain, ELabel.ETitle)
+		Me.Text = GGlobal.MMessage.FindMessage(GDeclaration.EGDomain.EConfigurationDevice, GDeclaration.EConfigDeviceMessage.ECPhotoDevice)
 		Me.cmdOK.Text = UpgradeSupport.GUIGUIGlobal_definst.GU.Translator.GetGlobalMessage(GUI.GDeclaration.EGGUIDglobalMessages.eMsgOK)
 		Me.cmdCancel.Text = UpgradeSupport.GUIGUIGlobal_definst.GU.Translator.GetGlobalMessage(GUI.GDeclaration.EGGUIDglobalMessages.eMsgCancel)
-		Me.chkCamera.Text = GGlobal.MMessage.FindMessage(MyDomain, ELabel.ELCamera)
+		Me.chkCamera.Text = GGlobal.MMessage.FindMessage(GDeclaration.EGDomain.EConfigurationDevice, GDeclaration.EConfigDeviceMessage.ECPhotoDeviceUse)
 		Me.cmdConfig.Text = "Test"
 		Me.cmdHelp.Text = UpgradeSupport.GUIGUIGlobal_definst.GU.Translator.GetGlobalMessage(GUI.GDeclaration.EGGUIDglobalMessages.eMsgHelp)
 	End Sub
