@@ -37,6 +37,29 @@ Module GDeclaration
         EGDdisplayType = 11
     End Enum
     ''' <summary>
+    ''' The application whose title and icon the sign-in window shows.
+    ''' </summary>
+    Public Const GetFromDevice As GPLApplication.ApplicationEnum = GPLApplication.ApplicationEnum.eDevices
+    ''' <summary>
+    ''' The sign-in window's message group.
+    ''' </summary>
+    Public Enum eMessageDeviceConnect
+        EDMCUser = EUIDeviceDomain.EUIDDConnect
+    End Enum
+    ''' <summary>
+    ''' The reader list's message group and its labels.
+    ''' </summary>
+    Public Enum EUIMessageDomain
+        EUIMDReaderList = EUIDeviceDomain.EUIDDReaderList
+    End Enum
+    Public Enum EUIMD_ReaderList
+        EUIMDReaderList_Title = 0
+        EUIMDReaderList_TDBGNumber = 1
+        EUIMDReaderList_TDBGType = 2
+        EUIMDReaderList_TDBGLabel = 3
+        EUIMDReaderList_TDBGLocal = 4
+    End Enum
+    ''' <summary>
     ''' The photo device's message group and its labels.
     ''' </summary>
     Public Enum EGDomain

@@ -102,8 +102,8 @@ Friend Class frmConnect
     Private Sub frmConnect_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         mContinue = False
 
-        Me.Text = GGPLApplication_definst.GetApplicationTitle(GPLApplication.ApplicationEnum.eDevices)
-        Me.Icon = GGPLApplication_definst.GetApplicationIcon(GPLApplication.ApplicationEnum.eDevices)
+        Me.Text = GGPLApplication_definst.GetApplicationTitle(GetFromDevice)
+        Me.Icon = GGPLApplication_definst.GetApplicationIcon(GetFromDevice)
 
         LoadMessage()
 
@@ -124,9 +124,9 @@ Friend Class frmConnect
     Private Sub LoadMessage()
         cmdOK.Text = GUIGUIGlobal_definst.GU.Translator.GetGlobalMessage(GUI.GDeclaration.EGGUIDglobalMessages.EGGmOK)
         cmdCancel.Text = GUIGUIGlobal_definst.GU.Translator.GetGlobalMessage(GUI.GDeclaration.EGGUIDglobalMessages.EGGmCancel)
-        fraUser.Text = GGlobal.MMessage.FindMessage(MyDomain, ELabel.ELfraUser)
+        fraUser.Text = GGlobal.MMessage.FindMessage(eMessageDeviceConnect.EDMCUser, ELabel.ELfraUser)
         lblUserCode.Text = GUIGUIGlobal_definst.GU.Translator.GetGlobalMessage(GUI.GDeclaration.EGGUIDglobalMessages.EGGmCode)
-        lblPassword.Text = GGlobal.MMessage.FindMessage(MyDomain, ELabel.ELlblPassword)
-        lblCompany.Text = GGlobal.MMessage.FindMessage(MyDomain, ELabel.ElblCompany)
+        lblPassword.Text = GGlobal.MMessage.FindMessage(eMessageDeviceConnect.EDMCUser, ELabel.ELlblPassword)
+        lblCompany.Text = GGlobal.MMessage.FindMessage(eMessageDeviceConnect.EDMCUser, ELabel.ElblCompany)
     End Sub
 End Class

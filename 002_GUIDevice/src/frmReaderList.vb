@@ -117,7 +117,7 @@ Friend Class frmReaderList
     End Sub
 
 	Private Sub LoadMessage()
-		Me.Text = GGlobal.MMessage.FindMessage(MyDomain, ELabel.ETitle)
+		Me.Text = GGlobal.MMessage.FindMessage(EUIMessageDomain.EUIMDReaderList, EUIMD_ReaderList.EUIMDReaderList_Title)
 		Me.cmdOpen.Text = UpgradeSupport.GUIGUIGlobal_definst.GU.Translator.GetGlobalMessage(EGGUIDglobalMessages.EGUIDGMBTCopy)
 		Me.cmdNew.Text = UpgradeSupport.GUIGUIGlobal_definst.GU.Translator.GetGlobalMessage(EGGUIDglobalMessages.EGUIDGMBTNew)
 		Me.cmdDelete.Text = UpgradeSupport.GUIGUIGlobal_definst.GU.Translator.GetGlobalMessage(EGGUIDglobalMessages.EGUIDGMBTDelete)
@@ -126,10 +126,10 @@ Friend Class frmReaderList
 
 		' ELabel starts at 1 for the title, so subtracting 1 gives the zero-based grid column:
 		' ETDBGNumber 1 maps to column 0 (ColInt), ETDBGLocal 4 maps to column 3 (ColLocal).
-		TDBGrid.Columns.Item(ELabel.ETDBGNumber - 1).Caption = GGlobal.MMessage.FindMessage(MyDomain, ELabel.ETDBGNumber)
-		TDBGrid.Columns.Item(ELabel.ETDBGType - 1).Caption = GGlobal.MMessage.FindMessage(MyDomain, ELabel.ETDBGType)
-		TDBGrid.Columns.Item(ELabel.ETDBGLabel - 1).Caption = GGlobal.MMessage.FindMessage(MyDomain, ELabel.ETDBGLabel)
-		TDBGrid.Columns.Item(ELabel.ETDBGLocal - 1).Caption = GGlobal.MMessage.FindMessage(MyDomain, ELabel.ETDBGLocal)
+		TDBGrid.Columns.Item(ELabel.ETDBGNumber - 1).Caption = GGlobal.MMessage.FindMessage(EUIMessageDomain.EUIMDReaderList, EUIMD_ReaderList.EUIMDReaderList_TDBGNumber)
+		TDBGrid.Columns.Item(ELabel.ETDBGType - 1).Caption = GGlobal.MMessage.FindMessage(EUIMessageDomain.EUIMDReaderList, EUIMD_ReaderList.EUIMDReaderList_TDBGType)
+		TDBGrid.Columns.Item(ELabel.ETDBGLabel - 1).Caption = GGlobal.MMessage.FindMessage(EUIMessageDomain.EUIMDReaderList, EUIMD_ReaderList.EUIMDReaderList_TDBGLabel)
+		TDBGrid.Columns.Item(ELabel.ETDBGLocal - 1).Caption = GGlobal.MMessage.FindMessage(EUIMessageDomain.EUIMDReaderList, EUIMD_ReaderList.EUIMDReaderList_TDBGLocal)
 
 	End Sub
 
