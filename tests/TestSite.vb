@@ -21,4 +21,14 @@ Public Module TestSite
         End If
         Return mPath
     End Function
+
+    ''' <summary>
+    ''' A TCP port of this machine that no one listens on, for a server stand-in.
+    ''' </summary>
+    Public Function FreePort() As Integer
+        Dim L As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        L.Start()
+        FreePort = CType(L.LocalEndpoint, Net.IPEndPoint).Port
+        L.Stop()
+    End Function
 End Module

@@ -412,9 +412,10 @@ Public Class GUIControlInterfaceTests
     Public Sub C18_HandShakeDataIsSavedAndSentToTheServer()
         AddTicketing()
         Dim Record As String = IO.Path.Combine(TestSite.Prepare(), "hs2.txt")
-        Dim Server As New HS2Server.HS2Server(19082, Record)
+        Dim Port As Integer = FreePort()
+        Dim Server As New HS2Server.HS2Server(Port, Record)
         Server.Start()
-        SaveHS2Config(19082)
+        SaveHS2Config(Port)
         Dim F As New frmHS2Data
         F.Show()
         F.TreeView1.Nodes.Find("Price_Group-PG", True)(0).Checked = True
@@ -427,18 +428,23 @@ Public Class GUIControlInterfaceTests
 
     <Fact>
     Public Sub C19_DTAConfigurationIsCheckedOnlineAndContractorsAreImported()
-        Dim Server As New DTAServer.DTAServer(8095, "dta", "dta")
+        Dim Port As Integer = FreePort()
+        Dim Server As New DTAServer.DTAServer(Port, "dta", "dta")
         Server.Start()
         GGSDC.CommonConfig.AccessControlType = GAccessControl.AccessControlTypeEnum.SDTA
         Dim F As New frmACDTAConfig
         F.Show()
+        F.txtServerRoot.Text = "http://127.0.0.1:" & Port & "/"
+        Answer("OK")
+        F.cmdCheckOnlineServer.PerformClick()
+        Assert.NotEqual("DTA server offline", GB.Error.Description)
+        ' A wrong password: the server refuses the login (401), the settings are kept.
         F.txtPassword.Text = "wrong"
         Answer("OK")
         F.cmdCheckOnlineServer.PerformClick()
         GGSDC.CommonConfig.AccessControlType = GAccessControl.AccessControlTypeEnum.SDSKI
         Server.Stop()
         Assert.Equal(1, Count("SELECT COUNT(*) FROM DTAConfig WHERE Password='wrong'", "GDta"))
-        ' The server refused the login (401), the settings are kept.
         Assert.Contains("401", GB.Error.System)
         Dim D As New frmDTADisplay With {.Destination = frmDTADisplay.Usage.ContractorImport}
         D.Show()

@@ -11,27 +11,6 @@ Public Class DTATests
     End Function
 
     <Fact>
-    Public Sub OnlineCheckNeedsTheServerAndALogin()
-        TestSite.Prepare()
-        Dim Port As Integer = HS2Tests.FreePort()
-        Dim Server As New DTAServer.DTAServer(Port, "dta", "dta")
-        Server.Start()
-        Try
-            Dim Config As GCConfig = New GAccessControlDTA().FindConfig
-            Config.BaseServiceURL = "http://127.0.0.1:" & Port & "/"
-            Assert.True(Config.Update)
-            GDataProxy.Reset()
-            Assert.True(New GAccessControlDTA().CheckOnlineServer("").Value)
-            Config.Password = "wrong"
-            Assert.True(Config.Update)
-            GDataProxy.Reset()
-            Assert.False(New GAccessControlDTA().CheckOnlineServer("").Value)
-        Finally
-            Server.Stop()
-        End Try
-    End Sub
-
-    <Fact>
     Public Sub ContractorsAreImportedThenExportedAsContacts()
         TestSite.Prepare()
         Assert.True(GD.Init)

@@ -2,13 +2,6 @@ Imports GHandShake
 Imports GHandShake.GGlobal
 
 Public Class HS2Tests
-    Friend Shared Function FreePort() As Integer
-        Dim L As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        L.Start()
-        FreePort = CType(L.LocalEndpoint, Net.IPEndPoint).Port
-        L.Stop()
-    End Function
-
     <Fact>
     Public Sub DataIsRecordedAndRefusalsAreReadBack()
         Dim Port As Integer = FreePort()
