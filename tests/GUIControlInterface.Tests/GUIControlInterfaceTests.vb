@@ -107,9 +107,16 @@ Public Class GUIControlInterfaceTests
 
     <Fact>
     Public Sub C05_ActualisationCopiesTheServerData()
+        ' A local customer type, with a link, that the server does not have is purged.
+        Dim Stale As New GACSkiCustomerType With {.SDInternalRef = 19999, .SDDomainCode = 1, .SDRightCode = 99}
+        Dim Link As New GACSkiCustomerTypeLink With {.ACSkiCustomerType_SDInternalRef = 19999}
+        Assert.True(Stale.AddNew() AndAlso Link.AddNew())
         Assert.True(GGlobal.UI.ActuAll)
-        Assert.True(Count("SELECT COUNT(*) FROM ACSkiCustomerType") > 0)
-        Assert.True(Count("SELECT COUNT(*) FROM ACSkiValidity") > 0)
+        Assert.Equal(0, Count("SELECT COUNT(*) FROM ACSkiCustomerType WHERE SDInternalRef=19999"))
+        Assert.Equal(0, Count("SELECT COUNT(*) FROM ACSkiCustomerTypeLink WHERE ACSkiCustomerType_SDInternalRef=19999"))
+        Assert.Equal(Count("SELECT COUNT(*) FROM CustomerType", "SD370"), Count("SELECT COUNT(*) FROM ACSkiCustomerType"))
+        Assert.Equal(Count("SELECT COUNT(*) FROM PointCredit", "SD370"), Count("SELECT COUNT(*) FROM ACSkiPointCredit"))
+        Assert.Equal(Count("SELECT COUNT(*) FROM Ticket", "SD370"), Count("SELECT COUNT(*) FROM ACSkiTicket"))
         Assert.True(IO.File.Exists(IO.Path.Combine(GB.GLocalPath, "Log", "Actu.log")))
     End Sub
 
@@ -335,21 +342,68 @@ Public Class GUIControlInterfaceTests
         L.Close()
     End Sub
 
+    ''' <summary>
+    ''' Saves HS2 settings that send to the HS2 server on this machine at Port.
+    ''' </summary>
+    Private Shared Sub SaveHS2Config(ByVal Port As Integer)
+        With GGlobal.UI.HS2
+            .HS2CompanyID = 1
+            .HS2ApplicationID = 1
+            .HS2IssuerID = 1
+            .HS2ReceiverID = 1
+            .HS2TransmitType = GHandShake.GGlobal.EACHS2TransmitType.HS2Transmit_TCPIP
+            .HS2ServerName.Value = "127.0.0.1"
+            .HS2ServerPort = Port
+            .DayChange.Value = #4:00:00 AM#
+            Assert.True(.WriteConfig(GGlobal.UI.Company.Code))
+        End With
+    End Sub
+
     <Fact>
     Public Sub C07_ConfigurationSavesTheIniTheBarCodesAndTheCompany()
+        ' A site with HS2 too, whose saved settings the window shows; OK saves them with the DTA
+        ' settings (SIEI right).
+        SaveHS2Config(19083)
+        GGlobal.bControlSDHS2Activated = True
         Dim F As New frmConfig
         F.Show()
+        GGlobal.bControlSDHS2Activated = False
+        Assert.Equal("04:00", F.mskDayChange.Text)
+        ' Under Mono the bar-code frame once grew past the window, taking these buttons with it.
+        Dim Inside = Function(B As Button) F.ClientRectangle.Contains(F.RectangleToClient(B.RectangleToScreen(B.ClientRectangle)))
+        Assert.True(Inside(F.cmdDelete))
+        F.SSTab1.SelectedTab = F.TabPageHS2
+        Assert.True(Inside(F.cmdHS2Test))
+        ' A database that the server does not hold fails the test, the shipped one passes it.
+        F.SSTab1.SelectedTab = F.TabPageSki
+        F.cmbDAZDatabase.Text = "NoDb"
+        Answer("OK")
+        F.cmdSkiTestConnection.PerformClick()
+        Assert.Contains("NoDb", GB.Error.System)
+        F.cmbDAZDatabase.Text = "SD370"
+        Answer("OK")
+        F.cmdSkiTestConnection.PerformClick()
         F.tvDomains.Nodes(0).Checked = True
+        F.SSTab1.SelectedTab = F.TabPageControl
         F.chkBarCodeControl.CheckState = CheckState.Checked
         F.cmdNew.PerformClick()
+        With F.TDBGBarCodes
+            .CurrentCell = .Item(2, .Bookmark)
+            .BeginEdit(True)
+            .EditingControl.Text = "27"
+            .EndEdit()
+        End With
+        F.txtHS2ServerPort.Text = "19084"
         F.txtWebServer.Text = "web.example"
         F.chkReturnList.CheckState = CheckState.Checked
         F.cmdOK.PerformClick()
         Dim Value As Integer
         Assert.True(GGlobal.Config.ReadInteger("Parameters", "ReturnList", 0, Value))
         Assert.Equal(1, Value)
-        Assert.True(Count("SELECT COUNT(*) FROM ACSkiBarCode") > 0)
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM ACSkiBarCode WHERE GXPos=27"))
         Assert.Equal(1, Count("SELECT COUNT(*) FROM ACSkiCompany WHERE WebServerName='web.example'"))
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM ACHS2G7Config WHERE HS2ServerPort=19084"))
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM DTAConfig", "GDta"))
         GGlobal.UI.ReturnList = False
     End Sub
 
@@ -421,19 +475,10 @@ Public Class GUIControlInterfaceTests
     Public Sub C18_HandShakeDataIsSavedAndSentToTheServer()
         AddTicketing()
         Dim Record As String = IO.Path.Combine(TestSite.Prepare(), "hs2.txt")
-        Dim Server As New HS2Server.HS2Server(19082, Record)
+        Dim Port As Integer = FreePort()
+        Dim Server As New HS2Server.HS2Server(Port, Record)
         Server.Start()
-        With GGlobal.UI.HS2
-            .HS2CompanyID = 1
-            .HS2ApplicationID = 1
-            .HS2IssuerID = 1
-            .HS2ReceiverID = 1
-            .HS2TransmitType = GHandShake.GGlobal.EACHS2TransmitType.HS2Transmit_TCPIP
-            .HS2ServerName.Value = "127.0.0.1"
-            .HS2ServerPort = 19082
-            .DayChange.Value = #4:00:00 AM#
-            Assert.True(.WriteConfig(GGlobal.UI.Company.Code))
-        End With
+        SaveHS2Config(Port)
         Dim F As New frmHS2Data
         F.Show()
         F.TreeView1.Nodes.Find("Price_Group-PG", True)(0).Checked = True
@@ -446,17 +491,24 @@ Public Class GUIControlInterfaceTests
 
     <Fact>
     Public Sub C19_DTAConfigurationIsCheckedOnlineAndContractorsAreImported()
-        Dim Server As New DTAServer.DTAServer(8095)
+        Dim Port As Integer = FreePort()
+        Dim Server As New DTAServer.DTAServer(Port, "dta", "dta")
         Server.Start()
         GGSDC.CommonConfig.AccessControlType = GAccessControl.AccessControlTypeEnum.SDTA
         Dim F As New frmACDTAConfig
         F.Show()
-        F.txtUserName.Text = "desk"
+        F.txtServerRoot.Text = "http://127.0.0.1:" & Port & "/"
+        Answer("OK")
+        F.cmdCheckOnlineServer.PerformClick()
+        Assert.NotEqual("DTA server offline", GB.Error.Description)
+        ' A wrong password: the server refuses the login (401), the settings are kept.
+        F.txtPassword.Text = "wrong"
         Answer("OK")
         F.cmdCheckOnlineServer.PerformClick()
         GGSDC.CommonConfig.AccessControlType = GAccessControl.AccessControlTypeEnum.SDSKI
         Server.Stop()
-        Assert.Equal(1, Count("SELECT COUNT(*) FROM DTAConfig WHERE UserName='desk'", "GDta"))
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM DTAConfig WHERE Password='wrong'", "GDta"))
+        Assert.Contains("401", GB.Error.System)
         Dim D As New frmDTADisplay With {.Destination = frmDTADisplay.Usage.ContractorImport}
         D.Show()
         Answer("Yes")
@@ -537,18 +589,31 @@ Public Class GUIControlInterfaceTests
         L.Close()
     End Sub
 
-    <Fact>
-    Public Sub RuleCashierWithoutTheRightIsRefused()
-        Dim Signed As GGUIControlInterface = GGlobal.UI
+    ''' <summary>
+    ''' Signs in through a new frmConnect; Refused answers the message that a refusal shows.
+    ''' </summary>
+    Private Shared Function SignIn(ByVal User As String, ByVal Password As String, ByVal Refused As Boolean) As frmConnect
         GGlobal.UI = New GGUIControlInterface
         Dim F As New frmConnect
         F.Show()
-        F.mskUserCode.Text = "USER"
-        F.mskPassword.Text = "1111"
-        Answer("OK")
+        F.mskUserCode.Text = User
+        F.mskPassword.Text = Password
+        If Refused Then Answer("OK")
         F.cmdOK.PerformClick()
+        Return F
+    End Function
+
+    <Fact>
+    Public Sub C03_SignInChecksThePasswordTheRightAndTheServer()
+        Dim Signed As GGUIControlInterface = GGlobal.UI
+        Dim F As frmConnect = SignIn("ADMIN", "wrong", True)
+        Assert.Equal("Wrong cashier code or password", GGSDC.Error.Description)
+        Assert.True(F.Visible)
         F.Close()
+        SignIn("USER", "1111", True).Close()
         Assert.Null(GGlobal.UI)
+        Assert.Equal(DialogResult.OK, SignIn("ADMIN", "1234", False).DialogResult)
+        Assert.Equal(EUIControlMode.EUICMConnect, GGlobal.UI.CurrentMode)
         GGlobal.UI = Signed
     End Sub
 

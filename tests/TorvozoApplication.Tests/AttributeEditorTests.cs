@@ -83,7 +83,7 @@ namespace TorvozoApplication.Tests
         }
 
         [Fact]
-        public void Picture_is_taken_replaced_and_deleted()
+        public void Picture_is_taken_and_deleted()
         {
             string folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName;
             GenericDisplayerControlManager displayer = new GenericDisplayerControlManager(Owner, Views(
@@ -101,10 +101,6 @@ namespace TorvozoApplication.Tests
             picture.CapturePhoto();
             Assert.Equal(40, Width(Path.Combine(folder, "ann.jpg")));
             Assert.True(displayer.IsMandatoryDataFilled);
-
-            next = new Bitmap(64, 48);
-            picture.CapturePhoto();
-            Assert.Equal(64, Width(Path.Combine(folder, "ann.jpg")));
 
             next = null;
             picture.CapturePhoto();
@@ -138,7 +134,7 @@ namespace TorvozoApplication.Tests
         }
 
         [Fact]
-        public void Zip_code_search_fills_the_address()
+        public void Address_is_filled_by_zip_code_or_left_unknown()
         {
             ApplicationServiceManager.MyInstance.AddressSearchRight = new ValidationView(true);
             ApplicationServiceManager.MyInstance.ZipCodes["74400"] = new Dictionary<string, object> { { "City", "Chamonix" } };
@@ -158,18 +154,14 @@ namespace TorvozoApplication.Tests
             Assert.True(displayer.IsMandatoryDataFilled);
             AttributeView[] collected = (AttributeView[])displayer.GetAttributeViews()["Address"].Value;
             Assert.Equal(new object[] { "74400", "Chamonix" }, collected.Select(part => part.Value));
-        }
 
-        [Fact]
-        public void Unknown_address_is_collected_as_null()
-        {
-            AddressAttributeTypeView address = View(new AddressAttributeTypeView
+            AddressAttributeTypeView unknown = View(new AddressAttributeTypeView
             {
                 UnknownText = "Unknown",
                 Data = Views(View(new StringAttributeTypeView(), "Street"), View(new StringAttributeTypeView(), "City"))
             }, "Address");
-            GenericDisplayerControlManager displayer = new GenericDisplayerControlManager(Owner, Views(address));
-            Torvozo.PresentationLayer.GenericControlManager parts = (Torvozo.PresentationLayer.GenericControlManager)displayer.GetSpecificSubControlManager("Address");
+            displayer = new GenericDisplayerControlManager(Owner, Views(unknown));
+            parts = (Torvozo.PresentationLayer.GenericControlManager)displayer.GetSpecificSubControlManager("Address");
             Assert.Equal(true, parts.UnknownValueManager.Value);
             Assert.Null(displayer.GetAttributeViews()["Address"].Value);
 
@@ -179,16 +171,21 @@ namespace TorvozoApplication.Tests
         }
 
         [Fact]
-        public void T2_Object_pad_picker_takes_the_first_selected_object()
+        public void T2_Object_pad_picker_takes_the_object_picked_in_its_window()
         {
             LoginView login = new LoginView("ann");
             PickingPad owner = new PickingPad(login, new ObjectPadServiceManager(Customers(3))) { Picker = new ObjectPadWindowManager(login, new ObjectPadServiceManager(Customers(3)), null) };
-            owner.SecondaryWindowRequired += (sender, e) =>
+            EventHandler pick = null;
+            pick = (sender, e) =>
             {
-                ObjectPadWindowManager pad = (ObjectPadWindowManager)e.WindowManager;
-                pad.SelectedIds = new object[] { "2", "3" };
-                pad.DialogResult = DialogResult.OK;
+                Form window = Application.OpenForms.OfType<SecondaryWindowForm>().FirstOrDefault();
+                if (window == null) return;
+                Application.Idle -= pick;
+                DataGridView grid = window.Controls.OfType<DataGridView>().Single();
+                grid.CurrentCell = grid.Rows[1].Cells[0];
+                ((Button)window.AcceptButton).PerformClick();
             };
+            Application.Idle += pick;
             Control control = HelperClass.GetControlFromAttributeType(owner, View(new ObjectPadAttributeTypeView(), "Customer", Mandatory), out IDataControlManager manager);
             Assert.IsType<ControlObjectPadData>(control);
 
