@@ -255,7 +255,7 @@ Partial Friend Class frmConfig
                txtWebServer.Text = MyACSkiCompany.WebServerName.Value
                cmbDAZServer.Text = MyACSkiCompany.DAZServer.Value
                cmbDAZDatabase.Text = MyACSkiCompany.DAZDatabase.Value
-               If GGlobal.UI.CurrentMode = EUIControlMode.EUICMConnect Then
+               If GGlobal.UI.CurrentMode = GGlobal.EACSO.STATION Then
                    bShowBlockingDaz = True
                    LoadComboBlockingDAZ()
                    If DAZNamesItems IsNot Nothing Then

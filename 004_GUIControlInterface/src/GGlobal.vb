@@ -42,6 +42,13 @@ Module GGlobal
         ErrorNoAccessControlDefined
     End Enum
 
+    ''' <summary>
+    ''' The mode in which the program works with the access-control server (UI.CurrentMode).
+    ''' </summary>
+    Public Enum EACSO
+        STATION = EUIControlMode.EUICMConnect
+    End Enum
+
 #End Region 'Fields
 
 #Region "Methods"

@@ -108,7 +108,7 @@ Partial Friend Class mdiACSkiTicket
     ''' Looks up a label text by its ELabel number.
     ''' </summary>
     Private Shared Function FindMsg(ByVal num As ELabel) As String
-        FindMsg = GGlobal.MMessage.FindMessage(EUIControlDomain.EUICDACSkiTicket, num)
+        FindMsg = GGlobal.MMessage.FindMessage(frmMessage.EMType.EMTLabel, num)
     End Function
 
     ''' <summary>

@@ -128,6 +128,12 @@ Module GDeclaration
         EGM4NewCusttTypeDOM
     End Enum
 
+    Public NotInheritable Class frmMessage
+        Public Enum EMType
+            EMTLabel = EUIControlDomain.EUICDACSkiTicket
+        End Enum
+    End Class
+
     Public Enum EDataDomain
         EACSkiRefUnit = EUIControlDomain.EUICDRefUnit
     End Enum
