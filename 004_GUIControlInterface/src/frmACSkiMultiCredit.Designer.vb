@@ -933,7 +933,8 @@ Partial Friend Class frmACSkiMultiCredit
   '
   'frmACSkiMultiCredit
   '
-  Me.AutoScaleBaseSize = New System.Drawing.Size(6, 16)
+  Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 16.0!)
+  Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
   Me.BackColor = System.Drawing.SystemColors.Control
   Me.ClientSize = New System.Drawing.Size(466, 470)
   Me.Controls.Add(Me.SSTab1)

@@ -362,13 +362,6 @@ Partial Friend Class frmACSkiMultiCredit
     ' cmdOK.
     SSTab1.TabPages.Remove(_SSTab1_TabPage1)
 
-    ' Scaling the window to its font, Mono widens the frames anchored to the tab page's right edge
-    ' twice (the page's resize, then the scale), which puts the days fields past that edge: fit
-    ' them back into the page.
-    For Each Frame As Control In _SSTab1_TabPage0.Controls
-      Frame.Width = _SSTab1_TabPage0.ClientSize.Width - 2 * Frame.Left
-    Next
-
     ' Found decides between editing the existing credit and creating a new one. The Create flag
     ' set below selects AddNew or Update on save.
     Found = UpgradeSupport.GGSDC.FindMultiCredit(VSDInternalRef, ACSkiMultiCredit)
