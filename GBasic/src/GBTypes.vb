@@ -1,7 +1,8 @@
 Imports System.Globalization
 
 ''' <summary>
-''' A value that may be NULL, as a database column holds it: Value is DBNull.Value when NULL.
+''' A value that may be NULL, as a database column holds it: Value is DBNull.Value when NULL
+''' (a number's is 0, as its callers convert it; IsNull tells, and SQL gets NULL).
 ''' </summary>
 Public MustInherit Class GBValue
     Implements IConvertible, IFormattable
@@ -9,10 +10,11 @@ Public MustInherit Class GBValue
 
     Public Overridable Property Value As Object
         Get
+            If IsNull Then Return NullValue
             Return mValue
         End Get
         Set(ByVal V As Object)
-            If TypeOf V Is GBValue Then V = CType(V, GBValue).Value
+            If TypeOf V Is GBValue Then V = CType(V, GBValue).mValue
             If V Is Nothing OrElse IsDBNull(V) Then mValue = DBNull.Value Else mValue = Convert(V)
         End Set
     End Property
@@ -26,6 +28,12 @@ Public MustInherit Class GBValue
     Public Sub SetNull()
         mValue = DBNull.Value
     End Sub
+
+    Protected Overridable ReadOnly Property NullValue As Object
+        Get
+            Return DBNull.Value
+        End Get
+    End Property
 
     ''' <summary>
     ''' Reads a column value as the database returns it.
@@ -242,6 +250,12 @@ Public Class GBInteger
     Protected Overrides Function Convert(ByVal V As Object) As Object
         Return CInt(V)
     End Function
+
+    Protected Overrides ReadOnly Property NullValue As Object
+        Get
+            Return 0
+        End Get
+    End Property
 End Class
 
 Public Class GBLong
@@ -257,6 +271,12 @@ Public Class GBLong
     Protected Overrides Function Convert(ByVal V As Object) As Object
         Return CLng(V)
     End Function
+
+    Protected Overrides ReadOnly Property NullValue As Object
+        Get
+            Return 0L
+        End Get
+    End Property
 
     Public ReadOnly Property LongIsNull As Boolean
         Get
@@ -279,6 +299,12 @@ Public Class GBDouble
         If TypeOf V Is String Then Return Double.Parse(CStr(V), CultureInfo.InvariantCulture)
         Return CDbl(V)
     End Function
+
+    Protected Overrides ReadOnly Property NullValue As Object
+        Get
+            Return 0.0
+        End Get
+    End Property
 
     Public ReadOnly Property DoubleIsNull As Boolean
         Get

@@ -83,7 +83,7 @@ Public Class GMDB
         For i As Integer = 0 To Parameters.Length - 1
             Dim Parameter As DbParameter = Command.CreateParameter()
             Parameter.ParameterName = "@p" & i
-            If TypeOf Parameters(i) Is GBValue Then Parameter.Value = CType(Parameters(i), GBValue).Value Else Parameter.Value = If(Parameters(i), DBNull.Value)
+            If TypeOf Parameters(i) Is GBValue Then Parameter.Value = If(CType(Parameters(i), GBValue).IsNull, DBNull.Value, CType(Parameters(i), GBValue).Value) Else Parameter.Value = If(Parameters(i), DBNull.Value)
             Command.Parameters.Add(Parameter)
         Next
         Return Command
