@@ -19,7 +19,7 @@ Public Module GDeclaration
         EKD35 = 1
         _TCPDF = 2
         _TCPDFA4 = 3
-        PrinterAll = 99
+        PrinterAll = 255
     End Enum
 
     ''' <summary>
@@ -31,7 +31,7 @@ Public Module GDeclaration
         Back = 2
         Roll = 3
         Tray = 4
-        PaperAll = 99
+        PaperAll = 255
     End Enum
 
     Public Enum MediaKindEnum

@@ -96,7 +96,7 @@ Public Class GPrinterType
     Public VendorId As Integer
     Public ProductId As Integer
 
-    Public Const PrinterAll As String = "99"
+    Public Const PrinterAll As String = "255"
     Private Shared ReadOnly mTypes As New List(Of GPrinterType)
 
     Public Shared ReadOnly Property PrinterAllPrintersLabel As String
