@@ -19,7 +19,7 @@ Public Class frmFiscalDevice
 
     Private Shared Function FindMsg(ByVal num As ELabel) As String
 
-        Return GGlobal.MMessage.FindMessage(EUIDeviceDomain.EUIDfrmFiscalDevice, CInt(num))
+        Return GGlobal.MMessage.FindMessage(MMessage.EMessage.FRM07_SETUP_CSH, CInt(num))
 
     End Function
 

@@ -167,8 +167,8 @@ Partial Friend Class frmConfig
     End Function
 
     ''' <summary>
-    ''' Saves the DTA settings with the HS2 settings just written (WriteConfig), and the DTA link
-    ''' reads them again. False, with the error in GB.Error, when they cannot be read or written.
+    ''' Writes the DTA settings row back as it is read, and the DTA link reads it again. False,
+    ''' with the error in GB.Error, when it cannot be read or written.
     ''' </summary>
     Private Function SaveDtaConfig() As Boolean
         Dim DtaConfig As New GACDTA.GCConfig

@@ -76,7 +76,7 @@ Public Class frmOccCashDeskList
 
     Private Sub frmOccCashDeskList_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' New, Delete and Open are enabled only in connected mode.
-        AllowUpd = UI.CurrentMode = EUIControlMode.EUICMConnect
+        AllowUpd = UI.CurrentMode = GUI.GDeclaration.EUIControlMode.EUICMConnect
         Cursor = Cursors.WaitCursor
         InitGrid()
         LoadMessage()

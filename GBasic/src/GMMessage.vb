@@ -7,6 +7,13 @@ Public Class GMMessage
     Private mGroup As Integer
     Private mIndex As Integer
 
+    ''' <summary>
+    ''' Message groups of the programs' windows.
+    ''' </summary>
+    Public Enum EMessage
+        FRM07_SETUP_CSH = 24 ' the fiscal device window of GUIDevice
+    End Enum
+
     Public Function Init(ByVal FileName As String) As Boolean
         mMessages.Clear()
         FileName = IO.Path.ChangeExtension(FileName.Replace("\"c, IO.Path.DirectorySeparatorChar), ".txt")

@@ -67,4 +67,12 @@ Public Module GDeclaration
         GMSGPersonal = GStatusBarPanel.PanelNumberEnum.Window
     End Enum
 
+    ''' <summary>
+    ''' Whether a program works connected to its server or offline.
+    ''' </summary>
+    Public Enum EUIControlMode
+        EUICMConnect = 0
+        EUICMNoConnect = 1
+    End Enum
+
 End Module
