@@ -332,6 +332,23 @@ Public Class GUIControlInterfaceTests
         Dim Ref As Integer = T.TSDInternalRefs(0)
         Assert.Equal(1, Count("SELECT COUNT(*) FROM ACSkiTicketCodeFreetime WHERE SDPointCredit=25 AND SDInternalRef=" & Ref))
         Assert.Equal(1, Count("SELECT COUNT(*) FROM Ticket WHERE GCodeType=5 AND SDPointCredit=25 AND SDInternalRef=" & Ref, "SD370"))
+        ' Made tempo ski without an hour value or minimum, it reopens showing 0.
+        L = New frmACSkiTicketList
+        L.Show()
+        L.TDBGrid1.SelectedRows.Add(0)
+        L.cmdOpen.PerformClick()
+        T = LastOpen(Of mdiACSkiTicket)()
+        T.cboCodeType.SelectedItem = T.cboCodeType.Items.Cast(Of GBasic.GMessage).First(Function(M) M.Code = EGCodeType.EGCodeTypeTempoSki)
+        T.mskHourValue.Text = ""
+        T.mskMinAmount.Text = ""
+        T.cmdOK.PerformClick()
+        L = New frmACSkiTicketList
+        L.Show()
+        L.TDBGrid1.SelectedRows.Add(0)
+        L.cmdOpen.PerformClick()
+        T = LastOpen(Of mdiACSkiTicket)()
+        Assert.Equal("0", T.mskHourValue.Text)
+        T.Close()
         ' The report's captions.
         L = New frmACSkiTicketList
         L.Show()
@@ -369,7 +386,6 @@ Public Class GUIControlInterfaceTests
         F.Show()
         GGlobal.bControlSDHS2Activated = False
         Assert.Equal("04:00", F.mskDayChange.Text)
-        ' Under Mono the bar-code frame once grew past the window, taking these buttons with it.
         Dim Inside = Function(B As Button) F.ClientRectangle.Contains(F.RectangleToClient(B.RectangleToScreen(B.ClientRectangle)))
         Assert.True(Inside(F.cmdDelete))
         F.SSTab1.SelectedTab = F.TabPageHS2
@@ -392,15 +408,26 @@ Public Class GUIControlInterfaceTests
             .BeginEdit(True)
             .EditingControl.Text = "27"
             .EndEdit()
+            Assert.Equal("All printers|All sources", .Columns(0).CellText(.Bookmark) & "|" & .Columns(1).CellText(.Bookmark))
         End With
         F.txtHS2ServerPort.Text = "19084"
         F.txtWebServer.Text = "web.example"
         F.chkReturnList.CheckState = CheckState.Checked
+        ' Without DTA settings to save, OK stops with its message and the window stays open.
+        Dim Dta As New GACDTA.GCConfig
+        Dim GDtaDB As New GBasic.GMDB
+        Assert.True(Dta.Find AndAlso GDtaDB.Init("GDta") AndAlso GDtaDB.ExecuteQuery("DELETE FROM DTAConfig"))
+        GDtaDB.Close()
+        Answer("OK")
+        F.cmdOK.PerformClick()
+        Assert.Equal("The DTA configuration failed.", GGSDC.Error.Description)
+        Assert.True(F.Visible)
+        Assert.True(Dta.Update)
         F.cmdOK.PerformClick()
         Dim Value As Integer
         Assert.True(GGlobal.Config.ReadInteger("Parameters", "ReturnList", 0, Value))
         Assert.Equal(1, Value)
-        Assert.Equal(1, Count("SELECT COUNT(*) FROM ACSkiBarCode WHERE GXPos=27"))
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM ACSkiBarCode WHERE GXPos=27 AND GPrinterType=255 AND GPaperSource=255"))
         Assert.Equal(1, Count("SELECT COUNT(*) FROM ACSkiCompany WHERE WebServerName='web.example'"))
         Assert.Equal(1, Count("SELECT COUNT(*) FROM ACHS2G7Config WHERE HS2ServerPort=19084"))
         Assert.Equal(1, Count("SELECT COUNT(*) FROM DTAConfig", "GDta"))
@@ -612,6 +639,14 @@ Public Class GUIControlInterfaceTests
         F.Close()
         SignIn("USER", "1111", True).Close()
         Assert.Null(GGlobal.UI)
+        ' With the right, a cashier who is not an administrator still needs the company's dongle.
+        Dim G7 As New GBasic.GMDB
+        Assert.True(G7.Init("G7") AndAlso G7.ExecuteQuery("INSERT INTO CashierRight (CompanyCode, Cashier_Code, RightName) VALUES (@p0, @p1, @p2)", "01", "USER", "SControlData"))
+        F = SignIn("USER", "1111", True)
+        G7.ExecuteQuery("DELETE FROM CashierRight WHERE Cashier_Code=@p0", "USER")
+        G7.Close()
+        Assert.Equal("No dongle found", GB.Error.Description)
+        Assert.Equal(DialogResult.Cancel, F.DialogResult)
         Assert.Equal(DialogResult.OK, SignIn("ADMIN", "1234", False).DialogResult)
         Assert.Equal(EUIControlMode.EUICMConnect, GGlobal.UI.CurrentMode)
         GGlobal.UI = Signed

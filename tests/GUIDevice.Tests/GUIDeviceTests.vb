@@ -81,6 +81,13 @@ Public Class GUIDeviceTests
         Assert.Equal("Printers", GGlobal.MDIMainWindow.mnuPrinters.Text.Replace("&", ""))
     End Sub
 
+    ''' <summary>
+    ''' Fails at once on a machine that lists no serial port, which the serial devices' tests need.
+    ''' </summary>
+    Private Shared Sub NeedSerialPort()
+        Assert.True(GBasicCS.Tool.GetSerialPortNames.Length > 0, "This machine lists no serial port.")
+    End Sub
+
     Private Shared Sub ShowMdi(ByVal F As Form)
         F.MdiParent = GGlobal.MDIMainWindow
         F.Show()
@@ -248,6 +255,7 @@ Public Class GUIDeviceTests
 
     <Fact>
     Public Sub D06_LocalPrinterIsTestedAndSaved()
+        NeedSerialPort()
         Dim Folder As String = IO.Path.Combine(mSite, "DESK")
         Dim P As mdiPrinter = NewDiscPrinter("DESK", Folder)
         P.SSTab1.SelectedIndex = 1
@@ -321,6 +329,7 @@ Public Class GUIDeviceTests
 
     <Fact>
     Public Sub D09_ReaderIsTestedAndSaved()
+        NeedSerialPort()
         mdiReader.ShowNew(GDevice.GReaderType.GetKnownReaderType(GDevice.GDeclaration.EReaderType.MagneticTrack))
         Dim R As mdiReader = CType(GGlobal.FormToShow, mdiReader)
         ShowMdi(R)
@@ -415,6 +424,7 @@ Public Class GUIDeviceTests
 
     <Fact>
     Public Sub D13_DisplayIsTestedAndSaved()
+        NeedSerialPort()
         Dim F As New frmDisplay
         F.Show()
         F.chkDisplay.Checked = True
