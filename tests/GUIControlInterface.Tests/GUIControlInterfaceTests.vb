@@ -304,6 +304,19 @@ Public Class GUIControlInterfaceTests
         Assert.True(Count("SELECT COUNT(*) FROM Ticket", "SD370") > 2)
     End Sub
 
+    ''' <summary>
+    ''' Opens the first ticket of a new ticket list in its editor, with Type chosen when given.
+    ''' </summary>
+    Private Shared Function OpenFirstTicket(Optional ByVal Type As EGCodeType? = Nothing) As mdiACSkiTicket
+        Dim L As New frmACSkiTicketList
+        L.Show()
+        L.TDBGrid1.SelectedRows.Add(0)
+        L.cmdOpen.PerformClick()
+        Dim T As mdiACSkiTicket = LastOpen(Of mdiACSkiTicket)()
+        If Type.HasValue Then T.cboCodeType.SelectedItem = T.cboCodeType.Items.Cast(Of GBasic.GMessage).First(Function(M) M.Code = Type.Value)
+        Return T
+    End Function
+
     <Fact>
     Public Sub C15_TicketListOpensSeveralTicketsAndTheEditorSavesThePeriodGroup()
         Dim L As New frmACSkiTicketList
@@ -320,12 +333,7 @@ Public Class GUIControlInterfaceTests
         Assert.Equal(2, Count("SELECT COUNT(*) FROM ACSkiTicket WHERE ACSkiPeriodGroup_SDInternalRef IS NULL AND SDInternalRef IN (" & Refs & ")"))
         Assert.Equal(2, Count("SELECT COUNT(*) FROM Ticket WHERE ACSkiPeriodGroup_SDInternalRef IS NULL AND SDInternalRef IN (" & Refs & ")", "SD370"))
         ' One ticket made free time: its frame shows and its point credit is saved in both databases.
-        L = New frmACSkiTicketList
-        L.Show()
-        L.TDBGrid1.SelectedRows.Add(0)
-        L.cmdOpen.PerformClick()
-        T = LastOpen(Of mdiACSkiTicket)()
-        T.cboCodeType.SelectedItem = T.cboCodeType.Items.Cast(Of GBasic.GMessage).First(Function(M) M.Code = EGCodeType.EGCodeTypeFreeTime)
+        T = OpenFirstTicket(EGCodeType.EGCodeTypeFreeTime)
         Assert.True(T.fraFreeTime.Visible)
         T.mskPointCredit.Text = "2.5"
         T.cmdOK.PerformClick()
@@ -333,20 +341,11 @@ Public Class GUIControlInterfaceTests
         Assert.Equal(1, Count("SELECT COUNT(*) FROM ACSkiTicketCodeFreetime WHERE SDPointCredit=25 AND SDInternalRef=" & Ref))
         Assert.Equal(1, Count("SELECT COUNT(*) FROM Ticket WHERE GCodeType=5 AND SDPointCredit=25 AND SDInternalRef=" & Ref, "SD370"))
         ' Made tempo ski without an hour value or minimum, it reopens showing 0.
-        L = New frmACSkiTicketList
-        L.Show()
-        L.TDBGrid1.SelectedRows.Add(0)
-        L.cmdOpen.PerformClick()
-        T = LastOpen(Of mdiACSkiTicket)()
-        T.cboCodeType.SelectedItem = T.cboCodeType.Items.Cast(Of GBasic.GMessage).First(Function(M) M.Code = EGCodeType.EGCodeTypeTempoSki)
+        T = OpenFirstTicket(EGCodeType.EGCodeTypeTempoSki)
         T.mskHourValue.Text = ""
         T.mskMinAmount.Text = ""
         T.cmdOK.PerformClick()
-        L = New frmACSkiTicketList
-        L.Show()
-        L.TDBGrid1.SelectedRows.Add(0)
-        L.cmdOpen.PerformClick()
-        T = LastOpen(Of mdiACSkiTicket)()
+        T = OpenFirstTicket()
         Assert.Equal("0", T.mskHourValue.Text)
         T.Close()
         ' The report's captions.
