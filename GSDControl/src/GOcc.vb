@@ -75,9 +75,11 @@ Public Class GSD70CashDesk
 
     ''' <summary>
     ''' The cash desks of the region (with WithPublicKey only those whose workstation has an
-    ''' imported public key); Nothing on failure.
+    ''' imported public key); none when SD370 is not connected (offline mode), Nothing when the
+    ''' query fails.
     ''' </summary>
     Public Shared Function GetAllGSD70CashDesks(ByVal RegionId As Short, ByVal WithPublicKey As Boolean) As GSD70CashDesk()
+        If GSDGlobal.GGSD370.MDB Is Nothing Then Return New GSD70CashDesk() {}
         Dim CashDesks() As GSD70CashDesk = GACSkiRecord.ReadAll(Of GSD70CashDesk)(True, "SELECT C.*, D.SDLabel AS SDDomainLabel FROM CashDesk C LEFT JOIN Domain D ON D.SDDomainCode=C.SDDomain WHERE C.RegionId=@p0 ORDER BY C.WorkstationId", RegionId)
         If CashDesks Is Nothing OrElse Not WithPublicKey Then Return CashDesks
         Return CashDesks.Where(Function(C) GOccKey.GetKeyValue(RegionId, C.WorkstationId, OccKeyType.OperatingCentrePublicKey) <> "").ToArray

@@ -557,6 +557,17 @@ Public Class GUIControlInterfaceTests
         M.cboWorkstationId.SelectedIndex = 0
         M.cmdOK.PerformClick()
         Assert.Equal(1, Count("SELECT COUNT(*) FROM ACSkiOccCashDesk WHERE WorkstationId=11"))
+        L.Close()
+        ' Offline, the map shows the local mappings without SD370's desks, read-only.
+        Assert.False(GGSD370.InitSD370("", "", ""))
+        GGlobal.UI.CurrentMode = EUIControlMode.EUICMNoConnect
+        L = New frmOccCashDeskList
+        L.Show()
+        Assert.Equal("OCC cash-desk map|Not found", L.Text & "|" & CType(L.Controls.Find("tdbgList", True)(0), C1.Win.C1TrueDBGrid.C1TrueDBGrid).Columns(3).CellText(0))
+        Assert.False(L.cmdNew.Enabled)
+        L.Close()
+        GGlobal.UI.CurrentMode = EUIControlMode.EUICMConnect
+        Assert.True(GGSD370.InitSD370("01"))
         GGSDC.CommonConfig.RegionId = 0
     End Sub
 
@@ -631,7 +642,8 @@ Public Class GUIControlInterfaceTests
 
     <Fact>
     Public Sub C03_SignInChecksThePasswordTheRightAndTheServer()
-        Dim Signed As GGUIControlInterface = GGlobal.UI
+        ' Each new GGUIControlInterface replaces GGlobal.MMessage with an empty one.
+        Dim Signed As GGUIControlInterface = GGlobal.UI, Messages As GBasic.GMMessage = GGlobal.MMessage
         Dim F As frmConnect = SignIn("ADMIN", "wrong", True)
         Assert.Equal("Wrong cashier code or password", GGSDC.Error.Description)
         Assert.True(F.Visible)
@@ -649,6 +661,7 @@ Public Class GUIControlInterfaceTests
         Assert.Equal(DialogResult.OK, SignIn("ADMIN", "1234", False).DialogResult)
         Assert.Equal(EUIControlMode.EUICMConnect, GGlobal.UI.CurrentMode)
         GGlobal.UI = Signed
+        GGlobal.MMessage = Messages
     End Sub
 
     <Fact>
