@@ -23,6 +23,8 @@ Public Class C1TrueDBGrid
     Private mPropBag As String
     Private mMultiSelect As MultiSelectEnum = MultiSelectEnum.Simple
     Private mBinding As Boolean
+    Private mUserMove As Boolean
+    Private mMoved As Boolean
 
     Public Event HeadClick As EventHandler(Of ColEventArgs)
     Public Event RowColChange As EventHandler(Of RowColChangeEventArgs)
@@ -523,8 +525,40 @@ Public Class C1TrueDBGrid
 
     Protected Overrides Sub OnCurrentCellChanged(ByVal e As EventArgs)
         MyBase.OnCurrentCellChanged(e)
-        If Not mBinding Then RaiseEvent RowColChange(Me, New RowColChangeEventArgs)
+        If mBinding Then Exit Sub
+        If mUserMove Then
+            mMoved = True
+        Else
+            RaiseEvent RowColChange(Me, New RowColChangeEventArgs)
+        End If
     End Sub
+
+    ''' <summary>
+    ''' A click or a key moves the current cell before the selection follows it: RowColChange
+    ''' waits until both have moved, so that SelectedRows no longer holds the row that was left.
+    ''' </summary>
+    Private Sub UserMove(ByVal move As Action)
+        mUserMove = True
+        Try
+            move()
+        Finally
+            mUserMove = False
+        End Try
+        If mMoved Then
+            mMoved = False
+            RaiseEvent RowColChange(Me, New RowColChangeEventArgs)
+        End If
+    End Sub
+
+    Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+        UserMove(Sub() MyBase.OnMouseDown(e))
+    End Sub
+
+    Protected Overrides Function ProcessDataGridViewKey(ByVal e As KeyEventArgs) As Boolean
+        Dim done As Boolean
+        UserMove(Sub() done = MyBase.ProcessDataGridViewKey(e))
+        Return done
+    End Function
 
     Protected Overrides Sub OnSelectionChanged(ByVal e As EventArgs)
         MyBase.OnSelectionChanged(e)

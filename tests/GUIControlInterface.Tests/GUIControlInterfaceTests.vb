@@ -558,6 +558,21 @@ Public Class GUIControlInterfaceTests
         M.cmdOK.PerformClick()
         Assert.Equal(1, Count("SELECT COUNT(*) FROM ACSkiOccCashDesk WHERE WorkstationId=11"))
         L.Close()
+        ' A second mapping: a click on its row leaves Open enabled, and Open shows its cash desk.
+        Dim MDB As New GBasic.GMDB
+        Assert.True(MDB.Init("G7") AndAlso MDB.ExecuteQuery("INSERT INTO CashDesk (CompanyCode, Code, Label) VALUES ('01', '22', 'Back desk')"))
+        Assert.True(MDB.Init("Control") AndAlso MDB.ExecuteQuery("INSERT INTO ACSkiOccCashDesk VALUES (12, '01', '22')"))
+        L = New frmOccCashDeskList
+        L.Show()
+        Dim G As C1.Win.C1TrueDBGrid.C1TrueDBGrid = CType(L.Controls.Find("tdbgList", True)(0), C1.Win.C1TrueDBGrid.C1TrueDBGrid)
+        Dim R As Rectangle = G.GetCellDisplayRectangle(1, 1, False)
+        For Each Name As String In {"OnMouseDown", "OnMouseUp"}
+            GetType(DataGridView).GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(G, {New MouseEventArgs(MouseButtons.Left, 1, R.X + 2, R.Y + 2, 0)})
+        Next
+        Assert.True(L.cmdOpen.Enabled)
+        L.cmdOpen.PerformClick()
+        Assert.Equal("22", LastOpen(Of mdiOccCashDesk)().G7CashDeskCode)
+        L.Close()
         ' Offline, the map shows the local mappings without SD370's desks, read-only.
         Assert.False(GGSD370.InitSD370("", "", ""))
         GGlobal.UI.CurrentMode = EUIControlMode.EUICMNoConnect
