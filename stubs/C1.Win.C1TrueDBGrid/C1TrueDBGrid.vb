@@ -24,7 +24,6 @@ Public Class C1TrueDBGrid
     Private mMultiSelect As MultiSelectEnum = MultiSelectEnum.Simple
     Private mBinding As Boolean
     Private mUserMove As Boolean
-    Private mMoved As Boolean
 
     Public Event HeadClick As EventHandler(Of ColEventArgs)
     Public Event RowColChange As EventHandler(Of RowColChangeEventArgs)
@@ -525,12 +524,7 @@ Public Class C1TrueDBGrid
 
     Protected Overrides Sub OnCurrentCellChanged(ByVal e As EventArgs)
         MyBase.OnCurrentCellChanged(e)
-        If mBinding Then Exit Sub
-        If mUserMove Then
-            mMoved = True
-        Else
-            RaiseEvent RowColChange(Me, New RowColChangeEventArgs)
-        End If
+        If Not mBinding AndAlso Not mUserMove Then RaiseEvent RowColChange(Me, New RowColChangeEventArgs)
     End Sub
 
     ''' <summary>
@@ -538,16 +532,14 @@ Public Class C1TrueDBGrid
     ''' waits until both have moved, so that SelectedRows no longer holds the row that was left.
     ''' </summary>
     Private Sub UserMove(ByVal move As Action)
+        Dim before As Point = CurrentCellAddress
         mUserMove = True
         Try
             move()
         Finally
             mUserMove = False
         End Try
-        If mMoved Then
-            mMoved = False
-            RaiseEvent RowColChange(Me, New RowColChangeEventArgs)
-        End If
+        If CurrentCellAddress <> before Then RaiseEvent RowColChange(Me, New RowColChangeEventArgs)
     End Sub
 
     Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
