@@ -811,9 +811,12 @@ namespace Torvozo.Application
                 {
                     using (FileStream fs = new FileStream(filePath, FileMode.Open))
                     {
-                        // The image is read from a stream inside this block, and the stream is
-                        // closed when the block ends.
-                        img = Image.FromStream(fs);
+                        // The image is copied out of the stream, so it stays usable once the
+                        // stream is closed when the block ends.
+                        using (Image loadedImage = Image.FromStream(fs))
+                        {
+                            img = new Bitmap(loadedImage);
+                        }
                         fs.Close();
                     }
                 }
