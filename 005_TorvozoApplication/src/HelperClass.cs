@@ -983,9 +983,9 @@ namespace Torvozo.Application
             }
             else if (attributeTypeView is PictureAttributeTypeView)
             {
-                // DefaultValue is read without a null test, so a picture attribute with no default
-                // throws NullReferenceException here.
-                controlManager = GetPictureAttributeTypeViewControlManager((PictureAttributeTypeView)attributeTypeView, ((attributeTypeView.DefaultValue).ToString()));
+                // A picture attribute with no default passes an empty string, so the callee's
+                // fallback naming applies.
+                controlManager = GetPictureAttributeTypeViewControlManager((PictureAttributeTypeView)attributeTypeView, ((attributeTypeView.DefaultValue != null) ? (attributeTypeView.DefaultValue).ToString() : string.Empty));
                 if (controlManager != null)
                 {
                     return new Torvozo.PresentationLayer.ControlPictureData((Torvozo.PresentationLayer.IPictureDataControlManager)controlManager);

@@ -152,6 +152,8 @@ namespace TorvozoApplication.Tests
             manager.Value = 12m;
             Assert.Equal(12m, HelperClass.GetAttributeValueFrom(points, manager));
             Assert.Null(HelperClass.GetControlFromAttributeType(Owner, View(new StringAttributeTypeView(), "Hidden", AttributeValueRestrictionsEnum.Skipped), out manager));
+            Assert.IsType<ControlPictureData>(HelperClass.GetControlFromAttributeType(Owner, View(new PictureAttributeTypeView(), "Photo"), out manager));
+            Assert.Equal("Photo_.jpg", manager.Value);
 
             Assert.False(HelperClass.ValidateEMailConfiguration(new EMailConfigurationView { SMTPServerAddress = "smtp.example.com" }).Value);
             Assert.True(HelperClass.ValidateEMailConfiguration(new EMailConfigurationView { SMTPServerAddress = "smtp.example.com", ShipperAddress = "desk@example.com" }).Value);
