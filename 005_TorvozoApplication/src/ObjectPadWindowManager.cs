@@ -1110,8 +1110,8 @@ namespace Torvozo.Application
 
         private void ResetAdditionalFilters()
         {
-            // Attributes that were filtered before are saved and set with null values; with none,
-            // both calls receive null.
+            // Attributes that were filtered before are set with null values; with none, the call
+            // receives null. The saved additional filters are kept for the next pad.
             if (this._previousAdditionalFilters != null && this._previousAdditionalFilters.Count > 0)
             {
                 List<AttributeView> attributes = new List<AttributeView>(this._previousAdditionalFilters.Count);
@@ -1123,21 +1123,13 @@ namespace Torvozo.Application
                     attributes.Add(attributeView);
                 }
 
-                ValidationView validation = this._serviceInstance.SaveAdditionalFiltersAttributes(this._login, attributes.ToArray());
-                if ((validation != null) && !validation.Value)
-                    this.ShowValidationViewMessage(validation);
-
-                validation = this._serviceInstance.SetAdditionalFiltersAttributes(this._login, attributes.ToArray());
+                ValidationView validation = this._serviceInstance.SetAdditionalFiltersAttributes(this._login, attributes.ToArray());
                 if ((validation != null) && !validation.Value)
                     this.ShowValidationViewMessage(validation);
             }
             else 
             {
-                ValidationView validation = this._serviceInstance.SaveAdditionalFiltersAttributes(this._login, null);
-                if ((validation != null) && !validation.Value)
-                    this.ShowValidationViewMessage(validation);
-
-                validation = this._serviceInstance.SetAdditionalFiltersAttributes(this._login, null);
+                ValidationView validation = this._serviceInstance.SetAdditionalFiltersAttributes(this._login, null);
                 if ((validation != null) && !validation.Value)
                     this.ShowValidationViewMessage(validation);
             }

@@ -90,6 +90,8 @@ namespace TorvozoApplication.Tests
             Assert.Equal(80, pad.FilteredObjectsNumber);
             Assert.Equal("Town: Megeve", pad.GetAdditionalFiltersString(additionalFilters));
             Assert.Equal(additionalFilters[0].FilterValue, service.RetrieveAdditionalFiltersAttributes(login)[0].Value);
+            Assert.True(pad.FinishProcess());
+            Assert.Equal(additionalFilters[0].FilterValue, service.RetrieveAdditionalFiltersAttributes(login)[0].Value);
         }
 
         [Fact]
