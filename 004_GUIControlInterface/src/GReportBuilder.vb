@@ -65,34 +65,34 @@ Public Class GReportBuilder
         ' makes Substring throw.
         If (s.Length > size) Then s = s.Substring(0, size)
 
-        Dim LeftCharacterCount As Integer = Nothing
-        Dim RightCharacterCount As Integer = Nothing
+        Dim TrailingPadding As Integer = Nothing
+        Dim LeadingPadding As Integer = Nothing
 
         Select Case (alignment)
             Case StringAlignment.Center
-                LeftCharacterCount = (size - s.Length) \ 2
-                RightCharacterCount = size - s.Length - LeftCharacterCount
+                TrailingPadding = (size - s.Length) \ 2
+                LeadingPadding = size - s.Length - TrailingPadding
             Case StringAlignment.Far
-                RightCharacterCount = size - s.Length
-                LeftCharacterCount = 0
+                LeadingPadding = size - s.Length
+                TrailingPadding = 0
             Case Else
-                RightCharacterCount = 0
-                LeftCharacterCount = size - s.Length
+                LeadingPadding = 0
+                TrailingPadding = size - s.Length
 
         End Select
 
-        ' Padding counted as "Right" is written before the text and "Left" after it. Far therefore
+        ' Leading padding is written before the text and trailing padding after it. Far therefore
         ' right-aligns, Center puts any odd extra space first, and Near or other values
         ' left-align.
-        If RightCharacterCount > 0 Then
-            sb.Append(New String(" "c, RightCharacterCount))
+        If LeadingPadding > 0 Then
+            sb.Append(New String(" "c, LeadingPadding))
 
         End If
 
         sb.Append(s)
 
-        If LeftCharacterCount > 0 Then
-            sb.Append(New String(" "c, LeftCharacterCount))
+        If TrailingPadding > 0 Then
+            sb.Append(New String(" "c, TrailingPadding))
         End If
 
     End Sub
