@@ -84,12 +84,12 @@ Partial Friend Class frmConfig
            Next
            Dim SubDomainsFound As Boolean
            With DomainsCollection
-               For Each tttDomain As GBasic.GColItem In DomainsCollection
-                   Dim CTVN As TreeNode = tttDomain.Info
+               For Each TopDomainItem As GBasic.GColItem In DomainsCollection
+                   Dim CTVN As TreeNode = TopDomainItem.Info
 
                    Dim Domain As GSDControl.GACSkiDomain = CTVN.Tag
                    ' Mid drops the leading "D" of the key, for example "D4" gives 4.
-                   Dim LoopMainIndex As Integer = CShort(Mid(tttDomain.Key, 2))
+                   Dim LoopMainIndex As Integer = CShort(Mid(TopDomainItem.Key, 2))
                    ' ctr is passed as the running counter, so numbering for sub-domains continues
                    ' after the last top domain. A True result stops loading any further top
                    ' domains.
@@ -248,8 +248,8 @@ Partial Friend Class frmConfig
            'XX+
            bAllowConfigHS2 = UI.Cashier.Allow("SHS2ConfigUpdate") And bControlSDHS2Activated
            bAllowConfigSki = UI.Cashier.Allow("SCDCompanyUpd") And bControlSDSkiActivated
-           chkOpenBitmapsV3.Checked = GSDControl.GCConfig.OpenBitmapsV3 'DEM-134329
-           chkQRCodePF4.Checked = GSDControl.GCConfig.QRCodePF4 'PF-31726
+           chkOpenBitmapsV3.Checked = GSDControl.GCConfig.OpenBitmapsV3
+           chkQRCodePF4.Checked = GSDControl.GCConfig.QRCodePF4
 
            If bAllowConfigSki Then
                txtWebServer.Text = MyACSkiCompany.WebServerName.Value
@@ -309,7 +309,7 @@ Partial Friend Class frmConfig
                        End If
                    End With 'GGSDC.CommonConfig
                Else
-                   'SD-22154 : OCC not used : Hide OCC settings frame on the form
+                   'OCC not used : Hide OCC settings frame on the form
                    fraOccSettings.Visible = False
                End If
                'Load domains from available SD-Ski pools
@@ -366,7 +366,7 @@ Partial Friend Class frmConfig
                panelBarcodePosition.Visible = False
                panelMoreInfoPhotoControl.Visible = False
            End If
-           chkQRCodePF4.Visible = bAllowConfigHS2  'PF-31726
+           chkQRCodePF4.Visible = bAllowConfigHS2
            ' The read-serial-number panel is shown only when neither the Ski tab nor the HS2 tab
            ' is available.
            panelReadSerialNumberOnly.Visible = (bAllowConfigSki = False) And (bAllowConfigHS2 = False)
