@@ -287,16 +287,16 @@ namespace Torvozo.Application
             // Updates the object thanks to the zip code
             if (AllowAddressSearch && (_attributeTypeView is AddressAttributeTypeView))
             {
-                AddressAttributeTypeView previousAddressAttributeTypeView = (AddressAttributeTypeView)_attributeTypeView;
+                AddressAttributeTypeView addressAttributeTypeView = (AddressAttributeTypeView)_attributeTypeView;
                 // The service receives the current entries, and on success the children are
                 // rebuilt from the view's Data, which the service is expected to have filled.
-                ValidationView updateValidationView = ApplicationServiceManager.MyInstance.UpdateAddressAttribute(previousAddressAttributeTypeView, GetAttributeView());
+                ValidationView updateValidationView = ApplicationServiceManager.MyInstance.UpdateAddressAttribute(addressAttributeTypeView, GetAttributeView());
 
                 // Checks if the value is valid
                 if ((null != updateValidationView) && updateValidationView.Value)
                 {
                     // Refreshes the view
-                    RefreshAddressSubAttributes(previousAddressAttributeTypeView);
+                    RefreshAddressSubAttributes(addressAttributeTypeView);
 
                     // Calls the value changed when it has been updated
                     OnValueChanged(ValueChangedEventArgs.Empty);

@@ -249,7 +249,7 @@ namespace Torvozo.Application
         /// </summary>
         public static string GetAttributeTypeViewLabel(AttributeTypeView attributeTV, bool valueIsSkipped)
         {
-            string attributeList = null;
+            string label = null;
             if (attributeTV != null)
             {
                 string constraints = null;
@@ -292,19 +292,19 @@ namespace Torvozo.Application
 
                 if (!string.IsNullOrEmpty(attributeTV.StringRepresentation))
                 {
-                    attributeList += attributeTV.StringRepresentation;
+                    label += attributeTV.StringRepresentation;
                 }
                 if (!string.IsNullOrEmpty(attributeTV.StringRepresentation) && !string.IsNullOrEmpty(information))
                 {
-                    attributeList += " ";
+                    label += " ";
                 }
                 if (!string.IsNullOrEmpty(information))
                 {
-                    attributeList += information;
+                    label += information;
                 }
             }
 
-            return attributeList;
+            return label;
         }
         
         /// <summary>
@@ -346,7 +346,7 @@ namespace Torvozo.Application
                 }
                 else if (value is string)
                 {
-                    return (string)value;
+                    return value;
                 }
             }
             else if (attributeTypeView is PictureAttributeTypeView)
@@ -371,7 +371,7 @@ namespace Torvozo.Application
         /// </summary>
         private static string GetAttributeTypeViewLengthConstraints(AttributeTypeView attributeTV)
         {
-            string attributeList = null;
+            string lengthConstraints = null;
             if (attributeTV != null)
             {
                 if (attributeTV is StringAttributeTypeView || attributeTV is ListAttributeTypeView)
@@ -399,21 +399,21 @@ namespace Torvozo.Application
 
                         if (!string.IsNullOrEmpty(minStringLength))
                         {
-                            attributeList += minStringLength;
+                            lengthConstraints += minStringLength;
                         }
                         if (!string.IsNullOrEmpty(minStringLength) && !string.IsNullOrEmpty(maxStringLength))
                         {
-                            attributeList += " - ";
+                            lengthConstraints += " - ";
                         }
                         if (!string.IsNullOrEmpty(maxStringLength))
                         {
-                            attributeList += maxStringLength;
+                            lengthConstraints += maxStringLength;
                         }
                     }
                 }
             }
 
-            return attributeList;
+            return lengthConstraints;
         }
 
         /// <summary>
@@ -422,7 +422,7 @@ namespace Torvozo.Application
         /// </summary>
         private static string GetAttributeTypeViewValueConstraints(AttributeTypeView attributeTV)
         {
-            string attributeList = null;
+            string valueConstraints = null;
             if (attributeTV != null)
             {
                 if (attributeTV is DateAttributeTypeView || attributeTV is NumericAttributeTypeView)
@@ -432,32 +432,32 @@ namespace Torvozo.Application
                     if (attributeTV is DateAttributeTypeView)
                     {
                         DateAttributeTypeView dateATV = (DateAttributeTypeView)attributeTV;
-                        string dateType = string.Empty;
+                        string dateFormat = string.Empty;
                         // Format "d" shows the short date, "G" date and time, "T" the long time,
                         // in the current culture; an unknown type uses the default format.
                         if (dateATV.DateType == DateAttributeTypeEnum.Date)
                         {
-                            dateType = "d";
+                            dateFormat = "d";
                         }
                         else if (dateATV.DateType == DateAttributeTypeEnum.DateAndTime)
                         {
-                            dateType = "G";
+                            dateFormat = "G";
                         }
                         else if (dateATV.DateType == DateAttributeTypeEnum.Time)
                         {
-                            dateType = "T";
+                            dateFormat = "T";
                         }
                         // The picker's limits are also treated as "no bound", since an unlimited
                         // date range is stored as either extreme.
                         if (dateATV.MinValue != DateTime.MinValue
                             && dateATV.MinValue != DateTimePicker.MinimumDateTime)
                         {
-                            minValue = dateATV.MinValue.ToString(dateType);
+                            minValue = dateATV.MinValue.ToString(dateFormat);
                         }
                         if (dateATV.MaxValue != DateTime.MaxValue
                             && dateATV.MaxValue != DateTimePicker.MaximumDateTime)
                         {
-                            maxValue = dateATV.MaxValue.ToString(dateType);
+                            maxValue = dateATV.MaxValue.ToString(dateFormat);
                         }
                     }
                     else if (attributeTV is NumericAttributeTypeView)
@@ -487,20 +487,20 @@ namespace Torvozo.Application
 
                     if (!string.IsNullOrEmpty(minValue))
                     {
-                        attributeList += minValue;
+                        valueConstraints += minValue;
                     }
                     if (!string.IsNullOrEmpty(minValue) && !string.IsNullOrEmpty(maxValue))
                     {
-                        attributeList += " - ";
+                        valueConstraints += " - ";
                     }
                     if (!string.IsNullOrEmpty(maxValue))
                     {
-                        attributeList += maxValue;
+                        valueConstraints += maxValue;
                     }
                 }
             }
 
-            return attributeList;
+            return valueConstraints;
         }
         
         /// <summary>
@@ -811,13 +811,10 @@ namespace Torvozo.Application
 
                 Services.ValidationView validation = Services.TouchScreenServiceManager.MyInstance.GetTouchScreenRight();
                 bool useSmartKeyboardShowButton = ((validation == null) || (validation.Value));
-                // Read-only unless the Mandatory flag is set, so only mandatory object pads can be
-                // edited.
-                bool readOnly = (objectPadATV.AttributeValueRestrictions == AttributeValueRestrictionsEnum.NotMandatory) || ((objectPadATV.AttributeValueRestrictions & AttributeValueRestrictionsEnum.Mandatory) == AttributeValueRestrictionsEnum.NotMandatory);
+                // A null item is allowed unless the Mandatory flag is set.
+                bool allowNullItem = (objectPadATV.AttributeValueRestrictions == AttributeValueRestrictionsEnum.NotMandatory) || ((objectPadATV.AttributeValueRestrictions & AttributeValueRestrictionsEnum.Mandatory) == AttributeValueRestrictionsEnum.NotMandatory);
 
-                string stringRepresentation = GetAttributeTypeViewLabel(objectPadATV, false);
-
-                return new ObjectPadDataControlManager(windowManagerOwner, objectPadATV, stringRepresentation, value, false, useSmartKeyboardShowButton, readOnly);
+                return new ObjectPadDataControlManager(windowManagerOwner, objectPadATV, GetAttributeTypeViewLabel(objectPadATV, false), value, false, useSmartKeyboardShowButton, allowNullItem);
             }
 
             return null;
@@ -1159,7 +1156,7 @@ namespace Torvozo.Application
                 }
                 else if (value is string)
                 {
-                    return (string)value;
+                    return value;
                 }
             }
             else if (attributeTypeView is PictureAttributeTypeView)

@@ -34,8 +34,8 @@ namespace Torvozo.Application
             {
                 // Report printouts are offered only when the right is present and true; a null
                 // right or no service manager leaves them off.
-                var textRight = _serviceInstance.GetObjectPadRight(_login, ObjectPadFunctionEnum.ReportSheets);
-                _allowReportSheet = textRight is not null && textRight.Value;
+                var reportSheetRight = _serviceInstance.GetObjectPadRight(_login, ObjectPadFunctionEnum.ReportSheets);
+                _allowReportSheet = reportSheetRight is not null && reportSheetRight.Value;
             }
         }
 

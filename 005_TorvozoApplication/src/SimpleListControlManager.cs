@@ -133,21 +133,21 @@ namespace Torvozo.Application
             object valueToCheck = HelperClass.GetAttributeValueFrom(_listAttributeTypeView, this);
             // A null validation result counts as valid; only a result whose Value is false is
             // reported to the user.
-            ValidationView listValidationVluew = HelperClass.ValidateValue(_listAttributeTypeView, valueToCheck);
+            ValidationView listValidationView = HelperClass.ValidateValue(_listAttributeTypeView, valueToCheck);
 
-            if ((null != listValidationVluew) && (!listValidationVluew.Value))
+            if ((null != listValidationView) && (!listValidationView.Value))
             {
-                HelperClass.ShowValidationViewMessage(_windowManagerOwner, listValidationVluew);
+                HelperClass.ShowValidationViewMessage(_windowManagerOwner, listValidationView);
             }
 
             // When need, notifies the failure
-            if ((null != listValidationVluew) && (!listValidationVluew.Value))
+            if ((null != listValidationView) && (!listValidationView.Value))
             {
                 // The failure event is raised after the message is shown.
                 OnValueCheckedFailed(ValueCheckedFailedEventArgs.Empty);
             }
 
-            return ((null == listValidationVluew) || (listValidationVluew.Value));
+            return ((null == listValidationView) || (listValidationView.Value));
         }
 
         /// <summary>
@@ -201,10 +201,10 @@ namespace Torvozo.Application
             object userValue = HelperClass.GetAttributeValueFrom(_listAttributeTypeView, this);
             // An invalid value is saved as null instead of being rejected, so callers always
             // receive an AttributeView once the type view is set.
-            ValidationView listValidationVluew = HelperClass.ValidateValue(_listAttributeTypeView, userValue);
+            ValidationView listValidationView = HelperClass.ValidateValue(_listAttributeTypeView, userValue);
 
             // WHen there is information message, that means the value is not valid
-            if ((null != listValidationVluew) && (!listValidationVluew.Value))
+            if ((null != listValidationView) && (!listValidationView.Value))
             {
                 userValue = null;
             }
@@ -235,10 +235,10 @@ namespace Torvozo.Application
                 (AttributeValueRestrictionView.ReadOnlyAttribute != (_listAttributeTypeView.AttributeValueRestrictions & AttributeValueRestrictionView.ReadOnlyAttribute)) &&
                 (AttributeValueRestrictionView.MandatoryAttribute == (_listAttributeTypeView.AttributeValueRestrictions & AttributeValueRestrictionView.MandatoryAttribute)))
             {
-                object control = HelperClass.GetAttributeValueFrom(_listAttributeTypeView, this);
+                object userValue = HelperClass.GetAttributeValueFrom(_listAttributeTypeView, this);
 
                 // Gets the user value
-                if ((null == control) || (control.ToString() == string.Empty))
+                if ((null == userValue) || (userValue.ToString() == string.Empty))
                 {
                     _isMandatoryDataFilled = false;
                     return;

@@ -80,20 +80,20 @@ namespace Torvozo.Application
         {
             object valueToCheck = HelperClass.GetAttributeValueFrom(_stringAttributeTypeView, this);
             // A null validation result is treated as valid.
-            ValidationView listValidationVluew = HelperClass.ValidateValue(_stringAttributeTypeView, valueToCheck);
+            ValidationView validation = HelperClass.ValidateValue(_stringAttributeTypeView, valueToCheck);
 
-            if ((null != listValidationVluew) && (!listValidationVluew.Value))
+            if ((null != validation) && (!validation.Value))
             {
-                HelperClass.ShowValidationViewMessage(_windowManagerOwner, listValidationVluew);
+                HelperClass.ShowValidationViewMessage(_windowManagerOwner, validation);
             }
 
-            if ((null != listValidationVluew) && (!listValidationVluew.Value))
+            if ((null != validation) && (!validation.Value))
             {
                 // The failure event is raised after the warning message has been shown.
                 OnValueCheckedFailed(ValueCheckedFailedEventArgs.Empty);
             }
 
-            return ((null == listValidationVluew) || (listValidationVluew.Value));
+            return ((null == validation) || (validation.Value));
         }
 
         /// <summary>
@@ -131,10 +131,10 @@ namespace Torvozo.Application
             // Gets the user value
             object userValue = HelperClass.GetAttributeValueFrom(_stringAttributeTypeView, this);
             // An invalid text is saved as null rather than blocking the save.
-            ValidationView listValidationVluew = HelperClass.ValidateValue(_stringAttributeTypeView, userValue);
+            ValidationView validation = HelperClass.ValidateValue(_stringAttributeTypeView, userValue);
 
             // WHen there is information message, that means the value is not valid
-            if ((null != listValidationVluew) && (!listValidationVluew.Value))
+            if ((null != validation) && (!validation.Value))
             {
                 userValue = null;
             }

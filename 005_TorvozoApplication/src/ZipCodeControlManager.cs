@@ -90,20 +90,20 @@ namespace Torvozo.Application
         {
             object valueToCheck = HelperClass.GetAttributeValueFrom(_zipCodeAttributeTypeView, this);
             // A null validation result counts as valid.
-            ValidationView listValidationVluew = HelperClass.ValidateValue(_zipCodeAttributeTypeView, valueToCheck);
+            ValidationView validation = HelperClass.ValidateValue(_zipCodeAttributeTypeView, valueToCheck);
 
-            if ((null != listValidationVluew) && (!listValidationVluew.Value))
+            if ((null != validation) && (!validation.Value))
             {
-                HelperClass.ShowValidationViewMessage(_windowManagerOwner, listValidationVluew);
+                HelperClass.ShowValidationViewMessage(_windowManagerOwner, validation);
             }
 
-            if ((null != listValidationVluew) && (!listValidationVluew.Value))
+            if ((null != validation) && (!validation.Value))
             {
                 // The failure event follows the warning message.
                 OnValueCheckedFailed(ValueCheckedFailedEventArgs.Empty);
             }
 
-            return ((null == listValidationVluew) || (listValidationVluew.Value));
+            return ((null == validation) || (validation.Value));
         }
 
         /// <summary>
@@ -135,10 +135,10 @@ namespace Torvozo.Application
             // Gets the user value
             object userValue = HelperClass.GetAttributeValueFrom(_zipCodeAttributeTypeView, this);
             // An invalid postal code is saved as null.
-            ValidationView listValidationVluew = HelperClass.ValidateValue(_zipCodeAttributeTypeView, userValue);
+            ValidationView validation = HelperClass.ValidateValue(_zipCodeAttributeTypeView, userValue);
 
             // WHen there is information message, that means the value is not valid
-            if ((null != listValidationVluew) && (!listValidationVluew.Value))
+            if ((null != validation) && (!validation.Value))
             {
                 userValue = null;
             }
