@@ -273,7 +273,7 @@ namespace Torvozo.Application
             // Finish
             bool allSavingsSuccess = true;
 
-            // Saving is made here, at that time : dde #3613
+            // Saving is made here, at that time
             ValidationView validation = null;
 
             // The current sorts and filters are written into the chosen settings level before
@@ -443,8 +443,7 @@ namespace Torvozo.Application
                             break;
                     }
 
-                    SortView sortView = new SortView(columnSortObject.ColumnName, sortDirection);
-                    sortViews.Add(sortView);
+                    sortViews.Add(new SortView(columnSortObject.ColumnName, sortDirection));
 
                     ValidationView validation = this._serviceInstance.SetSortDirection(columnSortObject.ColumnName, sortDirection);
                     if ((validation != null) && !validation.Value)
@@ -1226,32 +1225,32 @@ namespace Torvozo.Application
 
                 object value;
 
-                foreach (FilterView currentAdditionalFilterItemOrder in currentFilterOrder)
+                foreach (FilterView filterView in currentFilterOrder)
                 {
-                    if (!String.IsNullOrEmpty(currentAdditionalFilterItemOrder.Id))
+                    if (!String.IsNullOrEmpty(filterView.Id))
                     {
                         value = null;
 
-                        if (currentAdditionalFilterItemOrder is ShortViewFilterView)
-                            value = new OneToOneRelationStruct(((ShortViewFilterView)currentAdditionalFilterItemOrder).Value, ((ShortViewFilterView)currentAdditionalFilterItemOrder).StringRepresentation);
-                        else if (currentAdditionalFilterItemOrder is DateRangeFilterView)
+                        if (filterView is ShortViewFilterView)
+                            value = new OneToOneRelationStruct(((ShortViewFilterView)filterView).Value, ((ShortViewFilterView)filterView).StringRepresentation);
+                        else if (filterView is DateRangeFilterView)
                         {
-                            DateRangeFilterView dateRangeFilterView = ((DateRangeFilterView)currentAdditionalFilterItemOrder);
+                            DateRangeFilterView dateRangeFilterView = ((DateRangeFilterView)filterView);
 
-                            if ((this._columnToDisplayViewsDictionary != null) && (this._columnToDisplayViewsDictionary.ContainsKey(currentAdditionalFilterItemOrder.Id)) && (this._columnToDisplayViewsDictionary[currentAdditionalFilterItemOrder.Id].DataFormat is DateTimeFormatView))
+                            if ((this._columnToDisplayViewsDictionary != null) && (this._columnToDisplayViewsDictionary.ContainsKey(filterView.Id)) && (this._columnToDisplayViewsDictionary[filterView.Id].DataFormat is DateTimeFormatView))
                             {
-                                DateTimeFormatView dateTimeFormatView = ((DateTimeFormatView)this._columnToDisplayViewsDictionary[currentAdditionalFilterItemOrder.Id].DataFormat);
+                                DateTimeFormatView dateTimeFormatView = ((DateTimeFormatView)this._columnToDisplayViewsDictionary[filterView.Id].DataFormat);
                                 value = new DateTimePeriodFilterDialog.DateTimePeriod(dateRangeFilterView.MinValue, dateRangeFilterView.MaxValue, dateTimeFormatView.Format, dateTimeFormatView.TimeFormat);
                             }
                             else
                                 value = new TimePeriodFilterDialog.TimePeriod(dateRangeFilterView.MinValue, dateRangeFilterView.MaxValue);
                         }
-                        else if (currentAdditionalFilterItemOrder is NumericRangeFilterView)
-                            value = new IntRangeFilterDialog.IntRange((int)((NumericRangeFilterView)currentAdditionalFilterItemOrder).MinValue, (int)((NumericRangeFilterView)currentAdditionalFilterItemOrder).MaxValue);
-                        else if (currentAdditionalFilterItemOrder is StringFilterView)
-                            value = ((StringFilterView)currentAdditionalFilterItemOrder).Value;
+                        else if (filterView is NumericRangeFilterView)
+                            value = new IntRangeFilterDialog.IntRange((int)((NumericRangeFilterView)filterView).MinValue, (int)((NumericRangeFilterView)filterView).MaxValue);
+                        else if (filterView is StringFilterView)
+                            value = ((StringFilterView)filterView).Value;
 
-                        columnFilters.Add(new ColumnFilter(currentAdditionalFilterItemOrder.Id, value));
+                        columnFilters.Add(new ColumnFilter(filterView.Id, value));
                     }
                 }
 
@@ -1272,7 +1271,7 @@ namespace Torvozo.Application
 
                 foreach (AttributeView currentAdditionalFilterAttributeOrder in currentAdditionalFiltersAttributeOrder)
                 {
-                    additionalFilters.Add(new AdditionalFilter(currentAdditionalFilterAttributeOrder.AttributeTypeId, ((BaseView)currentAdditionalFilterAttributeOrder).StringRepresentation, currentAdditionalFilterAttributeOrder.Value));
+                    additionalFilters.Add(new AdditionalFilter(currentAdditionalFilterAttributeOrder.AttributeTypeId, currentAdditionalFilterAttributeOrder.StringRepresentation, currentAdditionalFilterAttributeOrder.Value));
                 }
 
                 this._defaultAdditionalFilters = additionalFilters.ToArray();
