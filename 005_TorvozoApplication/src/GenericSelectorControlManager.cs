@@ -103,7 +103,7 @@ namespace Torvozo.Application
                     if (genericDisplayerControlManager is GenericDisplayerControlManager)
                     {
                         this.IsMandatoryDataFilled = ((GenericDisplayerControlManager)
-                            (object)genericDisplayerControlManager).IsMandatoryDataFilled;
+                            genericDisplayerControlManager).IsMandatoryDataFilled;
                     }
                     else
                     {
