@@ -431,7 +431,7 @@ Public Class GUIDeviceTests
         F.cmbPort.SelectedIndex = 0
         F.txtMessage.Text = "Thank you"
         F.cmdTest.PerformClick()
-        Assert.Contains("Thank you", IO.File.ReadAllText(IO.Path.Combine(mSite, "Local", "Devices", "Serial", CStr(F.cmbPort.Text).Replace("/", "_").Trim("_"c) & ".txt")))
+        Assert.Contains("Thank you", IO.File.ReadAllText(IO.Path.Combine(mSite, "Local", "Devices", "Serial", F.cmbPort.Text.Replace("/", "_").Trim("_"c) & ".txt")))
         F.cmdOK.PerformClick()
         Assert.Equal("1", DeviceIni("Display", "ExistDisplay"))
         Assert.Equal("Thank you", DeviceIni("Display", "Message"))
