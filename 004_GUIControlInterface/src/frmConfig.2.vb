@@ -41,8 +41,7 @@ Partial Friend Class frmConfig
         cmdNew.Text = GGlobal.MMessage.FindMessage(24, 14) ' Add a new bar code
         cmdDelete.Text = GGlobal.MMessage.FindMessage(24, 15) ' Delete bar code
         chkReturnList.Text = GGlobal.MMessage.FindMessage(24, 19) ' Solding return must select ticket number
-        ' dt holds the path prompt with " ..." appended.
-        dt = GGlobal.MMessage.FindMessage(24, 20) & " ..." ' Select a path
+        sSelectPathPrompt = GGlobal.MMessage.FindMessage(24, 20) & " ..." ' Select a path
         lblLogo.Text = GGlobal.MMessage.FindMessage(24, 16) ' Background bitmap
         cmdSearch.Text = GGlobal.MMessage.FindMessage(24, 17) ' Search
         lblWeb.Text = GGlobal.MMessage.FindMessage(24, 27) ' Web

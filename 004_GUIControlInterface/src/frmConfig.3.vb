@@ -248,7 +248,7 @@ Partial Friend Class frmConfig
 
             Dim CompanyOK As Boolean = False
             Dim Choix As GACSkiDomain
-            Dim newNode As TreeNode
+            Dim topNode As TreeNode
 
             Choix = CType(e.Node.Tag, GACSkiDomain)
 
@@ -266,10 +266,10 @@ Partial Friend Class frmConfig
 
                 ' Each top-level branch may hold at most one checked node below it; the top node
                 ' itself is not counted.
-                For Each newNode In tvDomains.Nodes
-                    If newNode.Nodes.Count > 0 Then
-                        If CountOccurences(newNode.Nodes) > 1 Then
-                            MsgBox("La branche " & newNode.Text & " comporte plusieurs selections", MsgBoxStyle.Critical, "Contrôle d'unicité")
+                For Each topNode In tvDomains.Nodes
+                    If topNode.Nodes.Count > 0 Then
+                        If CountOccurences(topNode.Nodes) > 1 Then
+                            MsgBox("La branche " & topNode.Text & " comporte plusieurs selections", MsgBoxStyle.Critical, "Contrôle d'unicité")
                             CompanyOK = False
                             Exit For
                         End If
@@ -358,12 +358,12 @@ Partial Friend Class frmConfig
     ''' </summary>
     Private Sub GetParent(ByVal SDDomainCode As Integer, ByVal companyCode As GBasic.GBString, ByVal InitialDomain As Short, ByVal parents As List(Of GACSkiPool))
         'doit retourner tous les parents d'un domain
-        Dim childs As New List(Of GSDControl.GACSkiDomainLinks)
-        childs.AddRange(GACSkiDomainLinks.GetAllDomainLinksByChild(CShort(SDDomainCode)))
+        Dim parentLinks As New List(Of GSDControl.GACSkiDomainLinks)
+        parentLinks.AddRange(GACSkiDomainLinks.GetAllDomainLinksByChild(CShort(SDDomainCode)))
         Dim pool As GACSkiPool
 
-        If childs.Count > 0 Then
-            For Each item As GACSkiDomainLinks In childs
+        If parentLinks.Count > 0 Then
+            For Each item As GACSkiDomainLinks In parentLinks
                 pool = New GACSkiPool
                 pool.CompanyCode.Value = companyCode.Value
                 pool.SDDomainEmit = InitialDomain
@@ -405,7 +405,7 @@ Partial Friend Class frmConfig
         End If
     End Sub
 
-    Private Sub mskStopCashDesk_Change(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles mskDayChange.Change
+    Private Sub mskDayChange_Change(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles mskDayChange.Change
         If bFormLoaded Then
             HS2ConfigModified = True
             UpdateContext()
@@ -534,15 +534,15 @@ Partial Friend Class frmConfig
         cmbDAZDatabase.Items.Clear()
 
         'Si connection BDD serveur ok
-        Dim bCnxSQL = New GBasic.GSQLServer()
+        Dim cnxSQL = New GBasic.GSQLServer()
 
         ' Connects with the common SQL login, not the DAZ password; if the connection fails the
         ' list stays empty with no message.
-        If bCnxSQL.Connect(cmbDAZServer.Text, GGSDC.CommonConfig.SqlLogin, GGSDC.CommonConfig.SqlPassword) Then
-            For Each Db As String In bCnxSQL.GetDatabaseNames()
+        If cnxSQL.Connect(cmbDAZServer.Text, GGSDC.CommonConfig.SqlLogin, GGSDC.CommonConfig.SqlPassword) Then
+            For Each Db As String In cnxSQL.GetDatabaseNames()
                 cmbDAZDatabase.Items.Add(Db)
             Next Db
-            bCnxSQL.Disconnect()
+            cnxSQL.Disconnect()
         End If
 
     End Sub

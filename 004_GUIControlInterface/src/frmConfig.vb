@@ -47,7 +47,7 @@ Partial Friend Class frmConfig
 	Dim MyForm As New GUI.GForm
 	Dim X As New GUI.GXArray
 
-	Dim dt As String
+	Dim sSelectPathPrompt As String
 
 	Public Cal As Boolean
 	Public Modify As Boolean
