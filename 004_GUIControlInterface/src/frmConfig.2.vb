@@ -29,7 +29,6 @@ Partial Friend Class frmConfig
         TabPageHS2.Text = GGlobal.MMessage.FindMessage(24, 29) ' Hand shake 2
         TabPageUserInterface.Text = GGlobal.MMessage.FindMessage(24, 2) 'User Interface
         chkBarCodeControl.Text = GGlobal.MMessage.FindMessage(24, 3) ' Bar codes
-        'MR#634 - UPD OLD
         TDBGBarCodes.Columns(0).Caption = GGlobal.MMessage.FindMessage(24, 4) ' Port
         TDBGBarCodes.Columns(1).Caption = GGlobal.MMessage.FindMessage(24, 5) ' Speed code
         TDBGBarCodes.Columns(2).Caption = GGlobal.MMessage.FindMessage(24, 6) ' Parity
@@ -113,7 +112,6 @@ Partial Friend Class frmConfig
         Dim LocValueItems As C1.Win.C1TrueDBGrid.ValueItems
         Dim LocValueItem As C1.Win.C1TrueDBGrid.ValueItem
 
-        'MR#634
         'User
         LocValueItems = TDBGBarCodes.Columns(6).ValueItems
 
