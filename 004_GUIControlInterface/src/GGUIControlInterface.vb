@@ -35,7 +35,7 @@ Friend Class GGUIControlInterface
     Public Function Init() As Boolean
         Dim lReturnList As Short
         Dim ok As Boolean
-        Dim FileReportName As String = String.Empty
+        Dim HelpFileName As String = String.Empty
 
         'Init Private Launch Module
         ok = GGPL.Init
@@ -67,10 +67,7 @@ Friend Class GGUIControlInterface
 
         'open Config file
         If ok Then
-            Dim sConfigFile As String
-
-            sConfigFile = GB.ConcatDirectoryFile(GB.GPath, "Ini\GUIControlInterface.ini")
-            Config.Init(sConfigFile)
+            Config.Init(GB.ConcatDirectoryFile(GB.GPath, "Ini\GUIControlInterface.ini"))
         End If
 
         'Get values for variables
@@ -102,8 +99,8 @@ Friend Class GGUIControlInterface
 
         If ok Then
             ' Unlike the picture, a failed read of the help file makes Init return False.
-            ok = Config.ReadString("Help", "HelpFile", "", FileReportName)
-            MHelp.FileName = GB.ConcatDirectoryFile(GB.GHelpPath, FileReportName)
+            ok = Config.ReadString("Help", "HelpFile", "", HelpFileName)
+            MHelp.FileName = GB.ConcatDirectoryFile(GB.GHelpPath, HelpFileName)
         End If
 
         ' The splash is unloaded whether or not initialisation succeeded.
@@ -197,8 +194,8 @@ Friend Class GGUIControlInterface
     End Function
 
     Public Function ActuCustomerType(ByVal SDDomainCode As Short) As Boolean
-        Dim CTs As GCollectionGACSkiTicket
-        Dim CTsToPurge As GCollectionGACSkiTicket
+        Dim DomainTickets As GCollectionGACSkiTicket
+        Dim TicketsToPurge As GCollectionGACSkiTicket
         Dim DeletedCTs As GCollectionInteger = Nothing
         Dim logCTs As System.Text.StringBuilder = Nothing
         Dim logTs As System.Text.StringBuilder = Nothing
@@ -209,23 +206,23 @@ Friend Class GGUIControlInterface
         End If
         ' Tickets whose customer type has just disappeared must be purged before that customer
         ' type. This covers the same ordering need as ActuAll, limited to one domain.
-        FillTs(CTs, SDDomainCode)
-        CTsToPurge = New GCollectionGACSkiTicket
-        For Each T As GACSkiTicket In CTs
+        FillTs(DomainTickets, SDDomainCode)
+        TicketsToPurge = New GCollectionGACSkiTicket
+        For Each T As GACSkiTicket In DomainTickets
             Dim CTPurged As Boolean = False
             ' Linear scan of the deleted references for each ticket. The cost grows with tickets ×
             ' deleted customer types.
             For Each value As Integer In DeletedCTs
-                If CInt(value) = T.ACSkiCustomerType_SDInternalRef Then
+                If value = T.ACSkiCustomerType_SDInternalRef Then
                     CTPurged = True
                     Exit For
                 End If
             Next
             If CTPurged Then
-                CTsToPurge.Add(T)
+                TicketsToPurge.Add(T)
             End If
         Next
-        If Not PurgeTicket(CTsToPurge, logTs) Then
+        If Not PurgeTicket(TicketsToPurge, logTs) Then
             Return False
         End If
         If Not PurgeCustomerType(DeletedCTs, logCTs) Then
@@ -236,8 +233,8 @@ Friend Class GGUIControlInterface
     End Function
 
     Public Function ActuValidity(ByVal SDDomainCode As Short) As Boolean
-        Dim Vs As GCollectionGACSkiTicket
-        Dim VsToPurge As GCollectionGACSkiTicket
+        Dim DomainTickets As GCollectionGACSkiTicket
+        Dim TicketsToPurge As GCollectionGACSkiTicket
         Dim DeletedVs As GCollectionInteger = Nothing
         Dim logVs As System.Text.StringBuilder = Nothing
         Dim logTs As System.Text.StringBuilder = Nothing
@@ -246,21 +243,21 @@ Friend Class GGUIControlInterface
         If Not ActualizeValidity(DeletedVs, log, SDDomainCode) Then
             Return False
         End If
-        FillTs(Vs, SDDomainCode)
-        VsToPurge = New GCollectionGACSkiTicket
-        For Each T As GACSkiTicket In Vs
+        FillTs(DomainTickets, SDDomainCode)
+        TicketsToPurge = New GCollectionGACSkiTicket
+        For Each T As GACSkiTicket In DomainTickets
             Dim VPurged As Boolean = False
             For Each value As Integer In DeletedVs
-                If CInt(value) = T.ACSkiValidity_SDInternalRef Then
+                If value = T.ACSkiValidity_SDInternalRef Then
                     VPurged = True
                     Exit For
                 End If
             Next
             If VPurged Then
-                VsToPurge.Add(T)
+                TicketsToPurge.Add(T)
             End If
         Next
-        If Not PurgeTicket(VsToPurge, logTs) Then
+        If Not PurgeTicket(TicketsToPurge, logTs) Then
             Return False
         End If
         If Not PurgeValidity(DeletedVs, logVs) Then
