@@ -215,8 +215,7 @@ Partial Friend Class frmConfig
                 Me.txtHS2ServerPort.GEnabled = True
 
                 ' TCP/IP needs both a server name and a port, and neither may be the text "0".
-                Dim b As Boolean = (Me.txtHS2ServerName.Text <> "" And Me.txtHS2ServerPort.Text <> "" And Me.txtHS2ServerName.Text <> "0" And Me.txtHS2ServerPort.Text <> "0")
-                bHS2IsCompleted = bHS2IsCompleted And UpgradeSupport.GU.IsFieldValid(b, Me._optHS2Dest_1)
+                bHS2IsCompleted = bHS2IsCompleted And UpgradeSupport.GU.IsFieldValid(Me.txtHS2ServerName.Text <> "" And Me.txtHS2ServerPort.Text <> "" And Me.txtHS2ServerName.Text <> "0" And Me.txtHS2ServerPort.Text <> "0", Me._optHS2Dest_1)
                 ' The result is discarded, so this only reports the unused File option as
                 ' valid while TCP/IP is chosen.
                 UpgradeSupport.GU.IsFieldValid(True, Me._optHS2Dest_0)
