@@ -1795,22 +1795,22 @@ Public Class GMClient
         requete &= " AND Favourite=" & New GBBoolean(True).VBtoSQL(GGlobal.GGCI.BaseType)
         'Décomposition de la requete sur les clients
         Dim clientsFromClause As New Text.StringBuilder(" FROM " & Me.GetClientsViewTableName(CompanyCode))
-        Dim objectsIdsIntoClause As New Text.StringBuilder
-        Dim filtersOnSelectClauseId1 As New StringBuilder
-        Dim filtersOnSelectClauseId2 As New StringBuilder
-        Dim filtersOnWhereClause As New StringBuilder
+        Dim whereClause As New Text.StringBuilder
+        Dim selectClause As New StringBuilder
+        Dim orderByClause As New StringBuilder
+        Dim reverseOrderByClause As New StringBuilder
         ' createView is False, so the clients view from an earlier list load for this company and
         ' cash desk must already exist. The last builder receives the WHERE clause over the view.
         ' The other three receive select and order clauses that are not used here.
-        Dim tempBool As Boolean = Me.BuildObjectsPadRequest(CompanyCode, filtersFromString, filtersFromInfoList, filtersFromTimePeriod, sortDirections, familyCodeAndCompany, isMilesAccountLimitation, False, filtersOnSelectClauseId1, filtersOnSelectClauseId2, filtersOnWhereClause, objectsIdsIntoClause)
-        If tempBool Then
+        Dim success As Boolean = Me.BuildObjectsPadRequest(CompanyCode, filtersFromString, filtersFromInfoList, filtersFromTimePeriod, sortDirections, familyCodeAndCompany, isMilesAccountLimitation, False, selectClause, orderByClause, reverseOrderByClause, whereClause)
+        If success Then
             'Ajout de la restriction sur les id client
             requete &= " AND '" & GGBasic.FormatId(New GBasic.GBString("' + RTRIM(CompanyCode) + '"), New GBasic.GBString("' + RTRIM(Client_Code)"))
             ' Restricts the badges to clients present in the filtered view.
-            requete &= " IN (SELECT Id " + clientsFromClause.ToString + objectsIdsIntoClause.ToString + ")"
-            tempBool = GGlobal.GGCI.ExecuteQueryWithResultNoNbr(requete, table)
+            requete &= " IN (SELECT Id " + clientsFromClause.ToString + whereClause.ToString + ")"
+            success = GGlobal.GGCI.ExecuteQueryWithResultNoNbr(requete, table)
         End If
-        UpdateFavouriteBadgesTable = tempBool
+        UpdateFavouriteBadgesTable = success
     End Function
 
     ''' <summary>
@@ -1838,20 +1838,20 @@ Public Class GMClient
         requete &= " AND F.Code=M.Family_Code"
         'Décomposition de la requete sur les clients
         Dim clientsFromClause As New Text.StringBuilder(" FROM " & Me.GetClientsViewTableName(CompanyCode))
-        Dim objectsIdsIntoClause As New Text.StringBuilder
-        Dim filtersOnSelectClauseId1 As New StringBuilder
-        Dim filtersOnSelectClauseId2 As New StringBuilder
-        Dim filtersOnWhereClause As New StringBuilder
+        Dim whereClause As New Text.StringBuilder
+        Dim selectClause As New StringBuilder
+        Dim orderByClause As New StringBuilder
+        Dim reverseOrderByClause As New StringBuilder
         ' As in UpdateFavouriteBadgesTable, this relies on an existing clients view and uses only
         ' the WHERE clause.
-        Dim tempBool As Boolean = Me.BuildObjectsPadRequest(CompanyCode, filtersFromString, filtersFromInfoList, filtersFromTimePeriod, sortDirections, familyCodeAndCompany, False, False, filtersOnSelectClauseId1, filtersOnSelectClauseId2, filtersOnWhereClause, objectsIdsIntoClause)
-        If tempBool Then
+        Dim success As Boolean = Me.BuildObjectsPadRequest(CompanyCode, filtersFromString, filtersFromInfoList, filtersFromTimePeriod, sortDirections, familyCodeAndCompany, False, False, selectClause, orderByClause, reverseOrderByClause, whereClause)
+        If success Then
             'Ajout de la restriction sur les id client
             requete &= " AND '" & GGBasic.FormatId(New GBasic.GBString("' + RTRIM(M.CompanyCode) + '"), New GBasic.GBString("' + RTRIM(M.Client_Code)"))
-            requete &= " IN (SELECT Id " + clientsFromClause.ToString + objectsIdsIntoClause.ToString + ")"
-            tempBool = GGlobal.GGCI.ExecuteQueryWithResultNoNbr(requete, table)
+            requete &= " IN (SELECT Id " + clientsFromClause.ToString + whereClause.ToString + ")"
+            success = GGlobal.GGCI.ExecuteQueryWithResultNoNbr(requete, table)
         End If
-        UpdateB2CCustomerFamiliesTable = tempBool
+        UpdateB2CCustomerFamiliesTable = success
     End Function
 
     Private Function UncheckOldFavouriteBadgeHisto(ByVal Badge_CompanyCode As GBasic.GBString,
@@ -1993,7 +1993,7 @@ Public Class GMClient
         ' With IsValid True, only a valid badge with this number is returned. Otherwise the valid
         ' one is preferred, then the most recently blocked one. A Nothing Client_Code searches
         ' every client.
-        Dim Valid As Boolean
+        Dim Found As Boolean
         Dim nbr As Integer
         Dim Request As String
         Dim RequestValid As String
@@ -2018,7 +2018,7 @@ Public Class GMClient
         ' Only the first row is used when several valid badges share the number.
         If GGlobal.GGCI.ExecuteQueryWithResult(RequestValid, myResult, nbr) And (nbr > 0) Then
             InitBadgeHisto(myResult, BadgeHisto)
-            Valid = True
+            Found = True
             If Not myResult Is Nothing Then myResult.Close()
         Else
             'Si IsValid alors on ne cherche pas le badge non valide
@@ -2029,13 +2029,13 @@ Public Class GMClient
             ' blocked badge.
             If GGlobal.GGCI.ExecuteQueryWithResult(Request, myResult, nbr) And (nbr > 0) Then
                 InitBadgeHisto(myResult, BadgeHisto)
-                Valid = True
+                Found = True
             Else
-                Valid = False
+                Found = False
             End If
             If Not myResult Is Nothing Then myResult.Close()
         End If
-        FindBadgeHistoFromClientAndSerialNumber = Valid
+        FindBadgeHistoFromClientAndSerialNumber = Found
     End Function
 
 
@@ -2452,7 +2452,7 @@ LBL_IsPhotoExist:
                                     sortDirections, familyCodeAndCompany, isMilesAccountLimitation, True, _
                                     basicClientSelectClause, orderByClause, reverseOrderByClause, _
                                     whereClause)
-        Dim clientsFromsClause As String = Me.GetClientsViewTableName(companyCode)
+        Dim clientsViewName As String = Me.GetClientsViewTableName(companyCode)
         'Récupération de la liste des clients filtrés
         Dim filtersAreApplied As Boolean = Me.ExistAtLeastOneFilter(filtersFromString, filtersFromInfoList, filtersFromTimePeriod) OrElse _
                                            (Not familyCodeAndCompany Is Nothing AndAlso _
@@ -2462,7 +2462,7 @@ LBL_IsPhotoExist:
         ' restriction. See the branch below for the unfiltered case.
         If filtersAreApplied Then
             filteredObjectsNumber = 0
-            Dim selectClientsWhereClause As New System.Text.StringBuilder("SELECT COUNT(*) FROM " + clientsFromsClause + " " + whereClause.ToString)
+            Dim selectClientsWhereClause As New System.Text.StringBuilder("SELECT COUNT(*) FROM " + clientsViewName + " " + whereClause.ToString)
             Dim dTable As DataTable = Nothing
             If GGlobal.GGCI.ExecuteQueryWithResultNoNbr(selectClientsWhereClause.ToString, dTable) Then
                 ' COUNT(*) always yields exactly one row and one column.
@@ -2483,38 +2483,38 @@ LBL_IsPhotoExist:
             ' page number takes this branch. That branch returns every filtered row without
             ' paging.
             If whereClause.Length = 0 OrElse currentPageNumber < 0 Then
-                fromClause.Append(" FROM " + clientsFromsClause)
+                fromClause.Append(" FROM " + clientsViewName)
             ElseIf currentPageNumber = 1 Then
                 ' Page 1 is simply the first 50 rows in the requested order.
                 fromClause.Append(" FROM (SELECT TOP ")
                 fromClause.Append(50.ToString())
-                fromClause.Append(" c.* FROM " + clientsFromsClause + " AS c")
+                fromClause.Append(" c.* FROM " + clientsViewName + " AS c")
                 If whereClause.Length > 0 Then
                     Dim tempWhereClause As New System.Text.StringBuilder(whereClause.ToString)
                     ' Inside the derived table the view is aliased as c, so references qualified
                     ' with the view name are rewritten to c.
-                    tempWhereClause.Replace(clientsFromsClause + ".", "c.")
+                    tempWhereClause.Replace(clientsViewName + ".", "c.")
                     fromClause.Append(tempWhereClause.ToString())
                 End If
                 Dim orderByClause2 As New System.Text.StringBuilder(orderByClause.ToString)
-                orderByClause2.Replace(clientsFromsClause + ".", "c.")
+                orderByClause2.Replace(clientsViewName + ".", "c.")
                 fromClause.Append(orderByClause2.ToString)
-                fromClause.Append(") AS " + clientsFromsClause)
+                fromClause.Append(") AS " + clientsViewName)
             ElseIf ((currentPageNumber = totalPagesNumber)) Then
                 ' For any positive count this gives 1 to 50 rows. The zero guard only matters when
                 ' the count query failed and left 0.
                 Dim takenReverseNumber As Integer = filteredObjectsNumber - ((totalPagesNumber - 1) * 50)
                 If takenReverseNumber = 0 Then takenReverseNumber = 50
-                fromClause.Append(" FROM (SELECT TOP " + takenReverseNumber.ToString + " c.* FROM " + clientsFromsClause + " AS c")
+                fromClause.Append(" FROM (SELECT TOP " + takenReverseNumber.ToString + " c.* FROM " + clientsViewName + " AS c")
                 If whereClause.Length > 0 Then
                     Dim tempWhereClause As New System.Text.StringBuilder(whereClause.ToString)
-                    tempWhereClause.Replace(clientsFromsClause + ".", "c.")
+                    tempWhereClause.Replace(clientsViewName + ".", "c.")
                     fromClause.Append(tempWhereClause.ToString())
                 End If
                 Dim reverseOrderByClause2 As New System.Text.StringBuilder(reverseOrderByClause.ToString)
-                reverseOrderByClause2.Replace(clientsFromsClause + ".", "c.")
+                reverseOrderByClause2.Replace(clientsViewName + ".", "c.")
                 fromClause.Append(reverseOrderByClause2.ToString)
-                fromClause.Append(") AS " + clientsFromsClause)
+                fromClause.Append(") AS " + clientsViewName)
             ElseIf currentPageNumber > totalPagesNumber / 2 Then
                 ' Pages past the middle are cut from the end, so the inner TOP stays small. For
                 ' example, 500 matches give 10 pages, and page 7 takes the last 500 - 6*50 = 200
@@ -2526,25 +2526,25 @@ LBL_IsPhotoExist:
                 fromClause.Append(50)
                 fromClause.Append(" c1.* FROM (SELECT TOP ")
                 fromClause.Append(takenReverseNumber.ToString())
-                fromClause.Append(" c2.* FROM " + clientsFromsClause + " AS c2")
+                fromClause.Append(" c2.* FROM " + clientsViewName + " AS c2")
                 If whereClause.Length > 0 Then
                     Dim tempWhereClause As New System.Text.StringBuilder(whereClause.ToString)
-                    tempWhereClause.Replace(clientsFromsClause + ".", "c2.")
+                    tempWhereClause.Replace(clientsViewName + ".", "c2.")
                     fromClause.Append(tempWhereClause.ToString())
                 End If
                 Dim reverseOrderByClause2 As New System.Text.StringBuilder(reverseOrderByClause.ToString)
-                reverseOrderByClause2.Replace(clientsFromsClause + ".", "c2.")
+                reverseOrderByClause2.Replace(clientsViewName + ".", "c2.")
                 fromClause.Append(reverseOrderByClause2.ToString)
                 fromClause.Append(") AS c1 ")
                 If whereClause.Length > 0 Then
                     Dim tempWhereClause As New System.Text.StringBuilder(whereClause.ToString)
-                    tempWhereClause.Replace(clientsFromsClause + ".", "c1.")
+                    tempWhereClause.Replace(clientsViewName + ".", "c1.")
                     fromClause.Append(tempWhereClause.ToString())
                 End If
                 Dim orderByClause2 As New System.Text.StringBuilder(orderByClause.ToString)
-                orderByClause2.Replace(clientsFromsClause + ".", "c1.")
+                orderByClause2.Replace(clientsViewName + ".", "c1.")
                 fromClause.Append(orderByClause2.ToString)
-                fromClause.Append(") AS " + clientsFromsClause)
+                fromClause.Append(") AS " + clientsViewName)
             Else
                 ' Early pages are cut from the start. For example, page 3 takes the first 150 rows
                 ' in forward order, then the last 50 of those in reverse order, which gives rows
@@ -2554,25 +2554,25 @@ LBL_IsPhotoExist:
                 fromClause.Append(50)
                 fromClause.Append(" c1.* FROM (SELECT TOP ")
                 fromClause.Append(takenNumber.ToString())
-                fromClause.Append(" c2.* FROM " + clientsFromsClause + " AS c2")
+                fromClause.Append(" c2.* FROM " + clientsViewName + " AS c2")
                 If whereClause.Length > 0 Then
                     Dim tempWhereClause As New System.Text.StringBuilder(whereClause.ToString)
-                    tempWhereClause.Replace(clientsFromsClause + ".", "c2.")
+                    tempWhereClause.Replace(clientsViewName + ".", "c2.")
                     fromClause.Append(tempWhereClause.ToString())
                 End If
                 Dim orderByClause2 As New System.Text.StringBuilder(orderByClause.ToString)
-                orderByClause2.Replace(clientsFromsClause + ".", "c2.")
+                orderByClause2.Replace(clientsViewName + ".", "c2.")
                 fromClause.Append(orderByClause2.ToString)
                 fromClause.Append(") AS c1 ")
                 If whereClause.Length > 0 Then
                     Dim tempWhereClause As New System.Text.StringBuilder(whereClause.ToString)
-                    tempWhereClause.Replace(clientsFromsClause + ".", "c1.")
+                    tempWhereClause.Replace(clientsViewName + ".", "c1.")
                     fromClause.Append(tempWhereClause.ToString())
                 End If
                 Dim reverseOrderByClause2 As New System.Text.StringBuilder(reverseOrderByClause.ToString)
-                reverseOrderByClause2.Replace(clientsFromsClause + ".", "c1.")
+                reverseOrderByClause2.Replace(clientsViewName + ".", "c1.")
                 fromClause.Append(reverseOrderByClause2.ToString)
-                fromClause.Append(") AS " + clientsFromsClause)
+                fromClause.Append(") AS " + clientsViewName)
             End If
 
             ' The derived table is aliased back to the view name, so the shared select, WHERE and
@@ -2582,7 +2582,7 @@ LBL_IsPhotoExist:
             filteredObjectsNumber = 0
             ' WHERE 1=2 returns no rows but still gives the table its column layout, so the
             ' captions below can be set.
-            Dim requeteFinale As String = basicClientSelectClause.ToString + " FROM " + clientsFromsClause + " WHERE 1=2"
+            Dim requeteFinale As String = basicClientSelectClause.ToString + " FROM " + clientsViewName + " WHERE 1=2"
             If Not GGlobal.GGCI.ExecuteQueryWithResultNoNbr(requeteFinale, table) Then Return False
         End If
 
@@ -2741,34 +2741,34 @@ LBL_IsPhotoExist:
                 If tempWhereClause1.Length > 0 Then
                     tempWhereClause1.Append(" AND ")
                 End If
-                Dim tempString As String = Me.GetClientsViewTableName(companyCode) & "." & QuoteColumnName(key)
-                Dim tempGB As New GBasic.GBString
+                Dim sortColumn As String = Me.GetClientsViewTableName(companyCode) & "." & QuoteColumnName(key)
+                Dim currentValue As New GBasic.GBString
                 Dim tempGBDate As GBasic.GBDate = Nothing
                 Select Case key
                     Case "Code"
-                        tempGB = currentCode
+                        currentValue = currentCode
                     Case "Name"
-                        tempGB = currentName
+                        currentValue = currentName
                     Case "SurName"
-                        tempGB = currentSurName
+                        currentValue = currentSurName
                     Case "PostCode"
-                        tempGB = currentPostCode
+                        currentValue = currentPostCode
                     Case "Town"
-                        tempGB = currentTown
+                        currentValue = currentTown
                     Case "CountryLabel"
-                        tempGB = currentCountryLabel
+                        currentValue = currentCountryLabel
                     Case "ClientTypeLabel"
-                        tempGB = currentClientTypeLabel
+                        currentValue = currentClientTypeLabel
                     Case "ContractCustomerLabel"
-                        tempGB = currentContractCustomerRef
+                        currentValue = currentContractCustomerRef
                     Case "CExternalRef"
-                        tempGB = currentCExternalRef
+                        currentValue = currentCExternalRef
                     Case "BirthDate"
                         tempGBDate = currentBirthDate
                 End Select
-                Dim tempCriteria As String = CStr(IIf(Not tempGB Is Nothing, tempGB.TranslateLikeCriteria(False), Nothing))
+                Dim tempCriteria As String = CStr(IIf(Not currentValue Is Nothing, currentValue.TranslateLikeCriteria(False), Nothing))
                 If Not tempCriteria Is Nothing AndAlso tempCriteria.Length = 1 Then tempCriteria = "'" & tempCriteria & "'"
-                Dim tempString2 As String = tempString + IIf(sortDirections(key) = GBasic.GDeclaration.ESortDirection.ESDAscending, "<", ">") + IIf(Not tempCriteria Is Nothing, tempCriteria, tempGBDate)
+                Dim tempString2 As String = sortColumn + IIf(sortDirections(key) = GBasic.GDeclaration.ESortDirection.ESDAscending, "<", ">") + IIf(Not tempCriteria Is Nothing, tempCriteria, tempGBDate)
                 If tempWhereClause.Length > 0 Then
                     ' From the second key on, each term is guarded by equality on all earlier
                     ' keys, which tempWhereClause1 accumulates.
@@ -2777,7 +2777,7 @@ LBL_IsPhotoExist:
                 tempWhereClause.Append(tempString2)
                 ' Equality on this key is added after the term is built, so the term for a key
                 ' never requires equality on that same key.
-                tempWhereClause1.Append(tempString + tempGB.VBtoSQLEgal)
+                tempWhereClause1.Append(sortColumn + currentValue.VBtoSQLEgal)
             Next
         End If
         If tempWhereClause1.Length > 0 Then
@@ -2843,16 +2843,16 @@ LBL_IsPhotoExist:
 
         'Information sur les clients
         Dim clientTypeInfoList As New GBasic.GBString(GDataGDGlobal_definst.GD.GetSystemInfoList(GData.GDeclaration.EInfoListType.ELTClientType).Code)
-        Dim clientsFromsClause As String = Me.GetClientsViewTableName(companyCode)
+        Dim clientsViewName As String = Me.GetClientsViewTableName(companyCode)
 
         'Pour la construction de la requete de selection du nombre d'objets
-        selectClause = New System.Text.StringBuilder("SELECT " + clientsFromsClause + ".Id, " + clientsFromsClause + ".Name,")
+        selectClause = New System.Text.StringBuilder("SELECT " + clientsViewName + ".Id, " + clientsViewName + ".Name,")
         ' Only the view's display columns are selected. The clause ends without a FROM, which
         ' callers add.
-        selectClause.Append(clientsFromsClause + ".SurName," + clientsFromsClause + ".BirthDate," + clientsFromsClause + ".PostCode,")
-        selectClause.Append(clientsFromsClause + ".Town," + clientsFromsClause + ".CountryLabel,")
-        selectClause.Append(clientsFromsClause + ".ClientTypeLabel," + clientsFromsClause + ".ContractCustomerLabel,")
-        selectClause.Append(clientsFromsClause + ".Code," + clientsFromsClause + ".CExternalRef")
+        selectClause.Append(clientsViewName + ".SurName," + clientsViewName + ".BirthDate," + clientsViewName + ".PostCode,")
+        selectClause.Append(clientsViewName + ".Town," + clientsViewName + ".CountryLabel,")
+        selectClause.Append(clientsViewName + ".ClientTypeLabel," + clientsViewName + ".ContractCustomerLabel,")
+        selectClause.Append(clientsViewName + ".Code," + clientsViewName + ".CExternalRef")
 
         'Construction du order by et du reverse order by
         orderByClause = New System.Text.StringBuilder
@@ -2863,8 +2863,8 @@ LBL_IsPhotoExist:
         For Each key As String In sortDirections.Keys
             If orderByClause.Length > 0 Then orderByClause.Append(", ")
             If reverseOrderByClause.Length > 0 Then reverseOrderByClause.Append(", ")
-            orderByClause.Append(clientsFromsClause + "." + QuoteColumnName(key))
-            reverseOrderByClause.Append(clientsFromsClause + "." + QuoteColumnName(key))
+            orderByClause.Append(clientsViewName + "." + QuoteColumnName(key))
+            reverseOrderByClause.Append(clientsViewName + "." + QuoteColumnName(key))
             If sortDirections(key) = GBasic.GDeclaration.ESortDirection.ESDDescending Then
                 orderByClause.Append(" DESC")
                 reverseOrderByClause.Append(" ASC")
@@ -2877,8 +2877,8 @@ LBL_IsPhotoExist:
         If reverseOrderByClause.Length > 0 Then reverseOrderByClause.Append(", ")
         ' Id is always the last key, so the order is total and the reverse clause is its exact
         ' mirror. The TOP-based paging and the page lookup both rely on this.
-        orderByClause.Append(clientsFromsClause + ".Id ASC")
-        reverseOrderByClause.Append(clientsFromsClause + ".Id DESC")
+        orderByClause.Append(clientsViewName + ".Id ASC")
+        reverseOrderByClause.Append(clientsViewName + ".Id DESC")
         orderByClause.Insert(0, " ORDER BY ")
         reverseOrderByClause.Insert(0, " ORDER BY ")
 
@@ -2890,50 +2890,50 @@ LBL_IsPhotoExist:
                 If filtersOnWhereClause.Length > 0 Then filtersOnWhereClause.Append(" AND ")
                 ' String filters use LIKE with the criterion built by TranslateLikeCriteria. The
                 ' key is quoted as a column name.
-                filtersOnWhereClause.Append(clientsFromsClause + "." + QuoteColumnName(key) + " LIKE " + filtersFromString(key).TranslateLikeCriteria(False))
+                filtersOnWhereClause.Append(clientsViewName + "." + QuoteColumnName(key) + " LIKE " + filtersFromString(key).TranslateLikeCriteria(False))
             Next
         End If
         If Not filtersFromInfoList Is Nothing AndAlso filtersFromInfoList.Count > 0 Then
             For Each key As String In filtersFromInfoList.Keys
                 If filtersOnWhereClause.Length > 0 Then filtersOnWhereClause.Append(" AND ")
-                Dim tempString As New GBasic.GBString
+                Dim filterCode As New GBasic.GBString
                 ' The three label columns are filtered through their code columns. The child code
                 ' is taken from the id chosen in the list.
                 If key = "CountryLabel" Then
-                    filtersOnWhereClause.Append(clientsFromsClause + ".Country")
-                    tempString.Value = GBasic.GGBasic.GetChildCodeFromId(filtersFromInfoList(key).Value).Value
+                    filtersOnWhereClause.Append(clientsViewName + ".Country")
+                    filterCode.Value = GBasic.GGBasic.GetChildCodeFromId(filtersFromInfoList(key).Value).Value
                 ElseIf key = "ClientTypeLabel" Then
-                    filtersOnWhereClause.Append(clientsFromsClause + ".ClientType")
-                    tempString.Value = GBasic.GGBasic.GetChildCodeFromId(filtersFromInfoList(key).Value).Value
+                    filtersOnWhereClause.Append(clientsViewName + ".ClientType")
+                    filterCode.Value = GBasic.GGBasic.GetChildCodeFromId(filtersFromInfoList(key).Value).Value
                 ElseIf key = "ContractCustomerLabel" Then
-                    filtersOnWhereClause.Append(clientsFromsClause + ".ContractCustomer")
-                    tempString.Value = GBasic.GGBasic.GetChildCodeFromId(filtersFromInfoList(key).Value).Value
+                    filtersOnWhereClause.Append(clientsViewName + ".ContractCustomer")
+                    filterCode.Value = GBasic.GGBasic.GetChildCodeFromId(filtersFromInfoList(key).Value).Value
                 Else
-                    filtersOnWhereClause.Append(clientsFromsClause + "." + QuoteColumnName(key))
-                    tempString.Value = filtersFromInfoList(key).Value
+                    filtersOnWhereClause.Append(clientsViewName + "." + QuoteColumnName(key))
+                    filterCode.Value = filtersFromInfoList(key).Value
                 End If
                 If key = "CountryLabel" OrElse key = "ClientTypeLabel" Then
-                    GGlobal.SetListCode(tempString)
+                    GGlobal.SetListCode(filterCode)
                 ElseIf key = "ContractCustomerLabel" Then
                     ' An empty contract-customer choice becomes a single space. In the view,
                     ' clients without a contract customer carry an empty ContractCustomer, and SQL
                     ' comparison ignores trailing spaces, so they match. The space also makes the
                     ' filter count as set in ExistAtLeastOneFilter.
-                    If String.IsNullOrEmpty(tempString.Value) Then
-                        tempString.Value = " "
+                    If String.IsNullOrEmpty(filterCode.Value) Then
+                        filterCode.Value = " "
                     End If
                 End If
-                filtersOnWhereClause.Append(tempString.VBtoSQLEgal)
+                filtersOnWhereClause.Append(filterCode.VBtoSQLEgal)
             Next
         End If
         If Not filtersFromTimePeriod Is Nothing AndAlso filtersFromTimePeriod.Count > 0 Then
             For Each key As String In filtersFromTimePeriod.Keys
                 If filtersOnWhereClause.Length > 0 Then filtersOnWhereClause.Append(" AND ")
                 ' Period filters include both ends and compare dates only, with no time part.
-                filtersOnWhereClause.Append("(" + clientsFromsClause + "." + QuoteColumnName(key) + " >= ")
+                filtersOnWhereClause.Append("(" + clientsViewName + "." + QuoteColumnName(key) + " >= ")
                 filtersOnWhereClause.Append(filtersFromTimePeriod(key).StartDate.DateVBtoSQL(GGlobal.GGCI.BaseType))
                 filtersOnWhereClause.Append(" AND ")
-                filtersOnWhereClause.Append(clientsFromsClause + "." + QuoteColumnName(key) + " <= ")
+                filtersOnWhereClause.Append(clientsViewName + "." + QuoteColumnName(key) + " <= ")
                 filtersOnWhereClause.Append(filtersFromTimePeriod(key).EndDate.DateVBtoSQL(GGlobal.GGCI.BaseType))
                 filtersOnWhereClause.Append(")")
             Next
@@ -2944,7 +2944,7 @@ LBL_IsPhotoExist:
             filtersOnWhereClause.Append(")")
         End If
         ' Every WHERE clause starts with the company condition, so it is never empty.
-        whereClause = New System.Text.StringBuilder(" WHERE " + clientsFromsClause + ".CompanyCode ")
+        whereClause = New System.Text.StringBuilder(" WHERE " + clientsViewName + ".CompanyCode ")
         whereClause.Append(companyCode.VBtoSQLEgal)
         whereClause.Append(filtersOnWhereClause.ToString)
         Return True
@@ -3172,26 +3172,26 @@ LBL_IsPhotoExist:
         End If
         If Not result AndAlso Not filtersFromInfoList Is Nothing AndAlso filtersFromInfoList.Count > 0 Then
             For Each key As String In filtersFromInfoList.Keys
-                Dim tempString As New GBasic.GBString
+                Dim filterCode As New GBasic.GBString
                 If key = "CountryLabel" Then
-                    tempString.Value = GBasic.GGBasic.GetChildCodeFromId(filtersFromInfoList(key).Value).Value
+                    filterCode.Value = GBasic.GGBasic.GetChildCodeFromId(filtersFromInfoList(key).Value).Value
                 ElseIf key = "ClientTypeLabel" Then
-                    tempString.Value = GBasic.GGBasic.GetChildCodeFromId(filtersFromInfoList(key).Value).Value
+                    filterCode.Value = GBasic.GGBasic.GetChildCodeFromId(filtersFromInfoList(key).Value).Value
                 ElseIf key = "ContractCustomerLabel" Then
-                    tempString.Value = GBasic.GGBasic.GetChildCodeFromId(filtersFromInfoList(key).Value).Value
+                    filterCode.Value = GBasic.GGBasic.GetChildCodeFromId(filtersFromInfoList(key).Value).Value
                 Else
-                    tempString.Value = filtersFromInfoList(key).Value
+                    filterCode.Value = filtersFromInfoList(key).Value
                 End If
                 If key = "CountryLabel" OrElse key = "ClientTypeLabel" Then
-                    GGlobal.SetListCode(tempString)
+                    GGlobal.SetListCode(filterCode)
                 ElseIf key = "ContractCustomerLabel" Then
                     ' An empty contract-customer choice becomes a space here too, so this key
                     ' always counts as a filter.
-                    If String.IsNullOrEmpty(tempString.Value) Then
-                        tempString.Value = " "
+                    If String.IsNullOrEmpty(filterCode.Value) Then
+                        filterCode.Value = " "
                     End If
                 End If
-                result = Not String.IsNullOrEmpty(tempString.Value)
+                result = Not String.IsNullOrEmpty(filterCode.Value)
                 If result Then Exit For
             Next
         End If
@@ -3359,7 +3359,7 @@ LBL_IsPhotoExist:
     End Function
 
     Friend Function ExistAtLeastOneMileHisto(ByVal Client As GClient) As Boolean
-        Dim qty As Boolean = False
+        Dim exists As Boolean = False
         Dim requete As String
         requete = "SELECT Count(ClientCode) as Qty"
         requete &= " FROM MileHisto"
@@ -3369,18 +3369,18 @@ LBL_IsPhotoExist:
         Dim resultat As Boolean = GGlobal.GGCI.ExecuteQueryWithResultNoNbr(requete, myResult)
         If resultat Then
             If Not myResult.EOF Then
-                If Not IsDBNull(myResult.rdoColumns("Qty").Value) Then qty = CInt(myResult.rdoColumns("Qty").Value) <> 0
+                If Not IsDBNull(myResult.rdoColumns("Qty").Value) Then exists = CInt(myResult.rdoColumns("Qty").Value) <> 0
             End If
         End If
         If Not myResult Is Nothing Then myResult.Close()
-        Return qty
+        Return exists
     End Function
 
     ''' <summary>
     ''' An owner miles card is a miles card whose two owner columns are both NULL.
     ''' </summary>
     Friend Function ExistAtLeastOneMileCardOwner(ByVal Client As GClient) As Boolean
-        Dim qty As Boolean = False
+        Dim exists As Boolean = False
         Dim requete As String
         requete = "SELECT Count(*) as Qty"
         requete &= " FROM BadgeHisto"
@@ -3393,18 +3393,18 @@ LBL_IsPhotoExist:
         Dim resultat As Boolean = GGlobal.GGCI.ExecuteQueryWithResultNoNbr(requete, myResult)
         If resultat Then
             If Not myResult.EOF Then
-                If Not IsDBNull(myResult.rdoColumns("Qty").Value) Then qty = CInt(myResult.rdoColumns("Qty").Value) <> 0
+                If Not IsDBNull(myResult.rdoColumns("Qty").Value) Then exists = CInt(myResult.rdoColumns("Qty").Value) <> 0
             End If
         End If
         If Not myResult Is Nothing Then myResult.Close()
-        Return qty
+        Return exists
     End Function
 
     ''' <summary>
     ''' A linked miles card has both owner columns set.
     ''' </summary>
     Friend Function ExistAtLeastOneMileCardLinked(ByVal Client As GClient) As Boolean
-        Dim qty As Boolean = False
+        Dim exists As Boolean = False
         Dim requete As String
         requete = "SELECT Count(*) as Qty"
         requete &= " FROM BadgeHisto"
@@ -3417,11 +3417,11 @@ LBL_IsPhotoExist:
         Dim resultat As Boolean = GGlobal.GGCI.ExecuteQueryWithResultNoNbr(requete, myResult)
         If resultat Then
             If Not myResult.EOF Then
-                If Not IsDBNull(myResult.rdoColumns("Qty").Value) Then qty = CInt(myResult.rdoColumns("Qty").Value) <> 0
+                If Not IsDBNull(myResult.rdoColumns("Qty").Value) Then exists = CInt(myResult.rdoColumns("Qty").Value) <> 0
             End If
         End If
         If Not myResult Is Nothing Then myResult.Close()
-        Return qty
+        Return exists
     End Function
 
     ''' <summary>
@@ -3500,7 +3500,7 @@ LBL_IsPhotoExist:
     ''' to it as owner. The second count is not limited to the client's company.
     ''' </summary>
     Friend Function UniqueMilesCardOwnerDefinesContractOnLinkedMilesCards(ByVal clientCompanycode As GBasic.GBString, ByVal clientCode As GBasic.GBString) As Boolean
-        Dim tempChangePerimeterCC As Boolean = False
+        Dim definesContract As Boolean = False
         Dim requete As String
         requete = "SELECT Count(*) AS Qty"
         requete &= " FROM BadgeHisto"
@@ -3515,8 +3515,8 @@ LBL_IsPhotoExist:
             If Not myResult.EOF Then
                 ' Zero or several owner cards mean the contract on linked cards is not defined by
                 ' a single owner card.
-                If Not IsDBNull(myResult.rdoColumns("Qty").Value) Then tempChangePerimeterCC = (CInt(myResult.rdoColumns("Qty").Value) = 1)
-                If tempChangePerimeterCC Then
+                If Not IsDBNull(myResult.rdoColumns("Qty").Value) Then definesContract = (CInt(myResult.rdoColumns("Qty").Value) = 1)
+                If definesContract Then
                     requete = "SELECT Count(*) as Qty"
                     requete &= " FROM BadgeHisto"
                     requete &= " WHERE CardType=" & CInt(GData.GDeclaration.ECardType.CTMiles)
@@ -3526,7 +3526,7 @@ LBL_IsPhotoExist:
                     resultat = GGlobal.GGCI.ExecuteQueryWithResultNoNbr(requete, myResult)
                     If resultat Then
                         If Not myResult.EOF Then
-                            If Not IsDBNull(myResult.rdoColumns("Qty").Value) Then tempChangePerimeterCC = (CInt(myResult.rdoColumns("Qty").Value) <> 0)
+                            If Not IsDBNull(myResult.rdoColumns("Qty").Value) Then definesContract = (CInt(myResult.rdoColumns("Qty").Value) <> 0)
                         End If
                     End If
                     If Not myResult Is Nothing Then myResult.Close()
@@ -3534,7 +3534,7 @@ LBL_IsPhotoExist:
             End If
             If Not myResult Is Nothing Then myResult.Close()
         End If
-        Return tempChangePerimeterCC
+        Return definesContract
     End Function
 
     Private Function UpdateAllMilesCards(ByVal ClientCompanyCode As GBasic.GBString, _
