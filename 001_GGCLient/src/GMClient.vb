@@ -1302,8 +1302,7 @@ Public Class GMClient
         ' on the next run from that date.
         requete += " AND UpdateDate >=" & GBDate.DateTimeVBtoSQL(lastModifDate, MyMDB.BaseType)
         Dim nb As Integer
-        Dim success As Boolean = MyMDB.ExecuteQueryWithResult(requete, resultat, nb)
-        If success Then
+        If MyMDB.ExecuteQueryWithResult(requete, resultat, nb) Then
             If nb = 0 Then Return listClients
             Do While Not resultat.EOF
                 Dim client As GClient
@@ -1353,8 +1352,7 @@ Public Class GMClient
             requete += " AND Mail" & GBString.VBtoSQLEgal(Mail)
         End If
         Dim nb As Integer
-        Dim success As Boolean = MyMDB.ExecuteQueryWithResult(requete, resultat, nb)
-        If success Then
+        If MyMDB.ExecuteQueryWithResult(requete, resultat, nb) Then
             ' No match gives an empty list. Nothing is reserved for a failed query.
             If nb = 0 Then Return listClients
             Do While Not resultat.EOF
@@ -1405,8 +1403,7 @@ Public Class GMClient
             requete &= " WHERE CompanyCode" & BadgeHisto.CompanyCode.VBtoSQLEgal
             requete &= " AND Client_Code" & BadgeHisto.Client_Code.VBtoSQLEgal
 
-            Dim resultat As Boolean = MyMDB.ExecuteQueryWithResult(requete, myResult, nbResultats)
-            If (resultat) AndAlso (nbResultats = 1) AndAlso (myResult.rdoColumns("Quantity").Value = 0) Then
+            If (MyMDB.ExecuteQueryWithResult(requete, myResult, nbResultats)) AndAlso (nbResultats = 1) AndAlso (myResult.rdoColumns("Quantity").Value = 0) Then
                 BadgeHisto.Favourite.Value = True
             End If
         End If
@@ -2582,8 +2579,7 @@ LBL_IsPhotoExist:
             filteredObjectsNumber = 0
             ' WHERE 1=2 returns no rows but still gives the table its column layout, so the
             ' captions below can be set.
-            Dim requeteFinale As String = basicClientSelectClause.ToString + " FROM " + clientsViewName + " WHERE 1=2"
-            If Not GGlobal.GGCI.ExecuteQueryWithResultNoNbr(requeteFinale, table) Then Return False
+            If Not GGlobal.GGCI.ExecuteQueryWithResultNoNbr(basicClientSelectClause.ToString + " FROM " + clientsViewName + " WHERE 1=2", table) Then Return False
         End If
 
         'Mise à jour des libellés du DataTable client
@@ -3366,8 +3362,7 @@ LBL_IsPhotoExist:
         requete &= " WHERE CompanyCode" & Client.CompanyCode.VBtoSQLEgal
         requete &= " AND ClientCode" & Client.Code.VBtoSQLEgal
         Dim myResult As GMDBResultSet = Nothing
-        Dim resultat As Boolean = GGlobal.GGCI.ExecuteQueryWithResultNoNbr(requete, myResult)
-        If resultat Then
+        If GGlobal.GGCI.ExecuteQueryWithResultNoNbr(requete, myResult) Then
             If Not myResult.EOF Then
                 If Not IsDBNull(myResult.rdoColumns("Qty").Value) Then exists = CInt(myResult.rdoColumns("Qty").Value) <> 0
             End If
@@ -3390,8 +3385,7 @@ LBL_IsPhotoExist:
         requete &= " AND MilesOwner_CompanyCode IS NULL"
         requete &= " AND MilesOwner_Code IS NULL"
         Dim myResult As GMDBResultSet = Nothing
-        Dim resultat As Boolean = GGlobal.GGCI.ExecuteQueryWithResultNoNbr(requete, myResult)
-        If resultat Then
+        If GGlobal.GGCI.ExecuteQueryWithResultNoNbr(requete, myResult) Then
             If Not myResult.EOF Then
                 If Not IsDBNull(myResult.rdoColumns("Qty").Value) Then exists = CInt(myResult.rdoColumns("Qty").Value) <> 0
             End If
@@ -3414,8 +3408,7 @@ LBL_IsPhotoExist:
         requete &= " AND MilesOwner_CompanyCode IS NOT NULL"
         requete &= " AND MilesOwner_Code IS NOT NULL"
         Dim myResult As GMDBResultSet = Nothing
-        Dim resultat As Boolean = GGlobal.GGCI.ExecuteQueryWithResultNoNbr(requete, myResult)
-        If resultat Then
+        If GGlobal.GGCI.ExecuteQueryWithResultNoNbr(requete, myResult) Then
             If Not myResult.EOF Then
                 If Not IsDBNull(myResult.rdoColumns("Qty").Value) Then exists = CInt(myResult.rdoColumns("Qty").Value) <> 0
             End If
@@ -3444,8 +3437,7 @@ LBL_IsPhotoExist:
         requete &= " AND MilesOwner_Code IS NULL"
         Dim nb As Integer = 0
         Dim myResult As GMDBResultSet = Nothing
-        Dim resultat As Boolean = GGlobal.GGCI.ExecuteQueryWithResult(requete, myResult, nb)
-        If resultat Then
+        If GGlobal.GGCI.ExecuteQueryWithResult(requete, myResult, nb) Then
             result = nb
             If Not myResult.EOF Then
                 If Not IsDBNull(myResult.rdoColumns("ContractCC").Value) Then contractCompanyCode = myResult.rdoColumns("ContractCC").Value
@@ -3481,8 +3473,7 @@ LBL_IsPhotoExist:
         requete &= " AND MilesOwner_Code IS NOT NULL"
         Dim nb As Integer = 0
         Dim myResult As GMDBResultSet = Nothing
-        Dim resultat As Boolean = GGlobal.GGCI.ExecuteQueryWithResult(requete, myResult, nb)
-        If resultat Then
+        If GGlobal.GGCI.ExecuteQueryWithResult(requete, myResult, nb) Then
             result = nb
             If Not myResult.EOF Then
                 If Not IsDBNull(myResult.rdoColumns("OwnerCompanyCode").Value) Then ownerCompanyCode = myResult.rdoColumns("OwnerCompanyCode").Value
@@ -3652,8 +3643,7 @@ LBL_IsPhotoExist:
         requete &= " AND ClientCode" & Client.Code.VBtoSQLEgal
         requete &= " AND InsertDate < " & minDate.DateTimeVBtoSQL(GGlobal.GGCI.BaseType)
         Dim myResult As GMDBResultSet = Nothing
-        Dim resultat As Boolean = GGlobal.GGCI.ExecuteQueryWithResultNoNbr(requete, myResult)
-        If resultat Then
+        If GGlobal.GGCI.ExecuteQueryWithResultNoNbr(requete, myResult) Then
             If Not myResult.EOF Then
                 If Not IsDBNull(myResult.rdoColumns("Qty").Value) Then result = myResult.rdoColumns("Qty").Value
             End If
