@@ -132,12 +132,12 @@ Friend Class GSViewSupport
     Private _ReaderSource As GDevice.PrinterSource = Nothing
 
     Public Sub New(ByVal support As GData.GSupport,
-                   ByVal printer As GDevice.GReader,
-                   ByVal printerSource As GDevice.PrinterSource)
+                   ByVal reader As GDevice.GReader,
+                   ByVal readerSource As GDevice.PrinterSource)
 
         _Support = support
-        _Reader = printer
-        _ReaderSource = printerSource
+        _Reader = reader
+        _ReaderSource = readerSource
     End Sub
 
     Public Sub New(ByVal support As GData.GSupport)
@@ -295,9 +295,9 @@ Friend Class GSViewSupport
         ' Every printer-backed reader is deleted before the loop below, so only the supports
         ' that still name a printer bring one back. Barcode and magnetic-track readers are
         ' left in place.
-        For Each printer As GDevice.GReader In GDevice.GReader.GetAllReaders()
-            If printer.ReaderType.Code = GDevice.GDeclaration.EReaderType.Printer Then
-                printer.Delete()
+        For Each existingReader As GDevice.GReader In GDevice.GReader.GetAllReaders()
+            If existingReader.ReaderType.Code = GDevice.GDeclaration.EReaderType.Printer Then
+                existingReader.Delete()
             End If
         Next
         For Each sup As GSViewSupport In supports
