@@ -138,14 +138,14 @@ Friend Class frmDevice
     End Sub
 
     Public Sub mnuWindowCloseAll_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuWindowCloseAll.Click
-        Dim h As Boolean
+        Dim returnListWasOn As Boolean
         Dim lIndex As Integer
 
         ' ReturnList is switched off while the children close, and switched back on only if it was
         ' on before.
         If GGlobal.UI.ReturnList Then
             GGlobal.UI.ReturnList = False
-            h = True
+            returnListWasOn = True
         End If
         ' The count is read once, before the loop, and the first item is closed on every pass. The
         ' list only empties if closing a child also removes it from MDIs; otherwise the same
@@ -153,7 +153,7 @@ Friend Class frmDevice
         For lIndex = 1 To MDIs.Count
             MDIs.Item(1).Close()
         Next
-        If h Then GGlobal.UI.ReturnList = True
+        If returnListWasOn Then GGlobal.UI.ReturnList = True
     End Sub
     ''' <summary>
     ''' Each value is a message id in MyDomain, starting at 1, so inserting a member shifts every
