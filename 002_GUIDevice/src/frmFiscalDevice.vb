@@ -129,7 +129,7 @@ Public Class frmFiscalDevice
 
     End Sub
 
-    Private Sub frmCashDrawer_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub frmFiscalDevice_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         Dim res As Integer
 
@@ -165,21 +165,21 @@ Public Class frmFiscalDevice
 
     Private Sub cmdServiceDialog_Click(sender As System.Object, e As System.EventArgs) Handles cmdServiceDialog.Click
 
-        Dim fre As ServiceLevel
+        Dim level As ServiceLevel
 
         If chkEnabled.Checked Then
 
             If GGlobal.UI.Cashier.IsAdmin Then
 
-                fre = ServiceLevel.Admin
+                level = ServiceLevel.Admin
 
             Else
 
-                fre = ServiceLevel.User
+                level = ServiceLevel.User
 
             End If
 
-            GDev.FiscalDevice.Adapter.StartServiceDialog(Me.Handle, fre)
+            GDev.FiscalDevice.Adapter.StartServiceDialog(Me.Handle, level)
 
         End If
 

@@ -76,7 +76,7 @@ Friend Class frmWinPrinters
     ''' Only a changed selection by a writable user is checked. When closing by Cancel or the
     ''' window, answering No keeps the form open and Yes closes without saving.
     ''' </summary>
-    Private Sub frmSupportList_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frmWinPrinters_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         Dim Ask As Boolean
         Ask = True
         If Modify And Not ReadOnlyUser Then
