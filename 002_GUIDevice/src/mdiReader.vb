@@ -294,21 +294,21 @@ Friend Class mdiReader
 
     Private Function GetParamTC42() As String
         Dim ret As String
-        Dim prevP As String
+        Dim parity As String
 
         ' Produces the format read back by SetParamTC42, for example "COM1,9600,N,8,1".
         ret = Mid(CmbPortS.Text, 1, Len(CmbPortS.Text)) & ","
         ret = ret & CmbSpeed.Text & ","
         Select Case CmbParity.Text
             Case GGlobal.MMessage.FindMessage(14, ELabel.ECMBParityN)
-                prevP = "N"
+                parity = "N"
             Case GGlobal.MMessage.FindMessage(14, ELabel.ECMBParityE)
-                prevP = "E"
+                parity = "E"
             ' Any text other than the N and E labels, including empty, is written as "O".
             Case Else
-                prevP = "O"
+                parity = "O"
         End Select
-        ret = ret & prevP & ","
+        ret = ret & parity & ","
         ret = ret & CmbWordLenght.Text & ","
         ret = ret & CmbStopbit.Text
 
@@ -545,7 +545,7 @@ Friend Class mdiReader
 
     'optConnect : Controls which line is visible
     Private Sub UpdateContext(Optional ByRef Index As Short = -1)
-        Dim VisibleQuestion As Boolean
+        Dim fieldsValid As Boolean
 
         ' Read-only users keep the designer visibility and the disabled OK button.
         If GGlobal.ReadOnlyUser Then Exit Sub
@@ -585,25 +585,25 @@ Friend Class mdiReader
                 fraPrinter.Visible = False
         End Select
         'Enable or disable display
-        VisibleQuestion = True
+        fieldsValid = True
 
         Select Case ContextIndex
             Case OPT_Parallel
-                VisibleQuestion = VisibleQuestion And CmbPortP.Text <> ""
+                fieldsValid = fieldsValid And CmbPortP.Text <> ""
             Case OPT_Serial
-                VisibleQuestion = VisibleQuestion And CmbPortS.Text <> ""
-                VisibleQuestion = VisibleQuestion And Me.CmbSpeed.Text <> ""
-                VisibleQuestion = VisibleQuestion And Me.CmbParity.Text <> ""
-                VisibleQuestion = VisibleQuestion And Me.CmbWordLenght.Text <> ""
-                VisibleQuestion = VisibleQuestion And Me.CmbStopbit.Text <> ""
+                fieldsValid = fieldsValid And CmbPortS.Text <> ""
+                fieldsValid = fieldsValid And Me.CmbSpeed.Text <> ""
+                fieldsValid = fieldsValid And Me.CmbParity.Text <> ""
+                fieldsValid = fieldsValid And Me.CmbWordLenght.Text <> ""
+                fieldsValid = fieldsValid And Me.CmbStopbit.Text <> ""
             Case OPT_Printer
-                VisibleQuestion = VisibleQuestion And cmbPrinters.SelectedIndex >= 0
+                fieldsValid = fieldsValid And cmbPrinters.SelectedIndex >= 0
         End Select
 
-        VisibleQuestion = VisibleQuestion And GNumTimeOut.Text <> ""
+        fieldsValid = fieldsValid And GNumTimeOut.Text <> ""
         ' OK needs every field that the chosen connection uses, plus a timeout. Keyboard and disk
         ' need only the timeout.
-        cmdOK.Enabled = VisibleQuestion
+        cmdOK.Enabled = fieldsValid
     End Sub
 
     ' loads combos
