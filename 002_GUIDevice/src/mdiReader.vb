@@ -406,7 +406,7 @@ Friend Class mdiReader
             cmdOK.Enabled = False
             ' Read-only users lose the communication tab, and UpdateContext no longer runs for
             ' them, so OK stays disabled.
-            SSTab1.TabPages.RemoveAt(0)
+            SSTab1.TabPages.RemoveAt(TAB_COMMUNICATION)
             chkSwalling.Enabled = False
             GNumTimeOut.Enabled = False
         End If
