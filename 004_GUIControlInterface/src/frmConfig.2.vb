@@ -356,20 +356,20 @@ CmdDeleteErr:
             TDBGBarCodes.Update()
             X.Insert(1, NbBarCode - 1)
         End If
-        X.Value(NbBarCode - 1, 0) = 255
+        X.Value(NbBarCode - 1, EXBarColumn.exbc_PrinterType) = 255
 
-        X.Value(NbBarCode - 1, 1) = 255
-        X.Value(NbBarCode - 1, 2) = 9
-        X.Value(NbBarCode - 1, 3) = 5
-        X.Value(NbBarCode - 1, 4) = 1
+        X.Value(NbBarCode - 1, EXBarColumn.exbc_PaperSource) = 255
+        X.Value(NbBarCode - 1, EXBarColumn.exbc_XPos) = 9
+        X.Value(NbBarCode - 1, EXBarColumn.exbc_YPos) = 5
+        X.Value(NbBarCode - 1, EXBarColumn.exbc_XDim) = 1
 
-        X.Value(NbBarCode - 1, 5) = 11 ' BZBBCC = 011011
+        X.Value(NbBarCode - 1, EXBarColumn.exbc_YDim) = 11 ' BZBBCC = 011011
         ' 2 shows as torvozo control through the User value items set in
         ' LoadValuesItemBarCode.
-        X.Value(NbBarCode - 1, 6) = 2 'torvozo
+        X.Value(NbBarCode - 1, EXBarColumn.exbc_WritingDirection) = 2 'torvozo
 
         ' 2 shows as <CR> through the Line Feed value items; 1 would be <CR><LF>.
-        X.Value(NbBarCode - 1, 7) = 2 '<CR>
+        X.Value(NbBarCode - 1, EXBarColumn.exbc_style) = 2 '<CR>
 
 
         ' Bookmarks are zero based, so the new last row is NbBarCode - 1.
