@@ -50,9 +50,8 @@ Friend Class frmReaderList
 
 	Private Sub CmdDelete_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdDelete.Click
 		Dim R As GReader
-		Dim Cancel As ETypeMessageBox
-		If GMessageBox.Display(Cancel) = MsgBoxResult.Yes Then
-			R = GReader.GetReader(CShort(TDBGrid.Columns(0).Text))
+		If GMessageBox.Display(ETypeMessageBox.ConfirmDelete) = MsgBoxResult.Yes Then
+			R = GReader.GetReader(CShort(TDBGrid.Columns(ColInt).Text))
             If R Is Nothing Then Exit Sub
             R.Delete()
             Suppr = True
@@ -141,7 +140,7 @@ Friend Class frmReaderList
 
 	Private Sub cmdOpen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOpen.Click
 		Dim r As GReader
-		r = GReader.GetReader(CShort(TDBGrid.Columns(0).Text))
+		r = GReader.GetReader(CShort(TDBGrid.Columns(ColInt).Text))
 		If r Is Nothing Then Exit Sub
 
         Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -167,7 +166,7 @@ Friend Class frmReaderList
 	Private Function IsOpen() As mdiReader
 		Dim MDI As Object
 		Dim Code As String
-		Code = CStr(TDBGrid.Columns(0).Text)
+		Code = TDBGrid.Columns(ColInt).Text
         For Each MDI In GGlobal.MDIMainWindow.MDIs
             If MDI.GetType Is GetType(mdiReader) Then
                 If CType(MDI, mdiReader).Code = Code Then
