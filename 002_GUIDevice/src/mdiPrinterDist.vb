@@ -249,11 +249,11 @@ Friend Class mdiPrinterDist
             Dim Conf As New GBasic.GConfig
 
             Conf.Init(GBasicGBGlobal_definst.GB.ConcatDirectoryFile(Connect, "INI\GSeason.ini"))
-            Dim str_val As String = ""
-            Conf.ReadString("Season", "Code", "", str_val, False)
+            Dim seasonCode As String = ""
+            Conf.ReadString("Season", "Code", "", seasonCode, False)
             ' A site with no season code, or with the same code as the active season, is rejected
             ' and nothing is listed.
-            If str_val = "" Or str_val = GBasicGBGlobal_definst.GB.ActiveSeasonCode Then
+            If seasonCode = "" Or seasonCode = GBasicGBGlobal_definst.GB.ActiveSeasonCode Then
                 MsgBox(GGlobal.MMessage.FindMessage(MyDomain, ELabel.ELNotSeason), , GGlobal.MMessage.FindMessage(MyDomain, ELabel.ELNotSeasonTitle))
             Else
                 ' The printer file is looked up under this program's active season code, not the
