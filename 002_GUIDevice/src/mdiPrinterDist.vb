@@ -85,11 +85,11 @@ Friend Class mdiPrinterDist
             '
             '
             If GMaskLib.Text <> "" Then
-                PrinterDist.PrinterName = CStr(GMaskLib.Text)
+                PrinterDist.PrinterName = GMaskLib.Text
             Else
                 ' For "12  Label (3)", Pos is 3 and Pos2 is 11, so the name is Mid(text, 4, 7),
                 ' which is " Label ". The surrounding spaces are kept because nothing trims them.
-                PrinterDist.PrinterName = CStr(Mid(CmbPrinter.Text, Pos + 1, Pos2 - Pos - 1))
+                PrinterDist.PrinterName = Mid(CmbPrinter.Text, Pos + 1, Pos2 - Pos - 1)
             End If
             '
             '
@@ -161,8 +161,8 @@ Friend Class mdiPrinterDist
         For Pos = 0 To CmbPrinter.Items.Count
             ' The LSearch <> "" test stops an empty search from matching when no printer was
             ' found.
-            If LSearch = Microsoft.VisualBasic.Compatibility.VB6.Support.GetItemString(CmbPrinter, CInt(Pos)) And LSearch <> "" Then
-                CmbPrinter.Text = Microsoft.VisualBasic.Compatibility.VB6.Support.GetItemString(CmbPrinter, CInt(Pos))
+            If LSearch = Microsoft.VisualBasic.Compatibility.VB6.Support.GetItemString(CmbPrinter, Pos) And LSearch <> "" Then
+                CmbPrinter.Text = Microsoft.VisualBasic.Compatibility.VB6.Support.GetItemString(CmbPrinter, Pos)
                 ' Setting Pos to Count ends the loop after the first match.
                 Pos = CmbPrinter.Items.Count
             End If
@@ -261,9 +261,7 @@ Friend Class mdiPrinterDist
                 LPrinters = GDevice.GGDevice.FindAllDistantPrinters(GBasicGBGlobal_definst.GB.ConcatDirectoryFile(Connect, "LocalIni\" & GBasicGBGlobal_definst.GB.ActiveSeasonCode & "\GDevice.ini"))
 
                 For Each LPrinter As GDevice.GPrinter In LPrinters
-                    Dim LtxtTmp As String
-                    LtxtTmp = LPrinter.LocalPrinterCode & "  " & GBasicGBGlobal_definst.GB.Tabul(LPrinter.PrinterType.Label, NBSPACE) & " (" & LPrinter.PrinterTypeCode & ")"
-                    CmbPrinter.Items.Add(LtxtTmp)
+                    CmbPrinter.Items.Add(LPrinter.LocalPrinterCode & "  " & GBasicGBGlobal_definst.GB.Tabul(LPrinter.PrinterType.Label, NBSPACE) & " (" & LPrinter.PrinterTypeCode & ")")
                 Next
 
                 If CmbPrinter.Items.Count > 0 Then
