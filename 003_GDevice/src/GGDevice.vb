@@ -237,7 +237,7 @@ Public Class GGDevice
            Dim File As System.IO.StreamWriter
            Dim Path As String
            Dim SaveLine As String
-           Dim IPrinter As Integer
+           Dim ILink As Integer
            Dim IPaper As Integer
            Dim GCam As GCamera
            Dim GPrinter As GPrinter
@@ -392,8 +392,8 @@ Public Class GGDevice
            ' Payment lines are numbered from 1 while PaymentLinks starts at 0. With 2 links the
            ' file gets NbPayments=2, Payment1 and Payment2.
            SaveLine = SaveLine & "NbPayments=" & GPT.PaymentLinks.Length & vbCrLf
-           For IPrinter = 0 To GPT.PaymentLinks.Length - 1
-               SaveLine = SaveLine & "Payment" & CStr(IPrinter + 1) & "=" & GPT.PaymentLinks(IPrinter).G7Type & "," & GPT.PaymentLinks(IPrinter).PTMode & vbCrLf
+           For ILink = 0 To GPT.PaymentLinks.Length - 1
+               SaveLine = SaveLine & "Payment" & CStr(ILink + 1) & "=" & GPT.PaymentLinks(ILink).G7Type & "," & GPT.PaymentLinks(ILink).PTMode & vbCrLf
            Next
            File.WriteLine(SaveLine)
 
@@ -562,18 +562,18 @@ ErrEnd:
        Public Function MakeItemListPaperSource() As GBasic.GItemList
 
            Dim ItemList As New GBasic.GItemList(False, False)
-           Dim MMessage As New GBasic.GMessage
+           Dim Message As New GBasic.GMessage
            Dim Code As Short = 12
            Dim FirstOk As Boolean
            Dim Item As GBasic.GItem
 
-           FirstOk = GGlobal.MMessage.FindFirstMessage(Code, MMessage)
+           FirstOk = GGlobal.MMessage.FindFirstMessage(Code, Message)
            While FirstOk
                Item = New GBasic.GItem
-               Item.Code = MMessage.Code.ToString
-               Item.Label = MMessage.Message
+               Item.Code = Message.Code.ToString
+               Item.Label = Message.Message
                ItemList.Add(Item)
-               FirstOk = GGlobal.MMessage.FindNextMessage(MMessage)
+               FirstOk = GGlobal.MMessage.FindNextMessage(Message)
            End While
 
            Return ItemList
@@ -643,8 +643,8 @@ ErrEnd:
                If Tab.GetUpperBound(0) <> 0 OrElse Tab(0) <> "" Then
                    Label = Tab(0)
                    Try
-                       For Each defaultPrinter In System.Drawing.Printing.PrinterSettings.InstalledPrinters
-                           Dim printerName As String = CStr(defaultPrinter)
+                       For Each installedPrinter In System.Drawing.Printing.PrinterSettings.InstalledPrinters
+                           Dim printerName As String = CStr(installedPrinter)
                            ' The match ignores case. The config spelling is kept as the name.
                            If String.Compare(Label, printerName, True) = 0 Then
                                'We compare found driver with labels kept on config file
@@ -788,23 +788,23 @@ ErrEnd:
        Public Function MakeItemListManufacturers(withCode As Boolean) As GBasic.GItemList
 
            Dim ItemList As New GBasic.GItemList(False, False)
-           Dim MMessage As New GBasic.GMessage
+           Dim Message As New GBasic.GMessage
            Dim Code As Short = 22
            Dim FirstOk As Boolean
            Dim Item As GBasic.GItem
 
-           FirstOk = GGlobal.MMessage.FindFirstMessage(Code, MMessage)
+           FirstOk = GGlobal.MMessage.FindFirstMessage(Code, Message)
            While FirstOk
                Item = New GBasic.GItem
-               Item.Code = MMessage.Code.ToString
+               Item.Code = Message.Code.ToString
                If withCode Then
-                   Item.Label = $"{Item.Code.PadLeft(2)} {MMessage.Message}"
+                   Item.Label = $"{Item.Code.PadLeft(2)} {Message.Message}"
                Else
-                   Item.Label = MMessage.Message
+                   Item.Label = Message.Message
                End If
 
                ItemList.Add(Item)
-               FirstOk = GGlobal.MMessage.FindNextMessage(MMessage)
+               FirstOk = GGlobal.MMessage.FindNextMessage(Message)
            End While
 
            Return ItemList
@@ -853,14 +853,14 @@ ErrEnd:
            Catch ex As Exception
                Return False
            End Try
-           Dim temp = Value.Substring(EndIndex + 1)
+           Dim serialAndCheck = Value.Substring(EndIndex + 1)
            ' A second dash starts the check digit, which is dropped. Without one, the rest of the
            ' text is the serial number.
-           startIndex = temp.IndexOf("-")
+           startIndex = serialAndCheck.IndexOf("-")
            If startIndex >= 0 Then
-               SerialNumber = temp.Substring(0, startIndex)
+               SerialNumber = serialAndCheck.Substring(0, startIndex)
            Else
-               SerialNumber = temp
+               SerialNumber = serialAndCheck
            End If
            Return True
        End Function
@@ -894,21 +894,21 @@ ErrEnd:
        Public Function MakeErrorItemList() As GBasic.GItemList
 
            Dim ItemList As New GBasic.GItemList(False, False)
-           Dim MMessage As New GBasic.GMessage
+           Dim Message As New GBasic.GMessage
            Dim Code As Short = 0
            Dim FirstOk As Boolean
            Dim Item As GBasic.GItem
 
-           FirstOk = GGlobal.MMessage.FindFirstMessage(Code, MMessage)
+           FirstOk = GGlobal.MMessage.FindFirstMessage(Code, Message)
            While FirstOk
                ' Codes 17, 18 and 19 of message group 0 are left out of the list.
-               If MMessage.Code <> 17 _
-                   AndAlso MMessage.Code <> 18 _
-                   AndAlso MMessage.Code <> 19 Then
-                   Item = New GBasic.GItem(MMessage.Code.ToString, "", MMessage.Message)
+               If Message.Code <> 17 _
+                   AndAlso Message.Code <> 18 _
+                   AndAlso Message.Code <> 19 Then
+                   Item = New GBasic.GItem(Message.Code.ToString, "", Message.Message)
                    ItemList.Add(Item)
                End If
-               FirstOk = GGlobal.MMessage.FindNextMessage(MMessage)
+               FirstOk = GGlobal.MMessage.FindNextMessage(Message)
            End While
 
            Return ItemList
