@@ -30,17 +30,17 @@ Friend Class frmHS2Data
     Const USE_OTHER_SUPLLIERS As Boolean = False
     Dim Modify As Boolean
     Private bLoaded As Boolean
-    Private Sub SetNodeFont(ByVal node As TreeNode, ByVal bold As Boolean, ByVal applyToParents As Boolean)
+    Private Sub SetNodePendingMark(ByVal node As TreeNode, ByVal pending As Boolean, ByVal applyToParents As Boolean)
         ' Pending changes are shown by a leading "*" in the text. TrimStart drops every leading
         ' "*", so repeated calls never stack them. Clearing with applyToParents False leaves the
         ' ancestors marked.
         Dim s As String = node.Text.TrimStart("*"c)
-        If bold Then
+        If pending Then
             s = "*" + s
         End If
         node.Text = s
         If applyToParents And node.Parent IsNot Nothing Then
-            SetNodeFont(node.Parent, bold, True)
+            SetNodePendingMark(node.Parent, pending, True)
         End If
     End Sub
     Private Sub AddAllChildren(ByVal coll As List(Of TreeNode), ByVal root As TreeNode)
@@ -84,8 +84,8 @@ Friend Class frmHS2Data
         If Not HS2.IsConfigOK() Then
             If Cashier.Allow("SHS2ConfigUpdate") Then
                 If GUI.GMessageBox.Question(MMessage.FindMessage(MyDomain, ELabel.EmsgBadConfig), MMessage.FindMessage(MyDomain, ELabel.EtitleBadConfig), MsgBoxStyle.OkOnly) = MsgBoxResult.Yes Then
-                    Dim fld As New frmConfig
-                    fld.ShowDialog()
+                    Dim frm As New frmConfig
+                    frm.ShowDialog()
                 End If
             Else
                 GUI.GMessageBox.Exclamation(MMessage.FindMessage(MyDomain, ELabel.EmsgConfigCantBeModified), MMessage.FindMessage(MyDomain, ELabel.EtitleBadConfig))
@@ -153,7 +153,7 @@ Friend Class frmHS2Data
                                 ' If row is for ticket, we shouldn't send it to hs2, if is for moreinfo, we should it
                                 UpdateServer = (Not bVT)
                                 EACAction = EACHS2Action.eAHS2Modify
-                                SetNodeFont(node, False, False)
+                                SetNodePendingMark(node, False, False)
                             End If
                         ElseIf bshift Then
                             'NOTE: For debugging purposes, allow to send "unmodified" records to server
@@ -167,7 +167,7 @@ Friend Class frmHS2Data
                         ' If row is for ticket, we shouldn't send it to hs2, if is for moreinfo, we should it
                         UpdateServer = (Not bVT)
                         EACAction = EACHS2Action.eAHS2Add
-                        SetNodeFont(node, False, False)
+                        SetNodePendingMark(node, False, False)
                     End If
 
                 Else
@@ -365,7 +365,7 @@ Friend Class frmHS2Data
                 ' Modify is set so Send is enabled.
                 If Not bFound And node.Parent.Checked Then  'Created not selected and its parent nod is selected one.
                     bFound = True
-                    SetNodeFont(node, True, True)
+                    SetNodePendingMark(node, True, True)
                     Modify = True
                     UpdateContext()
 
@@ -375,7 +375,7 @@ Friend Class frmHS2Data
                     If (InStr(node.Text, ":") = 0 And Not CStr(node.Text) = CStr(g7.G7Label.Value)) Or _
                         ((InStr(node.Text, ":") > 0) And Not CStr(Mid(node.Text, InStr(node.Text, ":") + 2)) = CStr(g7.G7Label.Value)) Then
                         bFound = True
-                        SetNodeFont(node, True, True)
+                        SetNodePendingMark(node, True, True)
                         Modify = True
                         UpdateContext()
                     End If
