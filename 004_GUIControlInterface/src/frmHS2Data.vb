@@ -109,8 +109,7 @@ Friend Class frmHS2Data
                 End If
             End If
 
-            Dim coll As List(Of TreeNode) = GetAllChildren(rnode)
-            For Each node As TreeNode In coll
+            For Each node As TreeNode In GetAllChildren(rnode)
                 Dim UpdateServer As Boolean = False
                 ' Nodes directly under the Validity_Type or Additional_Attribute roots are saved
                 ' locally but never added to the server request. Their children still are.
@@ -147,7 +146,7 @@ Friend Class frmHS2Data
 
                 If node.Checked Then
                     If g7.Find(Company.Code, Category, Code) Then
-                        If Not CStr(cpLabel) = CStr(g7.G7Label.Value) Then
+                        If Not cpLabel = CStr(g7.G7Label.Value) Then
                             g7.G7Label.Value = cpLabel
                             If g7.Update Then
                                 ' If row is for ticket, we shouldn't send it to hs2, if is for moreinfo, we should it
@@ -268,9 +267,7 @@ Friend Class frmHS2Data
     Private Sub AddValidityNodes(ByVal root As TreeNode)
         AddListNodes(root, GData.GUnit.MakeItemListWithoutCode(Company, False))
 
-        Dim list As GBasic.GItemList = GData.GTicket.MakeItemListUnitAndUsage(Company, False, False)
-
-        For Each item As GBasic.GItem In list
+        For Each item As GBasic.GItem In GData.GTicket.MakeItemListUnitAndUsage(Company, False, False)
             ' A validity item is placed under the unit whose code equals its first character.
             ' Items with no matching unit node are dropped.
             Dim nodes() As TreeNode = root.Nodes.Find(root.Name + "-" + item.Code(0), False)
@@ -350,8 +347,7 @@ Friend Class frmHS2Data
 
             rnode.Checked = g7.Find(Company.Code, rnode.Name, "*")
 
-            Dim coll As List(Of TreeNode) = GetAllChildren(rnode)
-            For Each node As TreeNode In coll
+            For Each node As TreeNode In GetAllChildren(rnode)
                 Category = node.Parent.Name
                 If InStr(Category, "Validity_Type") > 0 Then Category = "Validity_Type"
 
@@ -372,8 +368,8 @@ Friend Class frmHS2Data
                 ElseIf bFound Then
                     ' A stored row whose label differs from the current node text is also marked
                     ' pending.
-                    If (InStr(node.Text, ":") = 0 And Not CStr(node.Text) = CStr(g7.G7Label.Value)) Or _
-                        ((InStr(node.Text, ":") > 0) And Not CStr(Mid(node.Text, InStr(node.Text, ":") + 2)) = CStr(g7.G7Label.Value)) Then
+                    If (InStr(node.Text, ":") = 0 And Not node.Text = CStr(g7.G7Label.Value)) Or _
+                        ((InStr(node.Text, ":") > 0) And Not Mid(node.Text, InStr(node.Text, ":") + 2) = CStr(g7.G7Label.Value)) Then
                         bFound = True
                         SetNodePendingMark(node, True, True)
                         Modify = True
