@@ -532,8 +532,7 @@ Friend Class frmControlInterface
             New GReportField("Label", 40, StringAlignment.Near, FindMsg(ELabel.rptSDCashDeskLabel)),
             New GReportField("SDDomainLabel", 40, StringAlignment.Near, FindMsg(ELabel.rptSDDomainLabel))
         })
-        Dim txt As String = rptb.Build(CdList)
-        GUI.frmDisplayText.Show(FindMsg(ELabel.rptOccPublicKeysTitle), txt, New GUI.DisplayTextOptions(True))
+        GUI.frmDisplayText.Show(FindMsg(ELabel.rptOccPublicKeysTitle), rptb.Build(CdList), New GUI.DisplayTextOptions(True))
     End Sub
 
     Private Sub mnuOccCashDeskMap_Click(sender As Object, e As EventArgs) Handles mnuOccCashDeskMap.Click
