@@ -129,7 +129,7 @@ Public Class frmDTADisplay
     End Sub
 
     Private Sub ExportB2B()
-        Dim it As Integer = 0
+        Dim nbContractCustomers As Integer = 0
         Dim Res As Boolean
 
         If (DTALink.GDTAImp.ConnectContact()) Then
@@ -143,13 +143,13 @@ Public Class frmDTADisplay
             ' bar before any transfer starts.
             Res = GData.GContractCustomerCollection.GetInstance().FindFirstContractCustomer(GGlobal.UI.Company, True, objContr)
             Do While (Res)
-                it = it + 1
+                nbContractCustomers = nbContractCustomers + 1
                 Res = GData.GContractCustomerCollection.GetInstance().FindNextContractCustomer(objContr)
             Loop
 
             'Init PrgBar
             PrgBar.Value = 0
-            PrgBar.Maximum = it
+            PrgBar.Maximum = nbContractCustomers
             PrgBar.Step = 1
 
             ' The search restarts from the first customer, reusing objContr from the counting
@@ -167,7 +167,7 @@ Public Class frmDTADisplay
             Loop
 
             ' A zero count means the first search found no customer for this company.
-            If (it = 0) Then
+            If (nbContractCustomers = 0) Then
                 txtProcess.AppendText(GGlobal.MMessage.FindMessage(MyDomain, Me.ELabel.lblNoB2B) & ControlChars.NewLine & ControlChars.NewLine)
             Else
                 txtProcess.AppendText(GGlobal.MMessage.FindMessage(MyDomain, Me.ELabel.lblB2BEndSuccessful) & ControlChars.NewLine & ControlChars.NewLine)
