@@ -201,7 +201,7 @@ Module GGlobal
         Dim comp As New GACSkiCompany
         Dim allDom() As GACSkiDomain = Nothing
 
-        If comp.Find(UI.Company.Code) AndAlso dom.Find(CShort(comp.SDCompanyCode)) Then
+        If comp.Find(UI.Company.Code) AndAlso dom.Find(comp.SDCompanyCode) Then
             Return dom.SDDomainCode
         Else
             allDom = GACSkiDomain.GetAllDomains
