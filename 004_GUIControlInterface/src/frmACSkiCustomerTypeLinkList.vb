@@ -212,62 +212,62 @@ Friend Class frmACSkiCustomerTypeLinkList
 	
 	
 	Private Sub cmdPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdPrint.Click
-		Dim tmpW As New GUI.GReportDoc
-		Dim sql As String
+		Dim Report As New GUI.GReportDoc
+		Dim SelectionFormula As String
 		Dim ReportFile As String = Nothing
 		
 		
 		Cursor = System.Windows.Forms.Cursors.WaitCursor
 		
-		tmpW.Reset()
+		Report.Reset()
 		
 		' This is a report selection formula using {Table.Field} syntax, not SQL. Single quotes
 		' are doubled so the text stays inside its literal.
-		sql = "{ACSkiCustomerType.SDDomainCode} = " & CInt(GcboDomain.BoundText)
-		If mskCC.Text <> "" Then sql = sql & " AND {ACSkiCustomerTypeLink.GContractCustomer_Code} LIKE '" & Replace(mskCC.Text, "'", "''") & "'"
-		If mskCC_Comp.Text <> "" Then sql = sql & " AND {ACSkiCustomerTypeLink.GContractCustomer_CompanyCode} = '" & Replace(mskCC_Comp.Text, "'", "''") & "'"
-		If mskPG.Text <> "" Then sql = sql & " AND {ACSkiCustomerTypeLink.GPriceGroup_Code} LIKE '" & Replace(mskPG.Text, "'", "''") & "'"
-		If mskPG_Comp.Text <> "" Then sql = sql & " AND {ACSkiCustomerTypeLink.GPriceGroup_CompanyCode} = '" & Replace(mskPG_Comp.Text, "'", "''") & "'"
-		If mskP.Text <> "" Then sql = sql & " AND {ACSkiCustomerTypeLink.GProductType_Code} LIKE '" & Replace(mskP.Text, "'", "''") & "'"
-		If mskP_Comp.Text <> "" Then sql = sql & " AND {ACSkiCustomerTypeLink.GProductType_CompanyCode} = '" & Replace(mskP_Comp.Text, "'", "''") & "'"
-		If mskC.Text <> "" Then sql = sql & " AND {ACSkiCustomerTypeLink.GCustomerType_Code} LIKE '" & Replace(mskC.Text, "'", "''") & "'"
-		If mskC_Comp.Text <> "" Then sql = sql & " AND {ACSkiCustomerTypeLink.GCustomerType_CompanyCode} = '" & Replace(mskC_Comp.Text, "'", "''") & "'"
-		If mskMI.Text <> "" Then sql = sql & " AND {ACSkiCustomerTypeLink.GMoreInfo_Code} LIKE '" & Replace(mskMI.Text, "'", "''") & "'"
-		If mskMI_Comp.Text <> "" Then sql = sql & " AND {ACSkiCustomerTypeLink.GMoreInfo_CompanyCode} = '" & Replace(mskMI_Comp.Text, "'", "''") & "'"
-		If mskSDCode.Text <> "" Then sql = sql & " AND {ACSkiCustomerType.SDCode} LIKE '" & Replace(mskSDCode.Text, "'", "''") & "'"
-		tmpW.SelectionFormula = sql
+		SelectionFormula = "{ACSkiCustomerType.SDDomainCode} = " & CInt(GcboDomain.BoundText)
+		If mskCC.Text <> "" Then SelectionFormula = SelectionFormula & " AND {ACSkiCustomerTypeLink.GContractCustomer_Code} LIKE '" & Replace(mskCC.Text, "'", "''") & "'"
+		If mskCC_Comp.Text <> "" Then SelectionFormula = SelectionFormula & " AND {ACSkiCustomerTypeLink.GContractCustomer_CompanyCode} = '" & Replace(mskCC_Comp.Text, "'", "''") & "'"
+		If mskPG.Text <> "" Then SelectionFormula = SelectionFormula & " AND {ACSkiCustomerTypeLink.GPriceGroup_Code} LIKE '" & Replace(mskPG.Text, "'", "''") & "'"
+		If mskPG_Comp.Text <> "" Then SelectionFormula = SelectionFormula & " AND {ACSkiCustomerTypeLink.GPriceGroup_CompanyCode} = '" & Replace(mskPG_Comp.Text, "'", "''") & "'"
+		If mskP.Text <> "" Then SelectionFormula = SelectionFormula & " AND {ACSkiCustomerTypeLink.GProductType_Code} LIKE '" & Replace(mskP.Text, "'", "''") & "'"
+		If mskP_Comp.Text <> "" Then SelectionFormula = SelectionFormula & " AND {ACSkiCustomerTypeLink.GProductType_CompanyCode} = '" & Replace(mskP_Comp.Text, "'", "''") & "'"
+		If mskC.Text <> "" Then SelectionFormula = SelectionFormula & " AND {ACSkiCustomerTypeLink.GCustomerType_Code} LIKE '" & Replace(mskC.Text, "'", "''") & "'"
+		If mskC_Comp.Text <> "" Then SelectionFormula = SelectionFormula & " AND {ACSkiCustomerTypeLink.GCustomerType_CompanyCode} = '" & Replace(mskC_Comp.Text, "'", "''") & "'"
+		If mskMI.Text <> "" Then SelectionFormula = SelectionFormula & " AND {ACSkiCustomerTypeLink.GMoreInfo_Code} LIKE '" & Replace(mskMI.Text, "'", "''") & "'"
+		If mskMI_Comp.Text <> "" Then SelectionFormula = SelectionFormula & " AND {ACSkiCustomerTypeLink.GMoreInfo_CompanyCode} = '" & Replace(mskMI_Comp.Text, "'", "''") & "'"
+		If mskSDCode.Text <> "" Then SelectionFormula = SelectionFormula & " AND {ACSkiCustomerType.SDCode} LIKE '" & Replace(mskSDCode.Text, "'", "''") & "'"
+		Report.SelectionFormula = SelectionFormula
 		
-		tmpW.WindowTitle = MMessage.FindMessage(MyDomainReport, ECTLReport.ECTLRTitle)
-		tmpW.ReportTitle = MMessage.FindMessage(MyDomainReport, ECTLReport.ECTLRTitle)
+		Report.WindowTitle = MMessage.FindMessage(MyDomainReport, ECTLReport.ECTLRTitle)
+		Report.ReportTitle = MMessage.FindMessage(MyDomainReport, ECTLReport.ECTLRTitle)
 		
-		tmpW.ParameterFields(0) = "PMulti;" & UI.Company.IsOtherConfigSuppliers.ToString & ";True"
+		Report.ParameterFields(0) = "PMulti;" & UI.Company.IsOtherConfigSuppliers.ToString & ";True"
 		
-		tmpW.Formulas(0) = "FRHNow='" & GB.VBtoCR(MMessage.FindMessage(MyDomainReport, ECTLReport.ECTLREdit)) & " " & Now & "'"
-		tmpW.Formulas(1) = "FHRGCC='" & GB.VBtoCR(MMessage.FindMessage(MyDomainReport, ECTLReport.ECTLRGCC)) & "'"
-		tmpW.Formulas(2) = "FHRGPG='" & GB.VBtoCR(MMessage.FindMessage(MyDomainReport, ECTLReport.ECTLRGPG)) & "'"
-		tmpW.Formulas(3) = "FHRGPT='" & GB.VBtoCR(MMessage.FindMessage(MyDomainReport, ECTLReport.ECTLRGPT)) & "'"
-		tmpW.Formulas(4) = "FHRGCT='" & GB.VBtoCR(MMessage.FindMessage(MyDomainReport, ECTLReport.ECTLRGCT)) & "'"
-		tmpW.Formulas(5) = "FHRGMI='" & GB.VBtoCR(MMessage.FindMessage(MyDomainReport, ECTLReport.ECTLRGMI)) & "'"
-		tmpW.Formulas(6) = "FHRGCTC='" & GB.VBtoCR(MMessage.FindMessage(MyDomainReport, ECTLReport.ECTLRGCTC)) & "'"
-		tmpW.Formulas(7) = "FHRTicketing='" & GB.VBtoCR(MMessage.FindMessage(MyDomainReport, ECTLReport.ECTLRTicketing)) & "'"
-		tmpW.Formulas(8) = "FHRControl='" & GB.VBtoCR(MMessage.FindMessage(MyDomainReport, ECTLReport.ECTLRControl)) & "'"
-		tmpW.Formulas(9) = "FPFCopyRight='" & GB.VBtoCR(GGPL.GetCopyright) & "'"
+		Report.Formulas(0) = "FRHNow='" & GB.VBtoCR(MMessage.FindMessage(MyDomainReport, ECTLReport.ECTLREdit)) & " " & Now & "'"
+		Report.Formulas(1) = "FHRGCC='" & GB.VBtoCR(MMessage.FindMessage(MyDomainReport, ECTLReport.ECTLRGCC)) & "'"
+		Report.Formulas(2) = "FHRGPG='" & GB.VBtoCR(MMessage.FindMessage(MyDomainReport, ECTLReport.ECTLRGPG)) & "'"
+		Report.Formulas(3) = "FHRGPT='" & GB.VBtoCR(MMessage.FindMessage(MyDomainReport, ECTLReport.ECTLRGPT)) & "'"
+		Report.Formulas(4) = "FHRGCT='" & GB.VBtoCR(MMessage.FindMessage(MyDomainReport, ECTLReport.ECTLRGCT)) & "'"
+		Report.Formulas(5) = "FHRGMI='" & GB.VBtoCR(MMessage.FindMessage(MyDomainReport, ECTLReport.ECTLRGMI)) & "'"
+		Report.Formulas(6) = "FHRGCTC='" & GB.VBtoCR(MMessage.FindMessage(MyDomainReport, ECTLReport.ECTLRGCTC)) & "'"
+		Report.Formulas(7) = "FHRTicketing='" & GB.VBtoCR(MMessage.FindMessage(MyDomainReport, ECTLReport.ECTLRTicketing)) & "'"
+		Report.Formulas(8) = "FHRControl='" & GB.VBtoCR(MMessage.FindMessage(MyDomainReport, ECTLReport.ECTLRControl)) & "'"
+		Report.Formulas(9) = "FPFCopyRight='" & GB.VBtoCR(GGPL.GetCopyright) & "'"
 		
 		Call Config.ReadString("ACSkiCustomerTypeLinkList", "Report", "", ReportFile)
-		tmpW.ReportFileName = GB.G7Path & "\" & ReportFile
+		Report.ReportFileName = GB.G7Path & "\" & ReportFile
 		
-		tmpW.WindowState = System.Windows.Forms.FormWindowState.Maximized
-		tmpW.Destination = GUI.GReportViewer.DestinationEnum.Screen
+		Report.WindowState = System.Windows.Forms.FormWindowState.Maximized
+		Report.Destination = GUI.GReportViewer.DestinationEnum.Screen
 		
-		tmpW.Connect = "DSN=" & GGSDC.DSN & ";UID=" & GB.UserName & ";PWD=" & GB.Password & ";"
-		tmpW.SubreportToChange = "Company"
-		tmpW.Connect = "DSN=" & GD.DSN & ";UID=" & GB.UserName & ";PWD=" & GB.Password & ";"
-		tmpW.SubreportToChange = ""
+		Report.Connect = "DSN=" & GGSDC.DSN & ";UID=" & GB.UserName & ";PWD=" & GB.Password & ";"
+		Report.SubreportToChange = "Company"
+		Report.Connect = "DSN=" & GD.DSN & ";UID=" & GB.UserName & ";PWD=" & GB.Password & ";"
+		Report.SubreportToChange = ""
 		
 		' The report sort comes from ReportSort, which MakeReq set, not from the grid directly.
-		tmpW.SortFields(0) = ReportSort
+		Report.SortFields(0) = ReportSort
 		
-		tmpW.Action = 1
+		Report.Action = 1
 		
 		Cursor = System.Windows.Forms.Cursors.Default
 	End Sub
@@ -331,9 +331,7 @@ not_ok:
 	End Sub
 	
 	Private Sub frmACSkiCustomerTypeLinkList_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-		' Inside this method the name Col refers to this array and hides the Col enum. Any enum
-		' use here would need the full name.
-		Dim Col(6) As System.Windows.Forms.Control
+		Dim CodeFilters(6) As System.Windows.Forms.Control
 		Dim Col2(6) As System.Windows.Forms.Control
 		Dim GridColumns(6) As SCol
 		MyForm.Frm = Me
@@ -374,34 +372,34 @@ not_ok:
 		
 		' These column indices must equal the Col enum values, and the DataField names must match
 		' the aliases built in MakeReq.
-		TL.Columns.Item(0).DataField = "GContractCustomer_Code"
-		TL.Columns.Item(2).DataField = "GPriceGroup_Code"
-		TL.Columns.Item(4).DataField = "GProductType_Code"
-		TL.Columns.Item(6).DataField = "GCustomerType_Code"
-		TL.Columns.Item(8).DataField = "MoreInfo"
+		TL.Columns.Item(Col.CCCUST).DataField = "GContractCustomer_Code"
+		TL.Columns.Item(Col.CPGROU).DataField = "GPriceGroup_Code"
+		TL.Columns.Item(Col.CPTYPE).DataField = "GProductType_Code"
+		TL.Columns.Item(Col.CCTYPE).DataField = "GCustomerType_Code"
+		TL.Columns.Item(Col.CMINFO).DataField = "MoreInfo"
 		
-		TL.Columns.Item(1).DataField = "GContractCustomer_CompanyCode"
-		TL.Columns.Item(3).DataField = "GPriceGroup_CompanyCode"
-		TL.Columns.Item(5).DataField = "GProductType_CompanyCode"
-		TL.Columns.Item(7).DataField = "GCustomerType_CompanyCode"
-		TL.Columns.Item(9).DataField = "GMoreInfo_CompanyCode"
+		TL.Columns.Item(Col.CCCUST_COMP).DataField = "GContractCustomer_CompanyCode"
+		TL.Columns.Item(Col.CPGROU_COMP).DataField = "GPriceGroup_CompanyCode"
+		TL.Columns.Item(Col.CPTYPE_COMP).DataField = "GProductType_CompanyCode"
+		TL.Columns.Item(Col.CCTYPE_COMP).DataField = "GCustomerType_CompanyCode"
+		TL.Columns.Item(Col.CMINFO_COMP).DataField = "GMoreInfo_CompanyCode"
 		
-		TL.Columns.Item(10).DataField = "SDCode"
-		TL.Columns.Item(11).DataField = "SDLabel"
-		TL.Columns.Item(12).DataField = "InternalRef"
-		TL.Columns.Item(13).DataField = "ACSkiCustomerType_SDInternalRef"
+		TL.Columns.Item(Col.CSDCODE).DataField = "SDCode"
+		TL.Columns.Item(Col.CLABEL).DataField = "SDLabel"
+		TL.Columns.Item(Col.CNUM).DataField = "InternalRef"
+		TL.Columns.Item(Col.CSDNUM).DataField = "ACSkiCustomerType_SDInternalRef"
 		
 		TL.HeadingStyle.WrapText = True
 		TL.Splits(0).ColumnCaptionHeight = 40
 		
 		
-		Col(0) = mskCC
-		Col(1) = mskPG
-		Col(2) = mskP
-		Col(3) = mskC
-		Col(4) = mskMI
-		Col(5) = mskSDCode
-		Col(6) = GcboCC
+		CodeFilters(0) = mskCC
+		CodeFilters(1) = mskPG
+		CodeFilters(2) = mskP
+		CodeFilters(3) = mskC
+		CodeFilters(4) = mskMI
+		CodeFilters(5) = mskSDCode
+		CodeFilters(6) = GcboCC
 		
 		Col2(0) = mskCC_Comp
 		Col2(1) = mskPG_Comp
@@ -423,10 +421,10 @@ not_ok:
 		
 		' The hidden columns 12 and 13 hold the internal refs. Delete reads column 12 and
 		' double-click reads column 13, so they must stay bound even though they are not shown.
-		TL.Splits(0).DisplayColumns(13).Visible = False
-		TL.Splits(0).DisplayColumns(12).Visible = False
+		TL.Splits(0).DisplayColumns(Col.CSDNUM).Visible = False
+		TL.Splits(0).DisplayColumns(Col.CNUM).Visible = False
 		
-		Call MakeColumnsAndFilters(TL, GridColumns, Col, Col2)
+		Call MakeColumnsAndFilters(TL, GridColumns, CodeFilters, Col2)
 		
 		LoadMessage()
 		
@@ -494,7 +492,7 @@ not_ok:
 	
 	Private Function MakeReq() As String
 		Dim sql As String
-		Dim tmp As String
+		Dim Query As String
 		Dim where As String
 		Dim filter As New GBasic.GBString
 		Dim orderCol As String
@@ -581,7 +579,7 @@ not_ok:
 		' to a NULL value with + could give NULL. For example, code AGE with value 12 shows as
 		' "AGE:12", and AGE with no value shows as "AGE". Both halves reuse the same where, so
 		' every filter applies to both.
-		tmp = sql & ",GMoreInfo_Code + ':' + GMoreInfo_Value as MoreInfo" & where _
+		Query = sql & ",GMoreInfo_Code + ':' + GMoreInfo_Value as MoreInfo" & where _
 		 & " AND GMoreInfo_Value IS NOT NULL" _
 		 & " UNION " & sql & ",GMoreInfo_Code as MoreInfo" & where _
 		 & " AND GMoreInfo_Value IS NULL"
@@ -637,7 +635,7 @@ not_ok:
 				' The ORDER BY comes after the UNION, so it sorts the combined result. It can only
 				' name columns or aliases from the select list, which is why MoreInfo is used and
 				' not GMoreInfo_Code.
-				tmp = tmp & " ORDER BY GProductType_Code,GCustomerType_Code" _
+				Query = Query & " ORDER BY GProductType_Code,GCustomerType_Code" _
 				 & ",GContractCustomer_Code,GPriceGroup_Code,MoreInfo"
 				
 				ReportSort = "{ACSKiCustomerTypeLink.GProductType_Code}"
@@ -645,9 +643,9 @@ not_ok:
 		
 		If orderCol <> "" Then
 			If descOrder Then
-				tmp = tmp & " ORDER BY " & orderCol & " DESC"
+				Query = Query & " ORDER BY " & orderCol & " DESC"
 			Else
-				tmp = tmp & " ORDER BY " & orderCol
+				Query = Query & " ORDER BY " & orderCol
 			End If
 		End If
 		
@@ -655,9 +653,9 @@ not_ok:
 			If descOrder Then
 				' DESC is also applied to the company-code tie-breaker, so a reversed sort
 				' reverses both keys.
-				tmp = tmp & "," & colcomporder & " DESC"
+				Query = Query & "," & colcomporder & " DESC"
 			Else
-				tmp = tmp & "," & colcomporder
+				Query = Query & "," & colcomporder
 			End If
 		End If
 		
@@ -670,7 +668,7 @@ not_ok:
 		End If
 		
 		
-		MakeReq = tmp
+		MakeReq = Query
 	End Function
 	
 	''' <summary>
