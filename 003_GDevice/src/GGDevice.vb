@@ -246,7 +246,6 @@ Public Class GGDevice
            Dim GPT As GPT
            Dim GDisplay As GDisplay
            Dim Companies As New Collection
-           Dim Index As Integer
            Dim comp As System.Collections.Specialized.StringCollection 'Collection of strings distinct
            [Error] = GB.Error
 
@@ -268,9 +267,7 @@ Public Class GGDevice
            comp = GDSupport.GetCompanies
 
            ' Les fournisseurs pour affichage (pas d’impression)
-           Dim GViewP As GDSupportView() = GDSupportView.GetAll
-
-           For Each GViewSupport In GViewP
+           For Each GViewSupport In GDSupportView.GetAll
                If Not comp.Contains(GViewSupport.CompanyCode) Then
                    comp.Add(GViewSupport.CompanyCode)
                End If
@@ -292,8 +289,7 @@ Public Class GGDevice
            'Parameters
            SaveLine = "[Device]" & vbCrLf
            ' Counts the merged list, so it can exceed the number of companies that print.
-           Index = comp.Count
-           SaveLine = SaveLine & "NumberOfCompany=" & Index & vbCrLf
+           SaveLine = SaveLine & "NumberOfCompany=" & comp.Count & vbCrLf
            SaveLine = SaveLine & "NumberOfPrinter=" & GPrinter.GetAllPrinters.Length.ToString & vbCrLf
            SaveLine = SaveLine & "NumberOfReader=" & GReader.GetAllReaders.Length.ToString & vbCrLf
            File.WriteLine(SaveLine)
@@ -887,8 +883,7 @@ ErrEnd:
 
        Public Shared Sub TraceWithRequest(level As GBasicCs.TraceLevel, msg As String, req As GRequest)
            ' The request is traced through a GSerializeRequest wrapper.
-           Dim requestToTrace = New GSerializeRequest(req)
-           TracePrintEngine.PrintObject(level, msg, requestToTrace)
+           TracePrintEngine.PrintObject(level, msg, New GSerializeRequest(req))
        End Sub
 
        Public Function MakeErrorItemList() As GBasic.GItemList
