@@ -46,7 +46,7 @@ Friend Class frmNewACSkiCustomerType
 		Dim SDDomainCode As Short
 		Dim ControlError As GSDControl.GDeclaration.EControlError
 		Dim Found As Boolean
-		Dim Read As Boolean
+		Dim bOk As Boolean
 		
 		Found = True
 		
@@ -61,31 +61,31 @@ Friend Class frmNewACSkiCustomerType
 		If Found Then
 			ACSkiCustomerType.SDInternalRef = SDInternalRef + 1
 			ACSkiCustomerType.SDDomainCode = SDDomainCode
-        ' Both transactions end with the same Read flag, so both commit or both roll back
+        ' Both transactions end with the same bOk flag, so both commit or both roll back
         ' together.
         GGSDC.BeginTransaction()
         GGSD370.BeginTransaction()
 			
-			Read = ACSkiCustomerType.AddNew(False)
+			bOk = ACSkiCustomerType.AddNew(False)
 			
-			If Read Then
-            Read = GGSD370.AddNewCustomerType(ACSkiCustomerType, False)
-				If Not Read Then
+			If bOk Then
+            bOk = GGSD370.AddNewCustomerType(ACSkiCustomerType, False)
+				If Not bOk Then
 					ControlError = GSDControl.GDeclaration.EControlError.ECCDBAdd
 				End If
 			Else
 				ControlError = GSDControl.GDeclaration.EControlError.ECCNotAdd
 			End If
 			
-			GGSDC.EndTransaction(Read)
-			GGSD370.EndTransaction(Read)
+			GGSDC.EndTransaction(bOk)
+			GGSD370.EndTransaction(bOk)
 		Else
 			ControlError = GSDControl.GDeclaration.EControlError.ECCDBAdd
 		End If
 		
-		' Read is still False when the lookup failed, so ECCDBAdd stands. Only a True Read turns
+		' bOk is still False when the lookup failed, so ECCDBAdd stands. Only a True bOk turns
 		' the result into ECCOk.
-		If Read Then
+		If bOk Then
 			ControlError = GSDControl.GDeclaration.EControlError.ECCOk
 		End If
 		
@@ -119,16 +119,16 @@ Friend Class frmNewACSkiCustomerType
 	End Sub
 	
 	Private Sub UpdateContext()
-		Dim InitMode As Boolean
+		Dim bDomainSelected As Boolean
 		
-		InitMode = True
+		bDomainSelected = True
 		
 		If GcboDomain.BoundText = "" Then
-			InitMode = False
+			bDomainSelected = False
 		End If
 		
         ' OK needs a chosen domain and the connect mode.
-        cmdOK.Enabled = InitMode And (GGLOBAL.UI.CurrentMode = GDeclaration.EUIControlMode.EUICMConnect)
+        cmdOK.Enabled = bDomainSelected And (GGLOBAL.UI.CurrentMode = GDeclaration.EUIControlMode.EUICMConnect)
 	End Sub
 	
 	Private Sub GcboDomain_Change(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles GcboDomain.Change
