@@ -35,7 +35,7 @@ Friend Class frmNewACSkiValidity
 		Get
 			If cboLawControl.SelectedItem Is Nothing Then
 				' No selection yields law code 0.
-				Return 0
+				Return GSDControl.GDeclaration.ELawControl.ELCNone
 			Else
 				Return CType(cboLawControl.SelectedItem, GBasic.GMessage).Code
 			End If
@@ -99,11 +99,11 @@ Friend Class frmNewACSkiValidity
 			If VRet Then
 				'Ajoute la validité dans la BDD
 				VRet = GGSD370.AddNewValidity(VValidity, False)
-				' Error 2 covers both a failed database insert and a failed reference lookup;
-				' error 1 means AddNew itself failed.
-				If Not VRet Then EError = 2
+				' ECCDBAdd covers both a failed database insert and a failed reference lookup;
+				' ECCNotAdd means AddNew itself failed.
+				If Not VRet Then EError = GSDControl.GDeclaration.EControlError.ECCDBAdd
 			Else
-				EError = 1
+				EError = GSDControl.GDeclaration.EControlError.ECCNotAdd
 			End If
 			
 			'Ferme la transaction
@@ -112,20 +112,20 @@ Friend Class frmNewACSkiValidity
 			
 		Else
 			'erreur lecture Tsd375 dans le passé GSDC
-			EError = 2
+			EError = GSDControl.GDeclaration.EControlError.ECCDBAdd
 		End If
 		
 		'---------------------------------------------------------------------------------------
 		If VRet Then
-			' EError is only set to a non-zero value on paths where VRet is False, so success
-			' always reaches Case 0.
-			EError = 0
+			' EError is only set to an error value on paths where VRet is False, so success
+			' always reaches ECCOk.
+			EError = GSDControl.GDeclaration.EControlError.ECCOk
 		End If
 		
 		Me.Cursor = Cursors.Default
 		
 		Select Case EError
-			Case 0
+			Case GSDControl.GDeclaration.EControlError.ECCOk
 				'Pas d'erreur: on libére dans VValidity
 				'-----------------------------------------------------
 				'Passage de la référence de l'être de dialogue à la forme courante
@@ -143,7 +143,7 @@ Friend Class frmNewACSkiValidity
 				Me.Close()
 				
 			' On any error the dialog stays open, so the user can retry or cancel.
-			Case 1, 2
+			Case GSDControl.GDeclaration.EControlError.ECCNotAdd, GSDControl.GDeclaration.EControlError.ECCDBAdd
 				GUI.GErrorMessage.Display(GGSDC.Error, False, "", "", Nothing)
 		End Select
 		
