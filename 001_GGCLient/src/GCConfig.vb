@@ -254,7 +254,7 @@ Public Class GCConfig
 				If Not IsDBNull(myRs.rdoColumns.Item("MandatoryFields").Value) Then
 					mvarMandatoryFields = CInt(myRs.rdoColumns.Item("MandatoryFields").Value)
 				Else
-                    mvarMandatoryFields = 1
+                    mvarMandatoryFields = EMandatoryField.EMFName
                 End If
                 mvarQuoteInvoiceTitle.SQLToVB(myRs.rdoColumns.Item("QuoteInvoiceTitle").Value)
                 mvarOrderBodyText.SQLToVB(myRs.rdoColumns.Item("OrderBodyText").Value)
@@ -402,7 +402,7 @@ Public Class GCConfig
                 If Not IsDBNull(myRs.rdoColumns.Item("MandatoryFields").Value) Then
                     mvarMandatoryFields = CInt(myRs.rdoColumns.Item("MandatoryFields").Value)
                 Else
-                    mvarMandatoryFields = 1
+                    mvarMandatoryFields = EMandatoryField.EMFName
                 End If
                 mvarQuoteInvoiceTitle.SQLToVB(myRs.rdoColumns.Item("QuoteInvoiceTitle").Value)
                 mvarOrderBodyText.SQLToVB(myRs.rdoColumns.Item("OrderBodyText").Value)
@@ -834,8 +834,8 @@ Public Class GCConfig
         mvarOStatus_CompanyCode.Value = ""
         mvarOrderPrintingSupport.Value = ""
         mvarOPrintSupport_CompanyCode.Value = ""
-        mvarSmallOrderInvoice = 0
-        mvarBigOrderInvoice = 0
+        mvarSmallOrderInvoice = GData.GDeclaration.EDeliveryNoteProperties.EDNPNone
+        mvarBigOrderInvoice = GData.GDeclaration.EDeliveryNoteProperties.EDNPNone
         mvarOrderInvoiceCopyQuantity = 0
         mvarOrderInvoiceTitle.Value = String.Empty
         mvarFamilyTypeList.Value = ""
