@@ -139,10 +139,6 @@ Public Class GCConfig
 		'#                                                                                               #
 		'#  BUT         :   Recherche la configuration                                             #
 		'#  RETOUR      :   True si Trouve car sinon False                                          #
-		'# ----------------------------------------------------------------------------------------------#
-		'#                                                                                               #
-		'#  HISTO       :   89     31/01/08                                                          #
-		'#                                                                                               #
 		'#################################################################################################
 		Dim mySQL As String
 		Dim myCheck As Boolean
@@ -202,7 +198,6 @@ Public Class GCConfig
 			' TOP 1 returns at most one row, so this branch is the empty-table case. It is
 			' recorded at EPlanified level, while a failed query below is recorded at EAbort.
 			If myNbRows <> 1 Then
-                'Ajout 33927 08/07/2010
                 GGCI.Error.Init(GGlobal.MMessage, 16, 2, GBasic.GDeclaration.EErrorLevel.EPlanified, "GCConfig", "FindConfig")
 				myCheck = False
             Else
@@ -267,7 +262,6 @@ Public Class GCConfig
                 End If
             End If
         Else
-            'Ajout 33927 08/07/2010
             GGCI.Error.Init(GGlobal.MMessage, 16, 2, GBasic.GDeclaration.EErrorLevel.EAbort, "GCConfig", "FindConfig")
         End If
         ' The result set is closed on every path, including when myCheck is False.
@@ -350,7 +344,6 @@ Public Class GCConfig
                     mySQL &= ",NULL,NULL,NULL,NULL,NULL,NULL,NULL,NULL,NULL,NULL,NULL,-1,1,1,NULL,NULL,NULL,NULL,NULL,NULL,NULL,NULL,NULL," & _
                              "NULL,NULL,NULL,NULL,NULL,NULL,0,0,1,NULL,NULL,NULL,NULL,NULL,NULL,NULL,1,NULL,NULL,NULL,0,0)"
                     myCheck = GGCI.ExecuteQuery(mySQL)
-                    'Ajout 33927 08/07/2010
                     GGCI.Error.Init(GGlobal.MMessage, 16, 2, GBasic.GDeclaration.EErrorLevel.EPlanified, "GCConfig", "FindConfig")
                 End If
                 ' The in-memory fields are reset to the class defaults rather than read back from
