@@ -21,9 +21,9 @@ Public Class frmDBList
     Public Shared Function ShowList(ByVal DBGrid As C1.Win.C1TrueDBGrid.C1TrueDBGrid, ByVal title As String, ByVal items As Object(), ByVal defaultItem As Object, ByVal showEmptyString As Boolean) As Object
         Dim li As New frmDBList
         Dim current As Point = GetCurrentCellLocation(DBGrid)
-        CType(li, Form).Text = title
-        CType(li, Form).StartPosition = FormStartPosition.Manual
-        CType(li, Form).SetDesktopLocation(current.X, current.Y)
+        li.Text = title
+        li.StartPosition = FormStartPosition.Manual
+        li.SetDesktopLocation(current.X, current.Y)
         ' lstItems is sorted, so items appear sorted whatever their order in items, and the empty
         ' string sorts first.
         If showEmptyString Then
@@ -38,7 +38,7 @@ Public Class frmDBList
             End If
         End If
         ' Sized after the items are added so PreferredHeight covers all of them.
-        CType(li, Form).ClientSize = New Size(GetCurrentColumnWidth(DBGrid), li.lstItems.PreferredHeight)
+        li.ClientSize = New Size(GetCurrentColumnWidth(DBGrid), li.lstItems.PreferredHeight)
         If li.ShowDialog <> DialogResult.OK Then
             Return Nothing
         Else
@@ -69,7 +69,7 @@ Public Class frmDBList
             ' y is the bottom edge of the current row, so the list opens just below the cell.
             y = .RowTop(.Row) + .RowHeight()
         End With
-        Return DBGrid.PointToScreen(New Point(CInt(x), CInt(y)))
+        Return DBGrid.PointToScreen(New Point(x, y))
     End Function
 
     ''' <summary>
@@ -121,7 +121,7 @@ Public Class frmDBList
     Private Sub lstItems_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles lstItems.KeyPress
         ' Enter arrives as character 13; marking it handled keeps the ListBox from processing it
         ' further.
-        If e.KeyChar = CChar(ChrW(Keys.Enter)) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             e.Handled = True
             ChooseOk()
         End If
