@@ -120,8 +120,7 @@ Public Class frmCashDrawer
 
     Private Sub frmCashDrawer_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Modify And Not GGlobal.ReadOnlyUser Then
-            Dim rep As GUI.GDeclaration.ETypeMessageBox = GUI.GDeclaration.ETypeMessageBox.eModification
-            If GUI.GMessageBox.Display(rep) = MsgBoxResult.No Then e.Cancel = True
+            If GUI.GMessageBox.Display(GUI.GDeclaration.ETypeMessageBox.eModification) = MsgBoxResult.No Then e.Cancel = True
         End If
     End Sub
 

@@ -131,14 +131,11 @@ Public Class frmFiscalDevice
 
     Private Sub frmFiscalDevice_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
-        Dim res As Integer
-
         If Modify And Not GGlobal.ReadOnlyUser Then
 
-            res = GUI.GMessageBox.Display(ETypeMessageBox.EQuestion)
             ' Answering No keeps the dialog open; any other answer lets it close and drops the
             ' changes.
-            If res = MsgBoxResult.No Then
+            If GUI.GMessageBox.Display(ETypeMessageBox.EQuestion) = MsgBoxResult.No Then
 
                 e.Cancel = True
 

@@ -75,13 +75,11 @@ Friend Class frmPhysicalPrinterList
 	Private Sub CmdDelete_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdDelete.Click
 		Dim P As GDevice.GPrinter
 		Dim B As Short
-		Dim Msg As GUI.GDeclaration.ETypeMessageBox
 		
 		B = CShort(TDBGridPrinter.Columns(ColInt).Text)
 		P = GDevice.GPrinter.GetPrinter(B)
 		
-		Msg = GUI.GDeclaration.ETypeMessageBox.EYesNo_Warning
-		If GUI.GMessageBox.Display(Msg) = MsgBoxResult.Yes Then
+		If GUI.GMessageBox.Display(GUI.GDeclaration.ETypeMessageBox.EYesNo_Warning) = MsgBoxResult.Yes Then
 			P.Delete()
 			
 			' Suppr is true only during this reload, so Load_Array moves the bookmark to the first
