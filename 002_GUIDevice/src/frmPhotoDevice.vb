@@ -64,9 +64,8 @@ Friend Class frmPhotoDevice
 
 	Private Sub cmdConfig_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdConfig.Click
         'Call to proxy camera configuration
-        Dim res As Boolean = frmConfigCamera.ShowConfig(CType(cboDriver.SelectedItem, IWebCamDevice))
         ' Unchecking here marks the form modified, because it happens after load.
-        If res = False Then 'No camera is valid
+        If Not frmConfigCamera.ShowConfig(CType(cboDriver.SelectedItem, IWebCamDevice)) Then 'No camera is valid
             'we have to uncheck the checkbox
             chkCamera.Checked = False
         End If
