@@ -110,8 +110,7 @@ Friend Class frmSupportList
 		Select Case xGrid.Col
             Case PrintCol.Printer 'Imprimante
 				
-                Dim msg As String = FindMsg(ELabel.SelectPrinter)
-                Dim Sel As Object = frmDBList.ShowList(xGrid, msg, xSupp.GetPrinterList, xSupp.Printer, True)
+                Dim Sel As Object = frmDBList.ShowList(xGrid, FindMsg(ELabel.SelectPrinter), xSupp.GetPrinterList, xSupp.Printer, True)
                 Refresh()
                 	
                 ' Nothing from the list leaves the row as it was. An empty string clears the
@@ -131,8 +130,7 @@ Friend Class frmSupportList
                 ' When no tray list comes back, there is nothing to choose, so no dialog is shown.
                 If src Is Nothing Then Exit Sub
 				
-                Dim msg As String = FindMsg(ELabel.SelectPaper)
-                Dim Sel As Object = frmDBList.ShowList(xGrid, msg, src, xSupp.PrinterSource, False)
+                Dim Sel As Object = frmDBList.ShowList(xGrid, FindMsg(ELabel.SelectPaper), src, xSupp.PrinterSource, False)
                 Refresh()
 				
                 If Sel Is Nothing Then Exit Sub
@@ -191,8 +189,7 @@ Friend Class frmSupportList
         Select Case xGrid.Col
             Case ViewCol.Reader
 
-                Dim msg As String = FindMsg(ELabel.SelectReader)
-                Dim Sel As Object = frmDBList.ShowList(xGrid, msg, xSupp.GetReaderList, xSupp.Reader, True)
+                Dim Sel As Object = frmDBList.ShowList(xGrid, FindMsg(ELabel.SelectReader), xSupp.GetReaderList, xSupp.Reader, True)
                 Refresh()
 
                 If Sel Is Nothing Then Exit Sub
@@ -206,8 +203,7 @@ Friend Class frmSupportList
                 Dim src() As GDevice.PrinterSource = xSupp.GetReaderSources()
                 If src Is Nothing Then Exit Sub
 
-                Dim msg As String = FindMsg(ELabel.SelectPaper)
-                Dim Sel As Object = frmDBList.ShowList(xGrid, msg, src, xSupp.ReaderSource, False)
+                Dim Sel As Object = frmDBList.ShowList(xGrid, FindMsg(ELabel.SelectPaper), src, xSupp.ReaderSource, False)
                 Refresh()
 
                 If Sel Is Nothing Then Exit Sub
