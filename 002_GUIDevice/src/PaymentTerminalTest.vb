@@ -69,8 +69,7 @@ Friend Class PaymentTerminalTest
 
     Public Sub TestPayment(amount As Decimal)
 
-        Dim td As New TransactionData(amount)
-        Dim tr As TransactionResult = _paymentTerminalDriver.Debit(td)
+        Dim tr As TransactionResult = _paymentTerminalDriver.Debit(New TransactionData(amount))
         ' A done result is the success path and returns normally.
         If TypeOf tr Is TransactionDoneResult Then
         ElseIf TypeOf tr Is TransactionFailedResult Then

@@ -750,8 +750,7 @@ Friend Class mdiPrinter
                 PrinterParam = Trim(Mid(PrinterParam, PrinterParam.IndexOf(","c) + 2))
                 If PrinterParam.IndexOf("{"c) >= 0 Then
                     PrinterParam = Trim(Mid(PrinterParam, PrinterParam.IndexOf("{"c) + 2))
-                    Dim sPrinterRef As String = Trim(Mid(PrinterParam, 1, PrinterParam.IndexOf("}"c)))
-                    PrinterRef = CDbl(sPrinterRef)
+                    PrinterRef = CDbl(Trim(Mid(PrinterParam, 1, PrinterParam.IndexOf("}"c))))
                     PrinterParam = Trim(Mid(PrinterParam, PrinterParam.IndexOf(","c) + 2))
                 Else
                     ' A stored URL param without braces gets a new internal reference, so the next
