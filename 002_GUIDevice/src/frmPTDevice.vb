@@ -210,9 +210,7 @@ Friend Class frmPTDevice
         ' Read-only users are never prompted. OK clears Modify before closing, so saving does not
         ' trigger the prompt either.
         If Modify And Not GGlobal.ReadOnlyUser Then
-            Dim Type As ETypeMessageBox
-            Type = ETypeMessageBox.ExitWithoutSave
-            If GUI.GMessageBox.Display(Type) <> MsgBoxResult.Yes Then
+            If GUI.GMessageBox.Display(ETypeMessageBox.ExitWithoutSave) <> MsgBoxResult.Yes Then
                 e.Cancel = True
             End If
         End If
@@ -313,8 +311,7 @@ Friend Class frmPTDevice
         Dim pt As GPaymentTerminal = GetSelectedPaymentTerminal()
         tdbgPayment.Columns(PTCol.PaymenTerminalMode).ValueItems.Values = New ValueItemCollection
         For Each m As PaymentSelector In pt.PaymentModes
-            Dim itm As New ValueItem(m.ShortName, m.LongName)
-            tdbgPayment.Columns(PTCol.PaymenTerminalMode).ValueItems.Values.Add(itm)
+            tdbgPayment.Columns(PTCol.PaymenTerminalMode).ValueItems.Values.Add(New ValueItem(m.ShortName, m.LongName))
         Next
     End Sub
 
@@ -323,8 +320,7 @@ Friend Class frmPTDevice
     ''' </summary>
     Private Sub LoadValueItemsPaymentTypes()
         For Each pt As GItem In _PaymentTypeList
-            Dim itm As New ValueItem(pt.Code, pt.Label)
-            tdbgPayment.Columns(PTCol.PaymentType).ValueItems.Values.Add(itm)
+            tdbgPayment.Columns(PTCol.PaymentType).ValueItems.Values.Add(New ValueItem(pt.Code, pt.Label))
         Next
     End Sub
 
@@ -376,10 +372,7 @@ Friend Class frmPTDevice
     End Sub
 
     Private Sub cmdRemove_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRemove.Click
-        Dim Type As ETypeMessageBox
-
-        Type = ETypeMessageBox.ConfirmDelete
-        If GUI.GMessageBox.Display(Type) = MsgBoxResult.Yes Then
+        If GUI.GMessageBox.Display(ETypeMessageBox.ConfirmDelete) = MsgBoxResult.Yes Then
 
             ' The row removed is the grid's current row. The button is enabled only while at least
             ' one link exists.
@@ -434,9 +427,7 @@ Friend Class frmPTDevice
 
     Function MatchString(ByVal str As String, ByVal regexstr As String) As Boolean
         str = str.Trim()
-        Dim rx As Regex
-        rx = New Regex(regexstr)
-        Return rx.IsMatch(str)
+        Return New Regex(regexstr).IsMatch(str)
 
     End Function
 #End Region
@@ -594,8 +585,7 @@ Friend Class frmPTDevice
                 w.WaitingFormMessage = GUIGUIGlobal_definst.GU.Translator.GetGlobalMessage(EGGUIDglobalMessages.CancelWait)
             End If
 
-            Dim result As Boolean = w.DoAbortableWork(AddressOf WaitEndPayment, 0, False, True)
-            If Not result Then Exit Do ' end payment
+            If Not w.DoAbortableWork(AddressOf WaitEndPayment, 0, False, True) Then Exit Do ' end payment
             If bAbort Then
                 _threadDoPayment.Abort()
                 Exit Do
