@@ -127,7 +127,7 @@ Friend Class frmPTDevice
         ' the terminal at load would run ResetPTLinks and overwrite the stored modes.
         bComponentsLoaded = True
 
-        'READ-ONLY mode - Enhancement #20161
+        'READ-ONLY mode
         If GGlobal.ReadOnlyUser Then
             cmdAdd.Enabled = False
             cmdOK.Enabled = False
