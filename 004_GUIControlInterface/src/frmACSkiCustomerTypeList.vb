@@ -54,7 +54,7 @@ Friend Class frmACSkiCustomerTypeList
 	''' Sort column and direction are Shared, so they carry over to the next instance of the list.
 	''' Column 1 (SDCode) is the default.
 	''' </summary>
-	Private Shared colOrder As Short = 1
+	Private Shared colOrder As Short = CCODE
 	Private Shared descOrder As Boolean = False
 
 	Private Const CNUM As Short = 0
@@ -397,24 +397,24 @@ JumpMoveLastBookmark:
 	''' </summary>
 	Private Function MakeReq() As String
 		Dim Parameters As New List(Of Object) From {CInt(CShort(GcboDomain.BoundText))}
-		Dim LeftReq As String = "SELECT SDInternalRef,SDCode,SDRightCode,SDLabel FROM ACSkiCustomerType"
-		LeftReq &= " WHERE SDDomainCode=@p0"
+		Dim Req As String = "SELECT SDInternalRef,SDCode,SDRightCode,SDLabel FROM ACSkiCustomerType"
+		Req &= " WHERE SDDomainCode=@p0"
 
 		' The code criterion is a LIKE pattern: * and ? stand for % and _.
 		If Trim(mskCode.Text) <> "" Then
 			Parameters.Add(Trim(mskCode.Text).Replace("*", "%").Replace("?", "_"))
-			LeftReq &= " AND SDCode LIKE @p" & Parameters.Count - 1
+			Req &= " AND SDCode LIKE @p" & Parameters.Count - 1
 		End If
 		If Trim(mskRight.Text) <> "" Then
 			Parameters.Add(CInt(Trim(mskRight.Text)))
-			LeftReq &= " AND SDRightCode=@p" & Parameters.Count - 1
+			Req &= " AND SDRightCode=@p" & Parameters.Count - 1
 		End If
 		MyList.ReqParameters = Parameters.ToArray
 
 		Dim Fields() As String = {"SDInternalRef", "SDCode", "SDRightCode", "SDLabel"}
-		LeftReq &= " ORDER BY " & Fields(colOrder) & IIf(descOrder, " DESC", " ASC")
+		Req &= " ORDER BY " & Fields(colOrder) & IIf(descOrder, " DESC", " ASC")
 		ReportSort = IIf(descOrder, "-", "+") & "{ACSkiCustomerType." & Fields(colOrder) & "}"
-		Return LeftReq
+		Return Req
 	End Function
 
 	''' <summary>
