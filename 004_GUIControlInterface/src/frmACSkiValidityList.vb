@@ -91,7 +91,7 @@ Friend Class frmACSkiValidityList
 	''' Sort column and direction are Shared, so they carry over to the next instance of the list.
 	''' Column 2 (SDLeftCode) is the default.
 	''' </summary>
-	Private Shared colOrder As Short = 2
+	Private Shared colOrder As Short = CLEFTCODE
 	Private Shared descOrder As Boolean = False
 
     Private Const CNUM As Short = 0
@@ -216,16 +216,11 @@ Friend Class frmACSkiValidityList
         Dim ACSkiValidityInternalRef As Integer
         Dim MyValidity As New GSDControl.GACSkiValidity
         Dim SelBk As Object
-		Dim q As GUI.GDeclaration.ETypeMessageBox
-		Dim MsgBoxAnswer As Short
 		'------------------------------------------------------------------
 
 		success = True
 
-		q = GUI.GDeclaration.ETypeMessageBox.EYesNo
-		MsgBoxAnswer = GUI.GMessageBox.Display(q)
-
-		If MsgBoxAnswer = MsgBoxResult.Yes Then
+		If GUI.GMessageBox.Display(GUI.GDeclaration.ETypeMessageBox.EYesNo) = MsgBoxResult.Yes Then
 
 			Me.Cursor = Cursors.WaitCursor
 			' Rows whose validity is open in a window are skipped without a message. The record is
@@ -675,39 +670,39 @@ JumpMoveLastBookmark:
         TL.Splits(0).ColumnCaptionHeight = 40
 
         ' Column widths are fractions of the grid width: 15 + 10 + 10 + 27 + 32 = 94 %.
-        TL.Splits(0).DisplayColumns(0).Width = CInt((TL.Width * 0.15))
-        TL.Splits(0).DisplayColumns(0).HeadingStyle.WrapText = True
-        TL.Splits(0).DisplayColumns(0).HeadingStyle.HorizontalAlignment = C1.Win.C1TrueDBGrid.AlignHorzEnum.Center
-        TL.Splits(0).DisplayColumns(0).Style.HorizontalAlignment = C1.Win.C1TrueDBGrid.AlignHorzEnum.Near
+        TL.Splits(0).DisplayColumns(CNUM).Width = CInt((TL.Width * 0.15))
+        TL.Splits(0).DisplayColumns(CNUM).HeadingStyle.WrapText = True
+        TL.Splits(0).DisplayColumns(CNUM).HeadingStyle.HorizontalAlignment = C1.Win.C1TrueDBGrid.AlignHorzEnum.Center
+        TL.Splits(0).DisplayColumns(CNUM).Style.HorizontalAlignment = C1.Win.C1TrueDBGrid.AlignHorzEnum.Near
 
-        TL.Splits(0).DisplayColumns(1).Width = CInt((TL.Width * 0.1))
-        TL.Splits(0).DisplayColumns(1).HeadingStyle.WrapText = True
-        TL.Splits(0).DisplayColumns(1).HeadingStyle.HorizontalAlignment = C1.Win.C1TrueDBGrid.AlignHorzEnum.Center
-        TL.Splits(0).DisplayColumns(1).HeadingStyle.BackColor = GGlobal.Orange
-        TL.Splits(0).DisplayColumns(1).Style.HorizontalAlignment = C1.Win.C1TrueDBGrid.AlignHorzEnum.Near
+        TL.Splits(0).DisplayColumns(CCODE).Width = CInt((TL.Width * 0.1))
+        TL.Splits(0).DisplayColumns(CCODE).HeadingStyle.WrapText = True
+        TL.Splits(0).DisplayColumns(CCODE).HeadingStyle.HorizontalAlignment = C1.Win.C1TrueDBGrid.AlignHorzEnum.Center
+        TL.Splits(0).DisplayColumns(CCODE).HeadingStyle.BackColor = GGlobal.Orange
+        TL.Splits(0).DisplayColumns(CCODE).Style.HorizontalAlignment = C1.Win.C1TrueDBGrid.AlignHorzEnum.Near
 
         ' Each filter input takes the header colour of the column it filters: code is Orange,
         ' position is Orange1, law is Orange2.
         mskCode.BackColor = GGlobal.Orange
 
-        TL.Splits(0).DisplayColumns(2).Width = CInt((TL.Width * 0.1))
-        TL.Splits(0).DisplayColumns(2).HeadingStyle.WrapText = True
-        TL.Splits(0).DisplayColumns(2).HeadingStyle.HorizontalAlignment = C1.Win.C1TrueDBGrid.AlignHorzEnum.Center
-        TL.Splits(0).DisplayColumns(2).HeadingStyle.BackColor = GGlobal.Orange1
-        TL.Splits(0).DisplayColumns(2).Style.HorizontalAlignment = C1.Win.C1TrueDBGrid.AlignHorzEnum.Near
+        TL.Splits(0).DisplayColumns(CLEFTCODE).Width = CInt((TL.Width * 0.1))
+        TL.Splits(0).DisplayColumns(CLEFTCODE).HeadingStyle.WrapText = True
+        TL.Splits(0).DisplayColumns(CLEFTCODE).HeadingStyle.HorizontalAlignment = C1.Win.C1TrueDBGrid.AlignHorzEnum.Center
+        TL.Splits(0).DisplayColumns(CLEFTCODE).HeadingStyle.BackColor = GGlobal.Orange1
+        TL.Splits(0).DisplayColumns(CLEFTCODE).Style.HorizontalAlignment = C1.Win.C1TrueDBGrid.AlignHorzEnum.Near
 
         mskLeft.BackColor = GGlobal.Orange1
 
-        TL.Splits(0).DisplayColumns(3).Width = CInt((TL.Width * 0.27))
-        TL.Splits(0).DisplayColumns(3).HeadingStyle.WrapText = True
-        TL.Splits(0).DisplayColumns(3).HeadingStyle.HorizontalAlignment = C1.Win.C1TrueDBGrid.AlignHorzEnum.Center
-        TL.Splits(0).DisplayColumns(3).Style.HorizontalAlignment = C1.Win.C1TrueDBGrid.AlignHorzEnum.Near
+        TL.Splits(0).DisplayColumns(CLABEL).Width = CInt((TL.Width * 0.27))
+        TL.Splits(0).DisplayColumns(CLABEL).HeadingStyle.WrapText = True
+        TL.Splits(0).DisplayColumns(CLABEL).HeadingStyle.HorizontalAlignment = C1.Win.C1TrueDBGrid.AlignHorzEnum.Center
+        TL.Splits(0).DisplayColumns(CLABEL).Style.HorizontalAlignment = C1.Win.C1TrueDBGrid.AlignHorzEnum.Near
 
-        TL.Splits(0).DisplayColumns(4).Width = CInt((TL.Width * 0.32))
-        TL.Splits(0).DisplayColumns(4).HeadingStyle.WrapText = True
-        TL.Splits(0).DisplayColumns(4).HeadingStyle.HorizontalAlignment = C1.Win.C1TrueDBGrid.AlignHorzEnum.Center
-        TL.Splits(0).DisplayColumns(4).HeadingStyle.BackColor = GGlobal.Orange2
-        TL.Splits(0).DisplayColumns(4).Style.HorizontalAlignment = C1.Win.C1TrueDBGrid.AlignHorzEnum.Near
+        TL.Splits(0).DisplayColumns(CLAW).Width = CInt((TL.Width * 0.32))
+        TL.Splits(0).DisplayColumns(CLAW).HeadingStyle.WrapText = True
+        TL.Splits(0).DisplayColumns(CLAW).HeadingStyle.HorizontalAlignment = C1.Win.C1TrueDBGrid.AlignHorzEnum.Center
+        TL.Splits(0).DisplayColumns(CLAW).HeadingStyle.BackColor = GGlobal.Orange2
+        TL.Splits(0).DisplayColumns(CLAW).Style.HorizontalAlignment = C1.Win.C1TrueDBGrid.AlignHorzEnum.Near
 
         cboLawControl.BackColor = GGlobal.Orange2
 
@@ -729,7 +724,7 @@ JumpMoveLastBookmark:
         Dim lvi As New C1.Win.C1TrueDBGrid.ValueItem
 
         ' Rows with law code 0 show the text of ELCNone.
-        lvi.Value = CStr(0)
+        lvi.Value = CStr(ELawControl.ELCNone)
         lvi.DisplayValue = MMessage.FindMessage(EMDIMessages.MDIMSACSkiDomainMenu, CInt(ELawControl.ELCNone))
         TL.Columns(CLAW).ValueItems.Values.Add(lvi)
 
@@ -820,11 +815,11 @@ JumpMoveLastBookmark:
 		cmdList.Text = GU.Translator.GetGlobalMessage(GUI.GDeclaration.EGGUIDglobalMessages.EGGUIDGo)
 		cmdClear.Text = GU.Translator.GetGlobalMessage(GUI.GDeclaration.EGGUIDglobalMessages.EGGUIDClear)
         ' Captions are set by column index, in the same order as the SELECT in MakeReq.
-        TL.Columns(0).Caption = MMessage.FindMessage(MyDomain, ELabel.EColNum)
-        TL.Columns(1).Caption = MMessage.FindMessage(MyDomain, ELabel.EColCode)
-        TL.Columns(2).Caption = MMessage.FindMessage(MyDomain, ELabel.EColLeftCode)
-        TL.Columns(3).Caption = MMessage.FindMessage(MyDomain, ELabel.EColLabel)
-        TL.Columns(4).Caption = MMessage.FindMessage(MyDomain, ELabel.EColLaw)
+        TL.Columns(CNUM).Caption = MMessage.FindMessage(MyDomain, ELabel.EColNum)
+        TL.Columns(CCODE).Caption = MMessage.FindMessage(MyDomain, ELabel.EColCode)
+        TL.Columns(CLEFTCODE).Caption = MMessage.FindMessage(MyDomain, ELabel.EColLeftCode)
+        TL.Columns(CLABEL).Caption = MMessage.FindMessage(MyDomain, ELabel.EColLabel)
+        TL.Columns(CLAW).Caption = MMessage.FindMessage(MyDomain, ELabel.EColLaw)
 
         cmdOpen.Text = GU.Translator.GetGlobalMessage(GUI.GDeclaration.EGGUIDglobalMessages.EGGUIDOpen)
 		cmdNew.Text = GU.Translator.GetGlobalMessage(GUI.GDeclaration.EGGUIDglobalMessages.EGGUIDNew)
@@ -842,58 +837,58 @@ JumpMoveLastBookmark:
 		' Parameters  :
 		'==================================================================
 		' Declaration
-		Dim LeftReq As String
+		Dim Req As String
 		Dim L_Code As GBasic.GBString
 		'------------------------------------------------------------------
 
 		L_Code = New GBasic.GBString()
 
-        LeftReq = "SELECT SDInternalRef,SDCode,SDLeftCode,SDLabel,SDLawControl"
-		LeftReq = LeftReq & " FROM ACSkiValidity"
+        Req = "SELECT SDInternalRef,SDCode,SDLeftCode,SDLabel,SDLawControl"
+		Req = Req & " FROM ACSkiValidity"
         ' The domain filter is always applied. CShort throws if BoundText is empty or not a
         ' number.
-        LeftReq = LeftReq & " WHERE SDDomainCode=" & CInt(CShort(GcboDomain.BoundText))
+        Req = Req & " WHERE SDDomainCode=" & CInt(CShort(GcboDomain.BoundText))
 
 		If Trim(mskCode.Text) <> "" Then
 			L_Code.Value = Trim(mskCode.Text)
-            LeftReq = LeftReq & " AND SDCode LIKE " & L_Code.TranslateLikeCriteria(False)
+            Req = Req & " AND SDCode LIKE " & L_Code.TranslateLikeCriteria(False)
         End If
 
         If Trim(mskLeft.Text) <> "" Then
             ' The position is normalised before it is kept, for example "007" becomes "7". The
             ' mask "999" limits it to three digits.
             VLeft = CStr(CInt(Trim(mskLeft.Text)))
-            LeftReq = LeftReq & " AND SDLeftCode=" & CInt(Trim(mskLeft.Text))
+            Req = Req & " AND SDLeftCode=" & CInt(Trim(mskLeft.Text))
         End If
 
         ' Only GMessage items filter. Both the empty first item and SelectedIndex -1 leave the law
         ' unfiltered.
         If TypeOf Me.cboLawControl.SelectedItem Is GMessage Then
-            LeftReq = LeftReq & " AND SDLawControl=" & CStr(CType(cboLawControl.SelectedItem, GMessage).Code)
+            Req = Req & " AND SDLawControl=" & CStr(CType(cboLawControl.SelectedItem, GMessage).Code)
         End If
         ' colOrder follows the grid column index, so CNUM to CLAW must match the SELECT column
         ' order. For example, domain 3, position 12, column 2 ascending gives "... WHERE
         ' SDDomainCode=3 AND SDLeftCode=12 ORDER BY SDLeftCode ASC".
         Select Case colOrder
             Case CNUM
-                LeftReq = LeftReq & " ORDER BY SDInternalRef"
+                Req = Req & " ORDER BY SDInternalRef"
                 ReportSort = "{ACSkiValidity.SDInternalRef}"
 
             Case CCODE
-                LeftReq = LeftReq & " ORDER BY SDCode"
+                Req = Req & " ORDER BY SDCode"
                 ReportSort = "{ACSkiValidity.SDCode}"
             Case CLEFTCODE
-                LeftReq = LeftReq & " ORDER BY SDLeftCode"
+                Req = Req & " ORDER BY SDLeftCode"
                 ReportSort = "{ACSkiValidity.SDLeftCode}"
             Case CLABEL
-                LeftReq = LeftReq & " ORDER BY SDLabel"
+                Req = Req & " ORDER BY SDLabel"
                 ReportSort = "{ACSkiValidity.SDLabel}"
             Case CLAW
-                LeftReq = LeftReq & " ORDER BY SDLawControl"
+                Req = Req & " ORDER BY SDLawControl"
                 ReportSort = "{ACSkiValidity.SDLawControl}"
         End Select
 
-        LeftReq = LeftReq & IIf(descOrder, " DESC", " ASC")
+        Req = Req & IIf(descOrder, " DESC", " ASC")
 
 
         If descOrder Then
@@ -902,7 +897,7 @@ JumpMoveLastBookmark:
             ReportSort = "+" & ReportSort
         End If
 
-        MakeReq = LeftReq
+        MakeReq = Req
 
     End Function
 
@@ -920,20 +915,20 @@ JumpMoveLastBookmark:
         ' Declaration
 
         Dim rd As GMDBResultSet = Nothing
-        Dim LeftReq As String
+        Dim CountSql As String
         Dim Res As GBasic.GBString
 
         '------------------------------------------------------------------
         Res = New GBasic.GBString
-        LeftReq = "SELECT COUNT(*) AS Nbr "
-        LeftReq = LeftReq & " FROM ACSkiValidity "
+        CountSql = "SELECT COUNT(*) AS Nbr "
+        CountSql = CountSql & " FROM ACSkiValidity "
 
-        LeftReq = LeftReq & " WHERE SDDomainCode="
-        LeftReq = LeftReq & CInt(CShort(GcboDomain.BoundText))
+        CountSql = CountSql & " WHERE SDDomainCode="
+        CountSql = CountSql & CInt(CShort(GcboDomain.BoundText))
 
         Dim nc As Integer
 
-        If GGSDC.ExecuteQueryWithResult(LeftReq, rd, nc) = True Then
+        If GGSDC.ExecuteQueryWithResult(CountSql, rd, nc) = True Then
             CountReq = rd.rdoColumns("Nbr").Value
         Else
             CountReq = 0
@@ -954,19 +949,19 @@ JumpMoveLastBookmark:
         '-> Initialisation of the variables
 
         Dim ACSkiValidity As GSDControl.GACSkiValidity
-        Dim LeftReq As String
+        Dim Sql As String
         Dim rd As GMDBResultSet = Nothing
 		Dim i As Short
         Dim nc As Integer
         '-------------------------------------------------------------------
 
-        LeftReq = "SELECT SDInternalRef,SDDomainCode,SDCode,SDLeftCode,SDLabel,SDLawControl"
-		LeftReq = LeftReq & " FROM ACSkiValidity"
-		LeftReq = LeftReq & " WHERE SDDomainCode="
-		LeftReq = LeftReq & CInt(CShort(GcboDomain.BoundText))
+        Sql = "SELECT SDInternalRef,SDDomainCode,SDCode,SDLeftCode,SDLabel,SDLawControl"
+		Sql = Sql & " FROM ACSkiValidity"
+		Sql = Sql & " WHERE SDDomainCode="
+		Sql = Sql & CInt(CShort(GcboDomain.BoundText))
 
 
-        GGSDC.ExecuteQueryWithResult(LeftReq, rd, nc)
+        GGSDC.ExecuteQueryWithResult(Sql, rd, nc)
 
         ' A new object is made for each row because Collection stores references. Reusing one
         ' instance would leave every entry as the last row.
@@ -1032,7 +1027,7 @@ JumpMoveLastBookmark:
 		' Return      :
 		' Parameters  :
 		'===================================================================
-		On Error Resume Next ' Avoid bug 2232
+		On Error Resume Next
 		GcboDomain.GConnectClose()
         '------------------------------------------------------------------
 
@@ -1132,12 +1127,12 @@ JumpMoveLastBookmark:
     ''' <remarks></remarks>
     Private Shared Function IsOpen(SDInternalRef As Integer) As mdiACSkiValidity
         ' Windows are matched by internal reference only, and the first match is returned.
-        Dim ACSkiValidit As mdiACSkiValidity
+        Dim ValidityWindow As mdiACSkiValidity
         For Each win As Form In MDIMainWindow.MDIs
             If TypeOf win Is mdiACSkiValidity Then
-                ACSkiValidit = DirectCast(win, mdiACSkiValidity)
-                If ACSkiValidit.VSDInternalRef = SDInternalRef Then
-                    IsOpen = ACSkiValidit
+                ValidityWindow = DirectCast(win, mdiACSkiValidity)
+                If ValidityWindow.VSDInternalRef = SDInternalRef Then
+                    IsOpen = ValidityWindow
                     Exit Function
                 End If
             End If
