@@ -238,8 +238,7 @@ Public Class frmOccCashDeskList
         If e.Row >= 0 Then
             ' The cast holds only while the grid is bound to _cashdeskList, as done at the end of
             ' RefreshList.
-            Dim list As List(Of CDMap) = CType(g.DataSource, List(Of CDMap))
-            Dim row As CDMap = list.Item(e.Row)
+            Dim row As CDMap = CType(g.DataSource, List(Of CDMap)).Item(e.Row)
             ' ColIndex matches Col only because InitGrid adds the columns in Col order.
             Select Case e.ColIndex
                 Case Col.G7Code
