@@ -171,9 +171,9 @@ Public Class frmOccCashDeskList
                 Else
                     .SDLabel = FindMsg(ELabel.msgNotFound)
                 End If
-                Dim g7label As GCashDesk = GDataProxy.GetCashDesk(New GCodeAndCompany(occCD.G7CashDeskCode, UI.Company.Code.Value))
-                If g7label IsNot Nothing Then
-                    item.G7Label = g7label.Label.Value
+                Dim g7CashDesk As GCashDesk = GDataProxy.GetCashDesk(New GCodeAndCompany(occCD.G7CashDeskCode, UI.Company.Code.Value))
+                If g7CashDesk IsNot Nothing Then
+                    item.G7Label = g7CashDesk.Label.Value
                 Else
                     item.G7Label = FindMsg(ELabel.msgNotFound)
                 End If
