@@ -49,15 +49,15 @@ Partial Friend Class mdiACSkiCustomerType
 
     Private Sub chkReload_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles chkReload.CheckStateChanged
 
-        HideRightCode(chkReload.CheckState = Unchecked)
+        ShowRightCode(chkReload.CheckState = Unchecked)
         Modify = True
 
     End Sub
 
-    Private Sub HideRightCode(ByRef bool As Boolean)
+    Private Sub ShowRightCode(ByRef visible As Boolean)
 
-        lblRightCode.Visible = bool
-        mskSDRightCode.Visible = bool
+        lblRightCode.Visible = visible
+        mskSDRightCode.Visible = visible
 
     End Sub
 
@@ -219,7 +219,7 @@ Partial Friend Class mdiACSkiCustomerType
                 mskSDCode.Text = ACSkiCustomerType.SDCode.Value
                 If ACSkiCustomerType.SDRightCode = -1 Then
 
-                    HideRightCode(False)
+                    ShowRightCode(False)
                     chkReload.CheckState = Checked
 
                 End If

@@ -87,13 +87,13 @@ Friend Class mdiACSkiValidity
 	
 	Private Sub chkReload_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkReload.CheckStateChanged
 		' The left code is shown only when reload is unchecked.
-		HideLeftCode((chkReload.CheckState = System.Windows.Forms.CheckState.Unchecked))
+		ShowLeftCode((chkReload.CheckState = System.Windows.Forms.CheckState.Unchecked))
 		Modify = True
 	End Sub
 	
-	Private Sub HideLeftCode(ByRef [bool] As Boolean)
-		lblLeftCode.Visible = [bool]
-		mskSDLeftCode.Visible = [bool]
+	Private Sub ShowLeftCode(ByRef visible As Boolean)
+		lblLeftCode.Visible = visible
+		mskSDLeftCode.Visible = visible
 	End Sub
 	
 	Private Sub chkTempo_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkTempo.CheckStateChanged
@@ -264,7 +264,7 @@ Friend Class mdiACSkiValidity
 	End Sub
 	
 	Private Sub mdiACSkiValidity_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-        Dim BadLeftCode As Short
+        Dim LastLeftCode As Short
         Dim TempoFlag As GSDControl.GDeclaration.ESDTempo
         Dim Result As Boolean = True
         '-> Display mouse pointer in Hourglass
@@ -326,9 +326,9 @@ Friend Class mdiACSkiValidity
                 ' A new validity proposes the domain's last left code plus one, for example 41
                 ' gives 42. If the last code is 255, the proposal 256 fails the Byte check in
                 ' UpdateContext and OK stays disabled.
-                Result = GGSD370.FindLastSDLeftCode(ACSkiValidity.SDDomainCode, BadLeftCode)
+                Result = GGSD370.FindLastSDLeftCode(ACSkiValidity.SDDomainCode, LastLeftCode)
                 If Result Then
-                    mskSDLeftCode.Text = CStr(BadLeftCode + 1)
+                    mskSDLeftCode.Text = CStr(LastLeftCode + 1)
                 End If
                 ' New validities start with the delay enabled, overriding the value just read.
                 chkTempo.CheckState = System.Windows.Forms.CheckState.Checked
@@ -337,7 +337,7 @@ Friend Class mdiACSkiValidity
                 mskSDCode.Text = ACSkiValidity.SDCode.Value
                 mskSDCodeBis.Text = ACSkiValidity.SDCodeBis.Value
                 If ACSkiValidity.SDLeftCode = -1 Then
-                    HideLeftCode(False)
+                    ShowLeftCode(False)
                     chkReload.CheckState = System.Windows.Forms.CheckState.Checked
                 Else
                     mskSDLeftCode.Text = CStr(ACSkiValidity.SDLeftCode)
