@@ -318,7 +318,7 @@ Friend Class mdiACSkiValidity
             If Result Then
                 ACSkiValidity.SDTempo = TempoFlag
                 ' A tempo of -1 means no delay; any other value checks the box.
-                chkTempo.CheckState = CInt(IIf(ACSkiValidity.SDTempo = -1, _
+                chkTempo.CheckState = CInt(IIf(ACSkiValidity.SDTempo = GSDControl.GDeclaration.ESDTempo.ESDTempoNULL, _
                                         System.Windows.Forms.CheckState.Unchecked, System.Windows.Forms.CheckState.Checked))
             End If
 
