@@ -459,9 +459,7 @@ Friend Class mdiACSkiValidity
 		' the window open and clears Cal, so the next close is not asked again unless Cancel is
 		' pressed.
 		If (Modify = True) And (Cal = True) And (Create = False) Then
-			Dim Result As MsgBoxResult
-			Result = GUI.GMessageBox.Display(GUI.GDeclaration.ETypeMessageBox.YesNo)
-			If Result = MsgBoxResult.No Then
+			If GUI.GMessageBox.Display(GUI.GDeclaration.ETypeMessageBox.YesNo) = MsgBoxResult.No Then
 				eventArgs.Cancel = True
 				Cal = False
 			End If
