@@ -1,5 +1,5 @@
 Public Class frmConfigCamera
-    Const MyDomain As Integer = 22
+    Const MyDomain As Integer = GDeclaration.EUIDeviceDomain.EUIDfrmConfigCamera
 
 #Region " Globals "
 
