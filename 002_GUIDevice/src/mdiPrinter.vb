@@ -118,7 +118,7 @@ Friend Class mdiPrinter
 		d.PrinterType = PrinterType
 		d.PrinterName = mskName.Text
 		
-        If toptConnect(0).Checked Then 'Serial
+        If toptConnect(OPT_Serial).Checked Then 'Serial
             ' The serial form is "port,speed,parity,word length,stop bits", for example
             ' "COM1,9600,N,8,1". The serial branch of InitForm splits it back at the commas, so
             ' both places must keep the same field order.
@@ -183,11 +183,11 @@ Friend Class mdiPrinter
         For I = 0 To X.NumberOfRows - 1
             ' Sources with no paper chosen are left out. The key is the company code followed by
             ' the paper source code, which is the same key Load_Papers looks up.
-            If Trim(CStr(X.Value(I, 2))) <> "" Then
+            If Trim(CStr(X.Value(I, CPAPER))) <> "" Then
                 obj = New GDevice.GDevPaper
                 obj.CompanyCode.Value = UI.CompanyCode.Value
-                obj.PaperCode.Value = CStr(X.Value(I, 2))
-                obj.PaperSourceCode = X.Value(I, 0)
+                obj.PaperCode.Value = CStr(X.Value(I, CPAPER))
+                obj.PaperSourceCode = X.Value(I, CPAPERSOURCECODE)
                 d.Papers.Add(obj, obj.CompanyCode.Value & Trim(CStr(obj.PaperSourceCode)),  , )
             End If
         Next I
@@ -235,7 +235,7 @@ Friend Class mdiPrinter
 			Value_Renamed = New C1.Win.C1TrueDBGrid.ValueItem
 			Value_Renamed.Value = pPaper.Code.Value
             Value_Renamed.DisplayValue = pPaper.Label.Value
-            TDBGrid1.Columns(2).ValueItems.Values.Add(Value_Renamed)
+            TDBGrid1.Columns(CPAPER).ValueItems.Values.Add(Value_Renamed)
 			
 			bDevFound = GDataGDGlobal_definst.GD.FindNextPaper(pPaper)
 		Loop 
@@ -243,8 +243,8 @@ Friend Class mdiPrinter
 		' The empty value item lets a source be set back to no paper. Translate makes the grid
 		' show paper labels while it stores paper codes.
 		Value_Renamed = New C1.Win.C1TrueDBGrid.ValueItem("", "")
-		TDBGrid1.Columns(2).ValueItems.Values.Add(Value_Renamed)
-		TDBGrid1.Columns(2).ValueItems.Translate = True
+		TDBGrid1.Columns(CPAPER).ValueItems.Values.Add(Value_Renamed)
+		TDBGrid1.Columns(CPAPER).ValueItems.Translate = True
 		
 	End Sub
 	
@@ -349,8 +349,8 @@ Friend Class mdiPrinter
         toptConnect(OPT_Keyboard).Text = MMessage.FindMessage(6, ELabel.EOptKeyboard)
         toptConnect(OPT_URL).Text = MMessage.FindMessage(6, ELabel.EOptURL)
 
-        TDBGrid1.Columns(1).Caption = MMessage.FindMessage(6, ELabel.ETDBGPaperSource)
-        TDBGrid1.Columns(2).Caption = MMessage.FindMessage(6, ELabel.ETDBGPaper)
+        TDBGrid1.Columns(CPAPERSOURCE).Caption = MMessage.FindMessage(6, ELabel.ETDBGPaperSource)
+        TDBGrid1.Columns(CPAPER).Caption = MMessage.FindMessage(6, ELabel.ETDBGPaper)
         cmdConfigureAndTest.Text = MMessage.FindMessage(6, ELabel.EcmdConfigureAndTest)
 
         chkAutoSelectUSBDevice.Text = MMessage.FindMessage(6, ELabel.chkAutoSelectUSBDevice)
@@ -858,13 +858,13 @@ Friend Class mdiPrinter
     ''' OPT_ order.
     ''' </summary>
     Private Sub ShowConnectTypes()
-        toptConnect(0).Enabled = ((PrinterType.AvailConnectTypes And GDevice.GDeclaration.EConnectType.CT_COMSERIAL) <> 0)
-        toptConnect(1).Enabled = ((PrinterType.AvailConnectTypes And GDevice.GDeclaration.EConnectType.CT_PARALLEL) <> 0)
-        toptConnect(2).Enabled = ((PrinterType.AvailConnectTypes And GDevice.GDeclaration.EConnectType.CT_USBDEVICE) <> 0)
-        toptConnect(3).Enabled = ((PrinterType.AvailConnectTypes And GDevice.GDeclaration.EConnectType.CT_WINDOWS) <> 0)
-        toptConnect(4).Enabled = ((PrinterType.AvailConnectTypes And GDevice.GDeclaration.EConnectType.CT_DISC) <> 0)
-        toptConnect(5).Enabled = ((PrinterType.AvailConnectTypes And GDevice.GDeclaration.EConnectType.CT_KEYBOARD) <> 0)
-        toptConnect(6).Enabled = ((PrinterType.AvailConnectTypes And GDevice.GDeclaration.EConnectType.CT_URL) <> 0)
+        toptConnect(OPT_Serial).Enabled = ((PrinterType.AvailConnectTypes And GDevice.GDeclaration.EConnectType.CT_COMSERIAL) <> 0)
+        toptConnect(OPT_Parallel).Enabled = ((PrinterType.AvailConnectTypes And GDevice.GDeclaration.EConnectType.CT_PARALLEL) <> 0)
+        toptConnect(OPT_USB).Enabled = ((PrinterType.AvailConnectTypes And GDevice.GDeclaration.EConnectType.CT_USBDEVICE) <> 0)
+        toptConnect(OPT_WinPrinter).Enabled = ((PrinterType.AvailConnectTypes And GDevice.GDeclaration.EConnectType.CT_WINDOWS) <> 0)
+        toptConnect(OPT_Disc).Enabled = ((PrinterType.AvailConnectTypes And GDevice.GDeclaration.EConnectType.CT_DISC) <> 0)
+        toptConnect(OPT_Keyboard).Enabled = ((PrinterType.AvailConnectTypes And GDevice.GDeclaration.EConnectType.CT_KEYBOARD) <> 0)
+        toptConnect(OPT_URL).Enabled = ((PrinterType.AvailConnectTypes And GDevice.GDeclaration.EConnectType.CT_URL) <> 0)
     End Sub
 
     Private Sub mdiPrinter_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
@@ -1107,7 +1107,7 @@ Friend Class mdiPrinter
 		
 		line = TDBGrid1.Bookmark
 		
-		If eventArgs.ColIndex = 2 Then
+		If eventArgs.ColIndex = CPAPER Then
             ' Only the paper column is copied back. The bookmark is used as the row index into X.
             X.Value(line, eventArgs.ColIndex) = TDBGrid1.Columns(eventArgs.ColIndex).Value
         End If
