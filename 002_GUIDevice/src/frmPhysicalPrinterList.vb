@@ -155,10 +155,10 @@ Friend Class frmPhysicalPrinterList
         cmdDelete.Text = UpgradeSupport.GUIGUIGlobal_definst.GU.Translator.GetGlobalMessage(GUI.GDeclaration.EGGUIDglobalMessages.EDeleteSymbol)
         cmdPrint.Text = UpgradeSupport.GUIGUIGlobal_definst.GU.Translator.GetGlobalMessage(GUI.GDeclaration.EGGUIDglobalMessages.EPrintSymbol)
         cmdClose.Text = UpgradeSupport.GUIGUIGlobal_definst.GU.Translator.GetGlobalMessage(GUI.GDeclaration.EGGUIDglobalMessages.ECloseSymbol)
-        TDBGridPrinter.Columns(0).Caption = GGlobal.MMessage.FindMessage(MyDomain, ELabel.ETDBGNumber)
-        TDBGridPrinter.Columns(1).Caption = GGlobal.MMessage.FindMessage(MyDomain, ELabel.ETDBGType)
-        TDBGridPrinter.Columns(2).Caption = GGlobal.MMessage.FindMessage(MyDomain, ELabel.ETDBGLabel)
-        TDBGridPrinter.Columns(3).Caption = GGlobal.MMessage.FindMessage(MyDomain, ELabel.ETDBGLocal)
+        TDBGridPrinter.Columns(ColInt).Caption = GGlobal.MMessage.FindMessage(MyDomain, ELabel.ETDBGNumber)
+        TDBGridPrinter.Columns(ColType).Caption = GGlobal.MMessage.FindMessage(MyDomain, ELabel.ETDBGType)
+        TDBGridPrinter.Columns(ColLab).Caption = GGlobal.MMessage.FindMessage(MyDomain, ELabel.ETDBGLabel)
+        TDBGridPrinter.Columns(ColLocal).Caption = GGlobal.MMessage.FindMessage(MyDomain, ELabel.ETDBGLocal)
     End Sub
 	
 	Private Sub TDBGridPrinter_DblClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TDBGridPrinter.DoubleClick
@@ -224,9 +224,9 @@ Friend Class frmPhysicalPrinterList
 		For	Each P As GDevice.GPrinter In GDevice.GPrinter.GetAllPrinters
 			' Column 0 holds the 1-based row position, not a stored code, and Open and Delete pass
 			' this value to GetPrinter, so row order must follow GetAllPrinters.
-			X.Value(L, 0) = L + 1 'Numéro de l'imprimante
-			X.Value(L, 1) = P.PrinterType.Label
-			X.Value(L, 2) = P.PrinterName
+			X.Value(L, ColInt) = L + 1 'Numéro de l'imprimante
+			X.Value(L, ColType) = P.PrinterType.Label
+			X.Value(L, ColLab) = P.PrinterName
 			If P.IsLocal Then
 				Dim LParam As String
 				Dim B As Short
@@ -248,9 +248,9 @@ Friend Class frmPhysicalPrinterList
 						Case "USB" : If LParam <> "" Then LType = LType & ":" & LParam
 					End Select
 				End If
-				X.Value(L, 3) = LType
+				X.Value(L, ColLocal) = LType
 			Else
-				X.Value(L, 3) = P.Connection
+				X.Value(L, ColLocal) = P.Connection
 			End If
 			L = L + 1
 		Next P
