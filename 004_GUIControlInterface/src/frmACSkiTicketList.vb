@@ -82,7 +82,7 @@ Friend Class frmACSkiTicketList
 	Public Shared TCodeType As Integer
 	Public Shared TLawControl As Integer
 	
-	Private Shared colOrder As Integer = 0
+	Private Shared colOrder As Integer = CRIGHTCODE
 	Private Shared descOrder As Boolean = False
 	
 	' -------------------------------------------------------------------------------- '
@@ -93,8 +93,8 @@ Friend Class frmACSkiTicketList
 		Dim MyNum As Integer
 		
 		' Animation des boutons de commande
-		If TL.Columns.Item(6).Text <> "" Then
-			MyNum = TL.Columns.Item(6).Text
+		If TL.Columns.Item(CNUM).Text <> "" Then
+			MyNum = TL.Columns.Item(CNUM).Text
 		End If
 		
 		' Delete stays disabled while any selected ticket is open in a detail form, and outside
@@ -111,16 +111,15 @@ Friend Class frmACSkiTicketList
 	' Click sur le bouton Actualisatyion                                               '
 	' -------------------------------------------------------------------------------- '
 	Private Sub cmdActu_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdActu.Click
-		' This local MyDomain hides the class constant of the same name for the whole handler.
-		Dim MyDomain As Short
+		Dim SDDomainCode As Short
 		Dim MyQuestion As String
 		Dim MyTitle As String
 		
-		Dim Report As Boolean
+		Dim Success As Boolean
 		
 		' Test le code de l'aprametre
 		If GcboDomain.BoundText <> "" Then
-			MyDomain = GcboDomain.BoundText
+			SDDomainCode = GcboDomain.BoundText
 			
 			MyQuestion = GGlobal.MMessage.FindMessage(21, ELabel.EmnuQuestionActualization)
 			MyTitle = GGlobal.MMessage.FindMessage(21, ELabel.EmnuQuestionActualizationTitle)
@@ -131,10 +130,10 @@ Friend Class frmACSkiTicketList
 				Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
 				' The cursor is restored before the result is checked, so it is reset even when
 				' the refresh fails.
-				Report = GGlobal.UI.ActuTicket(MyDomain)
+				Success = GGlobal.UI.ActuTicket(SDDomainCode)
 				Me.Cursor = System.Windows.Forms.Cursors.Default
 				
-				If Report Then
+				If Success Then
 					RefreshList()
 					GGlobal.UI.ShowLogActu()
 				Else
@@ -151,13 +150,12 @@ Friend Class frmACSkiTicketList
 	' Click sur le bouton Auto                                                          '
 	' -------------------------------------------------------------------------------- '
 	Private Sub cmdAuto_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdAuto.Click
-		' This local MyForm hides the class-level GUI.GForm field.
-		Dim MyForm As New mdiAutoGenerate
+		Dim AutoForm As New mdiAutoGenerate
 		
 		' The generator receives the current domain, and the list closes once it is shown.
-		MyForm.TSDDomainCode = GcboDomain.BoundText
+		AutoForm.TSDDomainCode = GcboDomain.BoundText
 		
-		MyForm.Show()
+		AutoForm.Show()
 		
 		Close()
 	End Sub
@@ -205,12 +203,12 @@ Friend Class frmACSkiTicketList
 			For	Each I In MyList.SelBookmarks
 				
 				' Recherche le ticket de ski
-				If TL.Columns.Item(6).CellText(I) = "" Then
+				If TL.Columns.Item(CNUM).CellText(I) = "" Then
 					' An empty reference cell gives 0. A failure on such a row shows no error
 					' message, because of the check below.
 					TSDInternalRef = 0
 				Else
-					TSDInternalRef = TL.Columns.Item(6).CellText(I)
+					TSDInternalRef = TL.Columns.Item(CNUM).CellText(I)
 				End If
 				
 				TestOk = GGSDC.FindTicket(TSDInternalRef, MyTicket)
@@ -268,53 +266,53 @@ Friend Class frmACSkiTicketList
 	' -------------------------------------------------------------------------------- '
 	Private Sub cmdOpen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOpen.Click
 		Dim I As Object
-		Dim Copy As System.Windows.Forms.Form
+		Dim OpenTicketForm As System.Windows.Forms.Form
 		Dim TTSDInternalRef As Integer
-		Dim ntt As GSDControl.GDeclaration.EGCodeType
-		Dim lastnatt As GSDControl.GDeclaration.EGCodeType
+		Dim CodeType As GSDControl.GDeclaration.EGCodeType
+		Dim LastCodeType As GSDControl.GDeclaration.EGCodeType
 		Dim cpt As Short
-		Dim MyForm As mdiACSkiTicket
+		Dim TicketForm As mdiACSkiTicket
 		
 		cpt = 0
 		If MyList.SelBookmarks.Count <> 0 Then
 			Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
-			Copy = IsOpen
+			OpenTicketForm = IsOpen
 			
 			' If a selected ticket is already open, that form is brought forward and the list
 			' closes without opening a second detail form.
-			If Not Copy Is Nothing Then
+			If Not OpenTicketForm Is Nothing Then
 				
 				Me.Cursor = System.Windows.Forms.Cursors.Default
-				Copy.WindowState = System.Windows.Forms.FormWindowState.Normal
-				Copy.Focus()
+				OpenTicketForm.WindowState = System.Windows.Forms.FormWindowState.Normal
+				OpenTicketForm.Focus()
 				
 				Me.Close()
 			Else
-				MyForm = New mdiACSkiTicket
+				TicketForm = New mdiACSkiTicket
 				
 				For	Each I In MyList.SelBookmarks
 					
 					' Recupere le code du controle titre d'autorisation
 					TTSDInternalRef = TL.Columns.Item(CNUM).CellText(I)
-					ntt = TL.Columns.Item(CRAWCODETYPE).CellText(I)
+					CodeType = TL.Columns.Item(CRAWCODETYPE).CellText(I)
 					' Coding takes the row's raw code type only when it equals the previous row's.
 					' Otherwise it is set to standard ticket. The first row is compared with the
 					' enum's default value.
-					If ntt <> lastnatt Then
-						MyForm.Coding = GSDControl.GDeclaration.EGCodeType.GCTStandardTicket
+					If CodeType <> LastCodeType Then
+						TicketForm.Coding = GSDControl.GDeclaration.EGCodeType.GCTStandardTicket
 					Else
-						MyForm.Coding = ntt
+						TicketForm.Coding = CodeType
 					End If
-					MyForm.Create = False
+					TicketForm.Create = False
 					' The extra parentheses pass the reference by value.
-					MyForm.TSDInternalRefs.Add((TTSDInternalRef))
+					TicketForm.TSDInternalRefs.Add((TTSDInternalRef))
 					cpt = cpt + 1
 					TTSDInternalRef = 0
-					lastnatt = ntt
+					LastCodeType = CodeType
 				Next I
 				
 				Me.Cursor = System.Windows.Forms.Cursors.Default
-				MyForm.Show()
+				TicketForm.Show()
 				Me.Close()
 			End If
 		End If
@@ -446,7 +444,7 @@ Friend Class frmACSkiTicketList
 		' Str renvoit un blanc suivi du nombre
 		MyStr.Replace("%nb%", Str(MyList.RowCount))
 		MyStr.Replace("%all%", Str(MyTotal))
-		GGlobal.MDIMainWindow.MyStatusBar.State(1, MyStr.Value)
+		GGlobal.MDIMainWindow.MyStatusBar.State(GUI.GStatusBarPanel.PanelNumberEnum.Window, MyStr.Value)
 		
 		If MyList.RowCount > 0 Then
 			' Repositionne la liste sur le dernier élément selectionné
@@ -475,7 +473,7 @@ ErrStat:
 		' Change les pointeurs de tris sur le réseau
 		GGlobal.SaveCurRows(21, MyList.RowCount, TL.Bookmark)
 		
-		GGlobal.MDIMainWindow.MyStatusBar.State(1, "")
+		GGlobal.MDIMainWindow.MyStatusBar.State(GUI.GStatusBarPanel.PanelNumberEnum.Window, "")
 	End Sub
 	
 	
@@ -667,14 +665,14 @@ ErrStat:
 		fraList.Text = GU.Translator.GetGlobalMessage(GUI.GDeclaration.EGGUIDglobalMessages.EGGUICritertiaMessage)
 		cmdList.Text = GU.Translator.GetGlobalMessage(GUI.GDeclaration.EGGUIDglobalMessages.EGGUIGridListMessage)
 		cmdClear.Text = GU.Translator.GetGlobalMessage(GUI.GDeclaration.EGGUIDglobalMessages.EGGUIClearListMessage)
-		TL.Columns.Item(0).Caption = GGlobal.MMessage.FindMessage(21, ELabel.EColRightCode)
-		TL.Columns.Item(1).Caption = GGlobal.MMessage.FindMessage(21, ELabel.EColLeftCode)
-		TL.Columns.Item(2).Caption = GGlobal.MMessage.FindMessage(21, ELabel.EColRightLabel)
-		TL.Columns.Item(3).Caption = GGlobal.MMessage.FindMessage(21, ELabel.EColLeftLabel)
-		TL.Columns.Item(5).Caption = GGlobal.MMessage.FindMessage(21, ELabel.EColCodeType)
+		TL.Columns.Item(CRIGHTCODE).Caption = GGlobal.MMessage.FindMessage(21, ELabel.EColRightCode)
+		TL.Columns.Item(CLEFTCODE).Caption = GGlobal.MMessage.FindMessage(21, ELabel.EColLeftCode)
+		TL.Columns.Item(CRIGHTLABEL).Caption = GGlobal.MMessage.FindMessage(21, ELabel.EColRightLabel)
+		TL.Columns.Item(CLEFTLABEL).Caption = GGlobal.MMessage.FindMessage(21, ELabel.EColLeftLabel)
+		TL.Columns.Item(CCODETYPE).Caption = GGlobal.MMessage.FindMessage(21, ELabel.EColCodeType)
 		' The law control caption is taken from report message group 30, item 5, which is
 		' ETRLawControl.
-		TL.Columns.Item(4).Caption = GGlobal.MMessage.FindMessage(30, 5)
+		TL.Columns.Item(CLAWCONTROL).Caption = GGlobal.MMessage.FindMessage(30, 5)
 		
 		cmdOpen.Text = GU.Translator.GetGlobalMessage(GUI.GDeclaration.EGGUIDglobalMessages.EGGUICommandOpen)
 		cmdAuto.Text = GGlobal.MMessage.FindMessage(21, ELabel.EcmdAuto)
@@ -810,7 +808,7 @@ ErrStat:
 		
 		On Error GoTo 0
 		
-		GGlobal.MDIMainWindow.MyStatusBar.State(1, "")
+		GGlobal.MDIMainWindow.MyStatusBar.State(GUI.GStatusBarPanel.PanelNumberEnum.Window, "")
 	End Sub
 	
 	Private Sub GcboDomain_Change(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles GcboDomain.Change
