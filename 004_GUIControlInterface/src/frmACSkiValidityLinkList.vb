@@ -120,9 +120,9 @@ Friend Class frmACSkiValidityLinkList
 
         Dim MyValidityLink As New GSDControl.GACSkiValidityLink
         Dim LinkCode As Double
-        Dim MyBool As Boolean
+        Dim Success As Boolean
         Dim Bookm As Object
-        MyBool = True
+        Success = True
         If GUI.GMessageBox.Display() = MsgBoxResult.Yes Then
             Cursor = System.Windows.Forms.Cursors.WaitCursor
             For Each Bookm In MyList.SelBookmarks
@@ -134,16 +134,16 @@ Friend Class frmACSkiValidityLinkList
                 End If
                 ' The loop stops at the first failed lookup or delete, and the remaining selected
                 ' rows are not tried.
-                MyBool = UpgradeSupport.GGSDC.FindValidityLink(LinkCode, MyValidityLink)
-                If MyBool Then
-                    MyBool = MyValidityLink.Delete()
+                Success = UpgradeSupport.GGSDC.FindValidityLink(LinkCode, MyValidityLink)
+                If Success Then
+                    Success = MyValidityLink.Delete()
                 End If
-                If Not MyBool Then
+                If Not Success Then
                     Exit For
                 End If
             Next Bookm
             ' The error is shown only when the last code tried was not 0.
-            If Not MyBool And LinkCode <> 0 Then
+            If Not Success And LinkCode <> 0 Then
                 GUI.GErrorMessage.Display(UpgradeSupport.GGSDC.Error, False, "", "", Nothing)
             End If
             ' Keeps the current bookmark so RefreshList can put the cursor back near it.
@@ -178,7 +178,7 @@ Friend Class frmACSkiValidityLinkList
     End Sub
 
     Private Sub cmdPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdPrint.Click
-        Dim MyVal As String = Nothing
+        Dim ReportName As String = Nothing
         Dim SelForm As String
         Dim MyRep As New GUI.GReportDoc
 
@@ -227,10 +227,10 @@ Friend Class frmACSkiValidityLinkList
         MyRep.Formulas(6) = "FPFCopyRight='" & UpgradeSupport.GB.VBtoCR(UpgradeSupport.GGPL.GetCopyright()) & "'"
         MyRep.Formulas(7) = "FRHProductCode='" & UpgradeSupport.GB.VBtoCR(GGlobal.MMessage.FindMessage(MyDomainReport, EVLReport.EVLRProductType)) & "'"
 
-        GGlobal.Config.ReadString("ACSkiValidityLinkList", "Report", "", MyVal, False)
-        MyRep.ReportFileName = UpgradeSupport.GB.G7Path & "\" & MyVal
+        GGlobal.Config.ReadString("ACSkiValidityLinkList", "Report", "", ReportName, False)
+        MyRep.ReportFileName = UpgradeSupport.GB.G7Path & "\" & ReportName
         MyRep.WindowState = FormWindowState.Maximized
-        MyRep.Destination = 0
+        MyRep.Destination = GUI.GReportViewer.DestinationEnum.crptToWindow
         ' The first Connect applies to the main report. After SubreportToChange selects "Company",
         ' the second Connect applies to that subreport. Resetting to "" returns later settings to
         ' the main report.
@@ -238,7 +238,7 @@ Friend Class frmACSkiValidityLinkList
         MyRep.SubreportToChange = "Company"
         MyRep.Connect = "DSN=" & UpgradeSupport.GD.DSN & ";UID=" & UpgradeSupport.GB.UserName & ";PWD=" & UpgradeSupport.GB.Password & ";"
         MyRep.SubreportToChange = ""
-        ' Destination 0 sends the report to a window, and Action 1 runs it.
+        ' crptToWindow sends the report to a window, and Action 1 runs it.
         MyRep.Action = 1
         Cursor = System.Windows.Forms.Cursors.Default
     End Sub
@@ -274,7 +274,7 @@ Friend Class frmACSkiValidityLinkList
         End If
         MyStatus.Replace("%nb%", CStr(MyList.RowCount))
         MyStatus.Replace("%all%", CStr(NbTot))
-        GGlobal.MDIMainWindow.MyStatusBar.State(1, MyStatus.Value)
+        GGlobal.MDIMainWindow.MyStatusBar.State(GUI.GStatusBarPanel.PanelNumberEnum.Window, MyStatus.Value)
 
         If MyList.RowCount > 0 Then
             ' An empty saved position starts the list at the first row. Otherwise the saved value
@@ -296,7 +296,7 @@ Bad:
     Private Sub frmACSkiValidityLinkList_Deactivate(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Deactivate
         ' Saves the row count and bookmark so the position can be restored later.
         GGlobal.SaveCurRows(CStr(MyDomain), MyList.RowCount, CStr(TL.Bookmark))
-        GGlobal.MDIMainWindow.MyStatusBar.State(1, "")
+        GGlobal.MDIMainWindow.MyStatusBar.State(GUI.GStatusBarPanel.PanelNumberEnum.Window, "")
     End Sub
 
     Private Sub frmACSkiValidityLinkList_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
@@ -340,15 +340,15 @@ Bad:
         MyList.Init(UpgradeSupport.GGSDC.DSN)
         ' These field positions must match the Col enum, which the delete, double-click and sort
         ' code use as column indexes.
-        TL.Columns(0).DataField = "GProductType_Code"
-        TL.Columns(1).DataField = "GProductType_CompanyCode"
-        TL.Columns(2).DataField = "GUnit_Code"
-        TL.Columns(3).DataField = "GUnit_CompanyCode"
-        TL.Columns(4).DataField = "GUsage"
-        TL.Columns(5).DataField = "SDCode"
-        TL.Columns(6).DataField = "SDLabel"
-        TL.Columns(7).DataField = "ACSkiValidity_SDInternalRef"
-        TL.Columns(8).DataField = "InternalRef"
+        TL.Columns(Col.CPTYPE).DataField = "GProductType_Code"
+        TL.Columns(Col.CPTYPE_COMP).DataField = "GProductType_CompanyCode"
+        TL.Columns(Col.CUNIT).DataField = "GUnit_Code"
+        TL.Columns(Col.CUNIT_COMP).DataField = "GUnit_CompanyCode"
+        TL.Columns(Col.CUSAGE).DataField = "GUsage"
+        TL.Columns(Col.CSDCODE).DataField = "SDCode"
+        TL.Columns(Col.CLABEL).DataField = "SDLabel"
+        TL.Columns(Col.CSDNUM).DataField = "ACSkiValidity_SDInternalRef"
+        TL.Columns(Col.CNUM).DataField = "InternalRef"
 
         TL.HeadingStyle.WrapText = True
         TL.Splits(0).ColumnCaptionHeight = 40
@@ -363,8 +363,8 @@ Bad:
                                                               New GGlobal.SCol(False, 140, GGlobal.Orange)}
         ' Columns 7 and 8 stay hidden. They hold the validity reference used by double-click and
         ' the link reference used by delete.
-        TL.Splits(0).DisplayColumns(7).Visible = False
-        TL.Splits(0).DisplayColumns(8).Visible = False
+        TL.Splits(0).DisplayColumns(Col.CSDNUM).Visible = False
+        TL.Splits(0).DisplayColumns(Col.CNUM).Visible = False
 
         GGlobal.MakeColumnsAndFilters(TL, MyColumns, MyControlList, MyControlList1)
 
@@ -569,7 +569,7 @@ Bad:
         GcboVC.GConnectClose()
         GcboDomain.GConnectClose()
         On Error GoTo 0
-        GGlobal.MDIMainWindow.MyStatusBar.State(1, "")
+        GGlobal.MDIMainWindow.MyStatusBar.State(GUI.GStatusBarPanel.PanelNumberEnum.Window, "")
     End Sub
 
     Private Sub GcboDomain_Change(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles GcboDomain.Change
