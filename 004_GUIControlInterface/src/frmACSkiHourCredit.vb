@@ -189,14 +189,11 @@ Friend Class frmACSkiHourCredit
 	End Sub
 
 	Private Sub mskHour_Change(ByVal eventSender As System.Object, ByVal eventArgs As GXNumeric.GNumeric.ChangeEventArgs) Handles mskHour.Change
-		Dim MMess As String
-
 		If mskHour.Text <> "" Then
 			' Above 136 hours a warning is shown and Modify is cleared, so OK saves nothing until
 			' another field changes.
 			If CShort(mskHour.Text) > 136 Then
-				MMess = GGlobal.MMessage.FindMessage(34, ELabel.Mess)
-				GUI.GMessageBox.Exclamation(MMess, GGlobal.MMessage.FindMessage(34, ELabel.Title))
+				GUI.GMessageBox.Exclamation(GGlobal.MMessage.FindMessage(34, ELabel.Mess), GGlobal.MMessage.FindMessage(34, ELabel.Title))
 				Modify = False
 			Else
 				Modify = True

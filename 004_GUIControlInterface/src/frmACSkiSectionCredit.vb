@@ -127,10 +127,8 @@ Friend Class frmACSkiSectionCredit
         ' crossing count is still above 7.
         If Not valcheck Then
             Dim lstrMessage As String
-            Dim lstrTitle As String
             lstrMessage = GGlobal.MMessage.FindMessage(EDialog.ACSKISECTION, ELabel.Mess)
-            lstrTitle = GGlobal.MMessage.FindMessage(EDialog.ACSKISECTION, ELabel.Title)
-            GUI.GMessageBox.Exclamation(lstrMessage, lstrTitle)
+            GUI.GMessageBox.Exclamation(lstrMessage, GGlobal.MMessage.FindMessage(EDialog.ACSKISECTION, ELabel.Title))
             enableOK = False
         End If
 
@@ -186,7 +184,7 @@ Friend Class frmACSkiSectionCredit
     End Sub
 
     Private Sub cmdHelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdHelp.Click
-        GGlobal.MHelp.DisplayTopic(CInt(Me.Handle.ToInt32), "GUIControlInterface_LawControl.htm")
+        GGlobal.MHelp.DisplayTopic(Me.Handle.ToInt32, "GUIControlInterface_LawControl.htm")
     End Sub
     ''' <summary>
     ''' Saves only when Modify is True. Otherwise nothing is written, and eventuality keeps its
