@@ -321,13 +321,13 @@ Partial Friend Class frmACSkiMultiCredit
       UpgradeSupport.GGSDC.EndTransaction(Done)
       UpgradeSupport.GGSD370.EndTransaction(Done)
       
-      ' Resets err so that a success is handled as case 0 below.
-      If Done Then err = 0
+      ' Resets err so that a success is handled as ENoError below.
+      If Done Then err = GSDControl.GDeclaration.EControlError.ENoError
       Cursor = System.Windows.Forms.Cursors.Default
     End If
 		
 		Select Case err
-			Case 0
+			Case GSDControl.GDeclaration.EControlError.ENoError
 				Close()
       ' Both failure codes show the error held by GGSDC, then close the form like a success does.
       Case GSDControl.GDeclaration.EControlError.ECEECdnCreate, GSDControl.GDeclaration.EControlError.ECEECdnFind
