@@ -364,10 +364,10 @@ Partial Friend Class mdiACSkiTicket
 		Dim ACSkiCodeTemposki As New GSDControl.GACSkiTicketCodeTemposki
 		Dim Reference As New GBasic.GBLong
 		Dim Ok As Boolean
-		Dim Ok2 As Boolean
+		Dim bFound As Boolean
 		Dim AlreadyCreate As Boolean
 		Dim ACSkiValidity As New GSDControl.GACSkiValidity
-		Dim Sim As Boolean
+		Dim bCodeTypeChanged As Boolean
         Ok = True
 
         ' OCC ids are edited only for a single ticket; multi mode hides their fields.
@@ -449,14 +449,14 @@ Partial Friend Class mdiACSkiTicket
             End If
 
             ' Computed from the ticket's type before it may be overwritten below.
-            Sim = Not Simple And (ACSkiTicket.GCodeType <> SelectedCodeType)
+            bCodeTypeChanged = Not Simple And (ACSkiTicket.GCodeType <> SelectedCodeType)
             Ok = True
             AlreadyCreate = False
             ' Single mode always clears all code parameters of the ticket first. Multi mode does
             ' so only when the ticket's type differs from the combo's. AlreadyCreate records a
             ' successful clear, which forces AddNew below instead of Find and Update. Both
             ' statements after Then run only when the condition holds.
-            If Simple Or Sim Then Ok = ACSkiTicket.DeleteAllCodeParameters(False) : AlreadyCreate = Ok
+            If Simple Or bCodeTypeChanged Then Ok = ACSkiTicket.DeleteAllCodeParameters(False) : AlreadyCreate = Ok
 
             If Ok Then
                 ' The three code objects are created once and reused for every ticket in the loop.
@@ -472,11 +472,11 @@ Partial Friend Class mdiACSkiTicket
 
                 Select Case ACSkiTicket.GCodeType
                     Case GSDControl.GDeclaration.EGCodeType.EGCodeTypeTempoSki
-                        Ok2 = False
+                        bFound = False
                         ' Find runs only when nothing was just deleted; after a clear there is no
                         ' row to load.
-                        If Not AlreadyCreate Then Ok2 = ACSkiCodeTemposki.Find(ACSkiTicket.SDInternalRef)
-                        If (Simple And AlreadyCreate) Or (Not Ok2) Then ACSkiCodeTemposki.SDInternalRef = ACSkiTicket.SDInternalRef
+                        If Not AlreadyCreate Then bFound = ACSkiCodeTemposki.Find(ACSkiTicket.SDInternalRef)
+                        If (Simple And AlreadyCreate) Or (Not bFound) Then ACSkiCodeTemposki.SDInternalRef = ACSkiTicket.SDInternalRef
                         If Simple Or (Not Simple And chkMultiHourValue.CheckState = System.Windows.Forms.CheckState.Checked) Then
                             ' An empty field leaves the value already held by the object.
                             If mskHourValue.Text <> "" Then ACSkiCodeTemposki.GHourValue.Value = CDbl(mskHourValue.Text)
@@ -486,15 +486,15 @@ Partial Friend Class mdiACSkiTicket
                         End If
                         ' AddNew when the rows were just cleared or none existed; Update
                         ' otherwise.
-                        If AlreadyCreate Or (Not Ok2) Then
+                        If AlreadyCreate Or (Not bFound) Then
                             Ok = ACSkiCodeTemposki.AddNew(False)
                         Else
                             Ok = ACSkiCodeTemposki.Update(False)
                         End If
                     Case GSDControl.GDeclaration.EGCodeType.EGCodeTypeFreeTime
-                        Ok2 = False
-                        If Not AlreadyCreate Then Ok2 = ACSkiCodeFreetime.Find(ACSkiTicket.SDInternalRef)
-                        If (Simple And AlreadyCreate) Or (Not Ok2) Then ACSkiCodeFreetime.SDInternalRef = ACSkiTicket.SDInternalRef
+                        bFound = False
+                        If Not AlreadyCreate Then bFound = ACSkiCodeFreetime.Find(ACSkiTicket.SDInternalRef)
+                        If (Simple And AlreadyCreate) Or (Not bFound) Then ACSkiCodeFreetime.SDInternalRef = ACSkiTicket.SDInternalRef
                         If Simple Then
                             ' Point credit is stored in tenths of the displayed amount, so 12.5 in
                             ' the field is saved as 125. Load reverses this with * 0.1, so both
@@ -506,7 +506,7 @@ Partial Friend Class mdiACSkiTicket
                             ' also converted to tenths.
                             ACSkiCodeFreetime.SDPointCredit.Value = CInt((UpgradeSupport.GB.StringToDouble(GetPriceTicketInGD(ACSkiTicket.SDInternalRef))) / 0.1)
                         End If
-                        If AlreadyCreate Or (Not Ok2) Then
+                        If AlreadyCreate Or (Not bFound) Then
                             Ok = ACSkiCodeFreetime.AddNew(False)
                         Else
                             Ok = ACSkiCodeFreetime.Update(False)
@@ -519,15 +519,15 @@ Partial Friend Class mdiACSkiTicket
                         ACSkiCodeFreetime.SDPointCredit.Value = 0
                         Ok = ACSkiCodeFreetime.AddNew(False)
                     Case GSDControl.GDeclaration.EGCodeType.EGCodeTypeStandard
-                        Ok2 = False
-                        If Not AlreadyCreate Then Ok2 = ACSkiCodeStandard.Find(ACSkiTicket.SDInternalRef)
-                        If (Simple And AlreadyCreate) Or (Not Ok2) Then ACSkiCodeStandard.SDInternalRef = ACSkiTicket.SDInternalRef
+                        bFound = False
+                        If Not AlreadyCreate Then bFound = ACSkiCodeStandard.Find(ACSkiTicket.SDInternalRef)
+                        If (Simple And AlreadyCreate) Or (Not bFound) Then ACSkiCodeStandard.SDInternalRef = ACSkiTicket.SDInternalRef
                         ' CodeType is kept as a sum of flags, 1 for init and 2 for expanded. For
                         ' an existing row a flag is added only when absent and removed only when
                         ' present, so the value stays within 0 to 3. For example, 3 with init
                         ' unticked becomes 2, and 2 with init ticked becomes 3.
-                        If (Simple And AlreadyCreate) Or (Not Ok2) Or (Ok2 And ((chkEnableCodeInit.CheckState = System.Windows.Forms.CheckState.Checked) Or (chkEnableCodeExpand.CheckState = System.Windows.Forms.CheckState.Checked))) Then
-                            If Ok2 Then
+                        If (Simple And AlreadyCreate) Or (Not bFound) Or (bFound And ((chkEnableCodeInit.CheckState = System.Windows.Forms.CheckState.Checked) Or (chkEnableCodeExpand.CheckState = System.Windows.Forms.CheckState.Checked))) Then
+                            If bFound Then
                                 If chkEnableCodeInit.CheckState = System.Windows.Forms.CheckState.Checked Then
                                     If chkCodeInit.CheckState = 0 Then
                                         If UpgradeSupport.GB.ArgInVal(ACSkiCodeStandard.CodeType, 1) Then ACSkiCodeStandard.CodeType = ACSkiCodeStandard.CodeType - 1
@@ -565,30 +565,30 @@ Partial Friend Class mdiACSkiTicket
 
                         '-- None Expanded
                         If (Simple Or (Not Simple And chkEnableCodeExpand.CheckState = System.Windows.Forms.CheckState.Checked)) And UpgradeSupport.GB.ArgInVal(ACSkiCodeStandard.CodeType, 2) Then
-                            If (Simple And AlreadyCreate) Or (Not Ok2) Or (Ok2 And (chkEnableCustomerCategory.CheckState = System.Windows.Forms.CheckState.Checked)) Then
+                            If (Simple And AlreadyCreate) Or (Not bFound) Or (bFound And (chkEnableCustomerCategory.CheckState = System.Windows.Forms.CheckState.Checked)) Then
                                 ACSkiCodeStandard.CheckCustomerCategory.Value = (chkCustomerCategory.CheckState = System.Windows.Forms.CheckState.Checked)
                             End If
-                            If (Simple And AlreadyCreate) Or (Not Ok2) Or (Ok2 And (chkEnableValidity.CheckState = System.Windows.Forms.CheckState.Checked)) Then
+                            If (Simple And AlreadyCreate) Or (Not bFound) Or (bFound And (chkEnableValidity.CheckState = System.Windows.Forms.CheckState.Checked)) Then
                                 ACSkiCodeStandard.CheckValidity.Value = (chkValidity.CheckState = System.Windows.Forms.CheckState.Checked)
                             End If
-                            If (Simple And AlreadyCreate) Or (Not Ok2) Or (Ok2 And (chkEnableNotValidTicket.CheckState = System.Windows.Forms.CheckState.Checked)) Then
+                            If (Simple And AlreadyCreate) Or (Not bFound) Or (bFound And (chkEnableNotValidTicket.CheckState = System.Windows.Forms.CheckState.Checked)) Then
                                 ACSkiCodeStandard.CheckNotValidTicket.Value = (chkNotValidTicket.CheckState = System.Windows.Forms.CheckState.Checked)
                             End If
-                            If (Simple And AlreadyCreate) Or (Not Ok2) Or (Ok2 And (chkEnableKeepOriginalTicketCode.CheckState = System.Windows.Forms.CheckState.Checked)) Then
+                            If (Simple And AlreadyCreate) Or (Not bFound) Or (bFound And (chkEnableKeepOriginalTicketCode.CheckState = System.Windows.Forms.CheckState.Checked)) Then
                                 ACSkiCodeStandard.KeepOriginalTicketCode.Value = (chkKeepOriginalTicketCode.CheckState = System.Windows.Forms.CheckState.Checked)
                             End If
-                            If (Simple And AlreadyCreate) Or (Not Ok2) Or (Ok2 And (chkEnableEndValidity.CheckState = System.Windows.Forms.CheckState.Checked)) Then
+                            If (Simple And AlreadyCreate) Or (Not bFound) Or (bFound And (chkEnableEndValidity.CheckState = System.Windows.Forms.CheckState.Checked)) Then
                                 ' SelectedIndex 2 maps to KeepAndIncrease and 1 to Update.
                                 ' Anything else, including -1 with nothing selected, maps to Keep.
                                 ACSkiCodeStandard.EndValidity = CType(IIf(cmbEndValidity.SelectedIndex = 2, CType(GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity.EStandardEndValidityKeepAndIncrease, GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity), IIf(cmbEndValidity.SelectedIndex = 1, CType(GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity.EStandardEndValidityUpdate, GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity), CType(GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity.EStandardEndValidityKeep, GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity))), GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity)
                             End If
-                            If (Simple And AlreadyCreate) Or (Not Ok2) Or (Ok2 And (chkEnableCredit.CheckState = System.Windows.Forms.CheckState.Checked)) Then
+                            If (Simple And AlreadyCreate) Or (Not bFound) Or (bFound And (chkEnableCredit.CheckState = System.Windows.Forms.CheckState.Checked)) Then
                                 ACSkiCodeStandard.CreditType = CType(IIf(_optCredit_1.Checked, CType(GSDControl.GACSkiTicketCodeStandard.EStandardCreditType.EStandardCreditTypeRatio, GSDControl.GACSkiTicketCodeStandard.EStandardCreditType), CType(GSDControl.GACSkiTicketCodeStandard.EStandardCreditType.EStandardCreditTypeNone, GSDControl.GACSkiTicketCodeStandard.EStandardCreditType)), GSDControl.GACSkiTicketCodeStandard.EStandardCreditType)
                                 ' Text that is not numeric, such as an empty field, falls back to
                                 ' a ratio of 1.
                                 ACSkiCodeStandard.CreditRatio.Value = CDbl(IIf(IsNumeric(mskRatio.Text), mskRatio.Text, 1))
                             End If
-                            If (Simple And AlreadyCreate) Or (Not Ok2) Or (Ok2 And (chkEnableDeleteIfEmpty.CheckState = System.Windows.Forms.CheckState.Checked)) Then
+                            If (Simple And AlreadyCreate) Or (Not bFound) Or (bFound And (chkEnableDeleteIfEmpty.CheckState = System.Windows.Forms.CheckState.Checked)) Then
                                 ACSkiCodeStandard.DeleteIfEmpty.Value = (chkDeleteIfEmpty.CheckState = System.Windows.Forms.CheckState.Checked)
                             End If
                         End If
@@ -619,7 +619,7 @@ Partial Friend Class mdiACSkiTicket
                             End If
                         End If
 
-                        If AlreadyCreate Or (Not Ok2) Then
+                        If AlreadyCreate Or (Not bFound) Then
                             Ok = ACSkiCodeStandard.AddNew(False)
                         Else
                             Ok = ACSkiCodeStandard.Update(False)
@@ -823,19 +823,19 @@ Partial Friend Class mdiACSkiTicket
 
                     ' Offset of chkNoExpandable from the left edge of fraStandard, in twips; with
                     ' designer values, 18 - 8 = 10 pixels. Each control below moves left by that
-                    ' amount, converted back to pixels. l1 is Short, so the difference must fit in
-                    ' 16 bits.
-                    Dim l1 As Short = VB6.PixelsToTwipsX(chkNoExpandable.Left) - VB6.PixelsToTwipsX(fraStandard.Left)
-                    chkNoExpandable.Left = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(chkNoExpandable.Left) - l1)
-                    chkCodeInit.Left = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(chkCodeInit.Left) - l1)
-                    lblCodeExpand.Left = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(lblCodeExpand.Left) - l1)
-                    chkCodeExpand.Left = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(chkCodeExpand.Left) - l1)
-                    chkCustomerCategory.Left = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(chkCustomerCategory.Left) - l1)
-                    chkValidity.Left = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(chkValidity.Left) - l1)
-                    chkNotValidTicket.Left = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(chkNotValidTicket.Left) - l1)
-                    chkKeepOriginalTicketCode.Left = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(chkKeepOriginalTicketCode.Left) - l1)
-                    chkDeleteIfEmpty.Left = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(chkDeleteIfEmpty.Left) - l1)
-                    lblEndValidity.Left = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(lblEndValidity.Left) - l1)
+                    ' amount, converted back to pixels. offsetTwips is Short, so the difference
+                    ' must fit in 16 bits.
+                    Dim offsetTwips As Short = VB6.PixelsToTwipsX(chkNoExpandable.Left) - VB6.PixelsToTwipsX(fraStandard.Left)
+                    chkNoExpandable.Left = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(chkNoExpandable.Left) - offsetTwips)
+                    chkCodeInit.Left = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(chkCodeInit.Left) - offsetTwips)
+                    lblCodeExpand.Left = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(lblCodeExpand.Left) - offsetTwips)
+                    chkCodeExpand.Left = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(chkCodeExpand.Left) - offsetTwips)
+                    chkCustomerCategory.Left = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(chkCustomerCategory.Left) - offsetTwips)
+                    chkValidity.Left = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(chkValidity.Left) - offsetTwips)
+                    chkNotValidTicket.Left = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(chkNotValidTicket.Left) - offsetTwips)
+                    chkKeepOriginalTicketCode.Left = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(chkKeepOriginalTicketCode.Left) - offsetTwips)
+                    chkDeleteIfEmpty.Left = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(chkDeleteIfEmpty.Left) - offsetTwips)
+                    lblEndValidity.Left = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(lblEndValidity.Left) - offsetTwips)
 
                     If ACSkiCodeStandard.Find(myACSkiTicket.SDInternalRef) Then
                         chkCodeInit.Checked = UpgradeSupport.GB.ArgInVal(ACSkiCodeStandard.CodeType, 1)
