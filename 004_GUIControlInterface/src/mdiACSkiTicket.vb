@@ -145,10 +145,7 @@ Partial Friend Class mdiACSkiTicket
 	Private Sub LoadMessage()
 
 
-        Dim TicketLabel As String
-        TicketLabel = UpgradeSupport.GGSDC.FindLabelTicket(myACSkiTicket.ACSkiCustomerType_SDInternalRef, myACSkiTicket.ACSkiValidity_SDInternalRef)
-
-        Me.Text = FindMsg(ELabel.ETitle) & " " & TicketLabel
+        Me.Text = FindMsg(ELabel.ETitle) & " " & UpgradeSupport.GGSDC.FindLabelTicket(myACSkiTicket.ACSkiCustomerType_SDInternalRef, myACSkiTicket.ACSkiValidity_SDInternalRef)
         fraId.Text = FindMsg(ELabel.ELFraID)
         lblNum.Text = FindMsg(ELabel.ELlblNum)
         lblDomain.Text = FindMsg(ELabel.ELlblDomain)
@@ -795,8 +792,7 @@ Partial Friend Class mdiACSkiTicket
             Dim ACSkiCustomerType As New GSDControl.GACSkiCustomerType
             ACSkiCustomerType.Find(myACSkiTicket.ACSkiCustomerType_SDInternalRef)
             ' Appends the customer type and validity codes to the title set by LoadMessage.
-            Dim TicketLabel = String.Concat(Me.Text, " ", ACSkiCustomerType.SDCode.Value, " ", ACSkiValidity.SDCode.Value)
-            Me.Text = TicketLabel
+            Me.Text = String.Concat(Me.Text, " ", ACSkiCustomerType.SDCode.Value, " ", ACSkiValidity.SDCode.Value)
 
             Dim ACSkiDomain As New GSDControl.GACSkiDomain
             If ACSkiDomain.Find(myACSkiTicket.SDEmiterDomain) Then
