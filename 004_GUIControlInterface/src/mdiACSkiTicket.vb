@@ -527,16 +527,16 @@ Partial Friend Class mdiACSkiTicket
                             If bFound Then
                                 If chkEnableCodeInit.CheckState = System.Windows.Forms.CheckState.Checked Then
                                     If chkCodeInit.CheckState = 0 Then
-                                        If UpgradeSupport.GB.ArgInVal(ACSkiCodeStandard.CodeType, 1) Then ACSkiCodeStandard.CodeType = ACSkiCodeStandard.CodeType - 1
+                                        If UpgradeSupport.GB.ArgInVal(ACSkiCodeStandard.CodeType, GSDControl.GACSkiTicketCodeStandard.EStandardCodeType.EStandardCodeTypeNoneExpanded) Then ACSkiCodeStandard.CodeType = ACSkiCodeStandard.CodeType - GSDControl.GACSkiTicketCodeStandard.EStandardCodeType.EStandardCodeTypeNoneExpanded
                                     Else
-                                        If Not UpgradeSupport.GB.ArgInVal(ACSkiCodeStandard.CodeType, 1) Then ACSkiCodeStandard.CodeType = ACSkiCodeStandard.CodeType + 1
+                                        If Not UpgradeSupport.GB.ArgInVal(ACSkiCodeStandard.CodeType, GSDControl.GACSkiTicketCodeStandard.EStandardCodeType.EStandardCodeTypeNoneExpanded) Then ACSkiCodeStandard.CodeType = ACSkiCodeStandard.CodeType + GSDControl.GACSkiTicketCodeStandard.EStandardCodeType.EStandardCodeTypeNoneExpanded
                                     End If
                                 End If
                                 If chkEnableCodeExpand.CheckState = System.Windows.Forms.CheckState.Checked Then
                                     If chkCodeExpand.CheckState = 0 Then
-                                        If UpgradeSupport.GB.ArgInVal(ACSkiCodeStandard.CodeType, 2) Then ACSkiCodeStandard.CodeType = ACSkiCodeStandard.CodeType - 2
+                                        If UpgradeSupport.GB.ArgInVal(ACSkiCodeStandard.CodeType, GSDControl.GACSkiTicketCodeStandard.EStandardCodeType.EStandardCodeTypeExpanded) Then ACSkiCodeStandard.CodeType = ACSkiCodeStandard.CodeType - GSDControl.GACSkiTicketCodeStandard.EStandardCodeType.EStandardCodeTypeExpanded
                                     Else
-                                        If Not UpgradeSupport.GB.ArgInVal(ACSkiCodeStandard.CodeType, 2) Then ACSkiCodeStandard.CodeType = ACSkiCodeStandard.CodeType + 2
+                                        If Not UpgradeSupport.GB.ArgInVal(ACSkiCodeStandard.CodeType, GSDControl.GACSkiTicketCodeStandard.EStandardCodeType.EStandardCodeTypeExpanded) Then ACSkiCodeStandard.CodeType = ACSkiCodeStandard.CodeType + GSDControl.GACSkiTicketCodeStandard.EStandardCodeType.EStandardCodeTypeExpanded
                                     End If
                                 End If
                             Else
@@ -545,10 +545,10 @@ Partial Friend Class mdiACSkiTicket
                                 If Simple Then
                                     '-- Init
                                     ACSkiCodeStandard.CodeType = CType(0, GSDControl.GACSkiTicketCodeStandard.EStandardCodeType)
-                                    ACSkiCodeStandard.CodeType = ACSkiCodeStandard.CodeType + IIf(chkCodeInit.CheckState = System.Windows.Forms.CheckState.Checked, CType(1, GSDControl.GACSkiTicketCodeStandard.EStandardCodeType), CType(0, GSDControl.GACSkiTicketCodeStandard.EStandardCodeType))
+                                    ACSkiCodeStandard.CodeType = ACSkiCodeStandard.CodeType + IIf(chkCodeInit.CheckState = System.Windows.Forms.CheckState.Checked, GSDControl.GACSkiTicketCodeStandard.EStandardCodeType.EStandardCodeTypeNoneExpanded, CType(0, GSDControl.GACSkiTicketCodeStandard.EStandardCodeType))
 
                                     '-- Expanded
-                                    ACSkiCodeStandard.CodeType = ACSkiCodeStandard.CodeType + IIf(chkCodeExpand.CheckState = System.Windows.Forms.CheckState.Checked, CType(2, GSDControl.GACSkiTicketCodeStandard.EStandardCodeType), CType(0, GSDControl.GACSkiTicketCodeStandard.EStandardCodeType))
+                                    ACSkiCodeStandard.CodeType = ACSkiCodeStandard.CodeType + IIf(chkCodeExpand.CheckState = System.Windows.Forms.CheckState.Checked, GSDControl.GACSkiTicketCodeStandard.EStandardCodeType.EStandardCodeTypeExpanded, CType(0, GSDControl.GACSkiTicketCodeStandard.EStandardCodeType))
                                 Else
                                     ' A new row in multi mode starts at 0, with neither init nor
                                     ' expanded set.
@@ -561,7 +561,7 @@ Partial Friend Class mdiACSkiTicket
                         End If
 
                         '-- None Expanded
-                        If (Simple Or (Not Simple And chkEnableCodeExpand.CheckState = System.Windows.Forms.CheckState.Checked)) And UpgradeSupport.GB.ArgInVal(ACSkiCodeStandard.CodeType, 2) Then
+                        If (Simple Or (Not Simple And chkEnableCodeExpand.CheckState = System.Windows.Forms.CheckState.Checked)) And UpgradeSupport.GB.ArgInVal(ACSkiCodeStandard.CodeType, GSDControl.GACSkiTicketCodeStandard.EStandardCodeType.EStandardCodeTypeExpanded) Then
                             If (Simple And AlreadyCreate) Or (Not bFound) Or (bFound And (chkEnableCustomerCategory.CheckState = System.Windows.Forms.CheckState.Checked)) Then
                                 ACSkiCodeStandard.CheckCustomerCategory.Value = (chkCustomerCategory.CheckState = System.Windows.Forms.CheckState.Checked)
                             End If
@@ -577,7 +577,7 @@ Partial Friend Class mdiACSkiTicket
                             If (Simple And AlreadyCreate) Or (Not bFound) Or (bFound And (chkEnableEndValidity.CheckState = System.Windows.Forms.CheckState.Checked)) Then
                                 ' SelectedIndex 2 maps to KeepAndIncrease and 1 to Update.
                                 ' Anything else, including -1 with nothing selected, maps to Keep.
-                                ACSkiCodeStandard.EndValidity = CType(IIf(cmbEndValidity.SelectedIndex = 2, CType(GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity.EStandardEndValidityKeepAndIncrease, GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity), IIf(cmbEndValidity.SelectedIndex = 1, CType(GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity.EStandardEndValidityUpdate, GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity), CType(GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity.EStandardEndValidityKeep, GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity))), GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity)
+                                ACSkiCodeStandard.EndValidity = CType(IIf(cmbEndValidity.SelectedIndex = GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity.EStandardEndValidityKeepAndIncrease, CType(GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity.EStandardEndValidityKeepAndIncrease, GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity), IIf(cmbEndValidity.SelectedIndex = GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity.EStandardEndValidityUpdate, CType(GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity.EStandardEndValidityUpdate, GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity), CType(GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity.EStandardEndValidityKeep, GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity))), GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity)
                             End If
                             If (Simple And AlreadyCreate) Or (Not bFound) Or (bFound And (chkEnableCredit.CheckState = System.Windows.Forms.CheckState.Checked)) Then
                                 ACSkiCodeStandard.CreditType = CType(IIf(_optCredit_1.Checked, CType(GSDControl.GACSkiTicketCodeStandard.EStandardCreditType.EStandardCreditTypeRatio, GSDControl.GACSkiTicketCodeStandard.EStandardCreditType), CType(GSDControl.GACSkiTicketCodeStandard.EStandardCreditType.EStandardCreditTypeNone, GSDControl.GACSkiTicketCodeStandard.EStandardCreditType)), GSDControl.GACSkiTicketCodeStandard.EStandardCreditType)
@@ -834,8 +834,8 @@ Partial Friend Class mdiACSkiTicket
                     lblEndValidity.Left = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(lblEndValidity.Left) - offsetTwips)
 
                     If ACSkiCodeStandard.Find(myACSkiTicket.SDInternalRef) Then
-                        chkCodeInit.Checked = UpgradeSupport.GB.ArgInVal(ACSkiCodeStandard.CodeType, 1)
-                        chkCodeExpand.Checked = UpgradeSupport.GB.ArgInVal(ACSkiCodeStandard.CodeType, 2)
+                        chkCodeInit.Checked = UpgradeSupport.GB.ArgInVal(ACSkiCodeStandard.CodeType, GSDControl.GACSkiTicketCodeStandard.EStandardCodeType.EStandardCodeTypeNoneExpanded)
+                        chkCodeExpand.Checked = UpgradeSupport.GB.ArgInVal(ACSkiCodeStandard.CodeType, GSDControl.GACSkiTicketCodeStandard.EStandardCodeType.EStandardCodeTypeExpanded)
                         chkNoExpandable.Checked = ACSkiCodeStandard.NoExpandable.Value
                         chkCustomerCategory.Checked = ACSkiCodeStandard.CheckCustomerCategory.Value
                         chkValidity.Checked = ACSkiCodeStandard.CheckValidity.Value
@@ -862,7 +862,7 @@ Partial Friend Class mdiACSkiTicket
                         chkValidity.CheckState = System.Windows.Forms.CheckState.Unchecked
                         chkNotValidTicket.CheckState = System.Windows.Forms.CheckState.Unchecked
                         chkKeepOriginalTicketCode.CheckState = System.Windows.Forms.CheckState.Unchecked
-                        cmbEndValidity.SelectedIndex = 1
+                        cmbEndValidity.SelectedIndex = GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity.EStandardEndValidityUpdate
                         _optCredit_0.Checked = True
                         mskRatio.Text = CStr(1)
                         chkDeleteIfEmpty.CheckState = System.Windows.Forms.CheckState.Unchecked
@@ -921,7 +921,7 @@ Partial Friend Class mdiACSkiTicket
             chkEnableEndValidity.Visible = True
             ' Multi mode starts at index 0 (Keep), while a single ticket without a row starts at 1
             ' (Update).
-            cmbEndValidity.SelectedIndex = 0
+            cmbEndValidity.SelectedIndex = GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity.EStandardEndValidityKeep
             fraCredit.Visible = False
             _optCredit_0.Checked = True
             mskRatio.Text = CStr(1)
