@@ -577,10 +577,10 @@ Partial Friend Class mdiACSkiTicket
                             If (Simple And AlreadyCreate) Or (Not bFound) Or (bFound And (chkEnableEndValidity.CheckState = System.Windows.Forms.CheckState.Checked)) Then
                                 ' SelectedIndex 2 maps to KeepAndIncrease and 1 to Update.
                                 ' Anything else, including -1 with nothing selected, maps to Keep.
-                                ACSkiCodeStandard.EndValidity = CType(IIf(cmbEndValidity.SelectedIndex = GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity.EStandardEndValidityKeepAndIncrease, CType(GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity.EStandardEndValidityKeepAndIncrease, GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity), IIf(cmbEndValidity.SelectedIndex = GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity.EStandardEndValidityUpdate, CType(GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity.EStandardEndValidityUpdate, GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity), CType(GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity.EStandardEndValidityKeep, GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity))), GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity)
+                                ACSkiCodeStandard.EndValidity = CType(IIf(cmbEndValidity.SelectedIndex = GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity.EStandardEndValidityKeepAndIncrease, GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity.EStandardEndValidityKeepAndIncrease, IIf(cmbEndValidity.SelectedIndex = GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity.EStandardEndValidityUpdate, GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity.EStandardEndValidityUpdate, GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity.EStandardEndValidityKeep)), GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity)
                             End If
                             If (Simple And AlreadyCreate) Or (Not bFound) Or (bFound And (chkEnableCredit.CheckState = System.Windows.Forms.CheckState.Checked)) Then
-                                ACSkiCodeStandard.CreditType = CType(IIf(_optCredit_1.Checked, CType(GSDControl.GACSkiTicketCodeStandard.EStandardCreditType.EStandardCreditTypeRatio, GSDControl.GACSkiTicketCodeStandard.EStandardCreditType), CType(GSDControl.GACSkiTicketCodeStandard.EStandardCreditType.EStandardCreditTypeNone, GSDControl.GACSkiTicketCodeStandard.EStandardCreditType)), GSDControl.GACSkiTicketCodeStandard.EStandardCreditType)
+                                ACSkiCodeStandard.CreditType = CType(IIf(_optCredit_1.Checked, GSDControl.GACSkiTicketCodeStandard.EStandardCreditType.EStandardCreditTypeRatio, GSDControl.GACSkiTicketCodeStandard.EStandardCreditType.EStandardCreditTypeNone), GSDControl.GACSkiTicketCodeStandard.EStandardCreditType)
                                 ' Text that is not numeric, such as an empty field, falls back to
                                 ' a ratio of 1.
                                 ACSkiCodeStandard.CreditRatio.Value = CDbl(IIf(IsNumeric(mskRatio.Text), mskRatio.Text, 1))
@@ -609,8 +609,8 @@ Partial Friend Class mdiACSkiTicket
                                 ACSkiCodeStandard.CheckNotValidTicket.Value = False
                                 ACSkiCodeStandard.CheckValidity.Value = False
                                 ACSkiCodeStandard.KeepOriginalTicketCode.Value = False
-                                ACSkiCodeStandard.EndValidity = CType(GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity.EStandardEndValidityUpdate, GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity)
-                                ACSkiCodeStandard.CreditType = CType(GSDControl.GACSkiTicketCodeStandard.EStandardCreditType.EStandardCreditTypeNone, GSDControl.GACSkiTicketCodeStandard.EStandardCreditType)
+                                ACSkiCodeStandard.EndValidity = GSDControl.GACSkiTicketCodeStandard.EStandardEndValidity.EStandardEndValidityUpdate
+                                ACSkiCodeStandard.CreditType = GSDControl.GACSkiTicketCodeStandard.EStandardCreditType.EStandardCreditTypeNone
                                 ACSkiCodeStandard.CreditRatio.Value = 1
                                 ACSkiCodeStandard.DeleteIfEmpty.Value = False
                             End If
