@@ -87,10 +87,10 @@ Friend Class frmACSkiPointCredit
     ''' </summary>
     Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
         Dim ControlError As GSDControl.GDeclaration.EControlError   'Store Function return at Data Recording
-        Dim MoreUpdate As Boolean 'For Component Validation/Transaction Management
+        Dim Success As Boolean 'For Component Validation/Transaction Management
 
         ControlError = GSDControl.GDeclaration.EControlError.ECENone
-        MoreUpdate = True
+        Success = True
 
         If Modify = True Then
 
@@ -108,9 +108,9 @@ Friend Class frmACSkiPointCredit
 
             ' Checked is stored as 10 and unchecked as 0.
             If chkOverhaul.Checked Then
-                ACSkiPointCredit.SDOverhaul = 10 'FT7.4 
+                ACSkiPointCredit.SDOverhaul = 10
             Else
-                ACSkiPointCredit.SDOverhaul = 0
+                ACSkiPointCredit.SDOverhaul = GSDControl.GDeclaration.ESDOverhaul.ENoOverhaul
             End If
             ACSkiPointCredit.SDNumberOfUnit = mskUnit.Text
             ' Each combo's BoundText must hold a number that fits in a Short, or CShort throws
@@ -122,20 +122,20 @@ Friend Class frmACSkiPointCredit
 
             ACSkiPointCredit.ACSkiValidity_SDInternalRef = VSDInternalRef
 
-            ' Both transactions are opened before any write and are ended with the same MoreUpdate
+            ' Both transactions are opened before any write and are ended with the same Success
             ' flag, so the two stores always finish the same way.
             GGSDC.BeginTransaction()
             GGSD370.BeginTransaction()
             If Create Then
-                MoreUpdate = ACSkiPointCredit.AddNew(False)
+                Success = ACSkiPointCredit.AddNew(False)
             Else
-                MoreUpdate = ACSkiPointCredit.Update(False)
+                Success = ACSkiPointCredit.Update(False)
             End If
             ' GGSD370 is written only after the GGSDC add or update succeeded. A failure there is
             ' reported as ECEConnection, and a failure in GGSD370 as ECERecordUpdate.
-            If MoreUpdate = True Then
-                MoreUpdate = GGSD370.UpdatePointCredit(ACSkiPointCredit, False)
-                If Not MoreUpdate Then
+            If Success = True Then
+                Success = GGSD370.UpdatePointCredit(ACSkiPointCredit, False)
+                If Not Success Then
                     ControlError = GSDControl.GDeclaration.EControlError.ECERecordUpdate
 
                 End If
@@ -143,11 +143,11 @@ Friend Class frmACSkiPointCredit
                 ControlError = GSDControl.GDeclaration.EControlError.ECEConnection
             End If
 
-            GGSDC.EndTransaction(MoreUpdate)
-            GGSD370.EndTransaction(MoreUpdate)
-            ' MoreUpdate is True only when both writes succeeded, and then any earlier error code
+            GGSDC.EndTransaction(Success)
+            GGSD370.EndTransaction(Success)
+            ' Success is True only when both writes succeeded, and then any earlier error code
             ' is cleared.
-            If MoreUpdate Then
+            If Success Then
                 ControlError = GSDControl.GDeclaration.EControlError.ECENone
             End If
 
@@ -194,11 +194,11 @@ Friend Class frmACSkiPointCredit
         ' GXECBDOV: remplacement du combo pour pouvoir double-cliquer sur une entrée.
         GEcboRef.Language = GB.Language
         GEcboRef.DatabaseName = GGlobal.UI.MDataBaseName
-        GEcboRef.Domain = CStr(GSDControl.GDeclaration.EDomain.EDReferenceUnit) 'FT5.5
+        GEcboRef.Domain = CStr(GSDControl.GDeclaration.EDomain.EDReferenceUnit)
 
         GEcboEndValidity.Language = GB.Language
         GEcboEndValidity.DatabaseName = GGlobal.UI.MDataBaseName
-        GEcboEndValidity.Domain = CStr(GSDControl.GDeclaration.EDomain.EDEndValidity) 'FT5.5
+        GEcboEndValidity.Domain = CStr(GSDControl.GDeclaration.EDomain.EDEndValidity)
 
         lblSDInternalRef.Text = CStr(VSDInternalRef)
         lblSDDomain.Text = VSDLabel
@@ -214,9 +214,8 @@ Friend Class frmACSkiPointCredit
             'UPGRADE_WARNING: Couldn't resolve default property of object ACSkiPointCredit.SDNumberOfPoint. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
             mskPoint.Text = ACSkiPointCredit.SDNumberOfPoint
 
-            ' FT7.4
-            If GGlobal.UI.CurrentMode = 0 Then
-                ' The overhaul flag is read only when CurrentMode is 0. Otherwise DataFound keeps
+            If GGlobal.UI.CurrentMode = GDeclaration.EUIControlMode.EUICMConnect Then
+                ' The overhaul flag is read only in connect mode. Otherwise DataFound keeps
                 ' the FindPointCredit result, and FindOverhaulReturn keeps its default value,
                 ' which leaves the box unchecked.
                 DataFound = GGSD370.FindOverhaul(VSDInternalRef, FindOverhaulReturn)
@@ -249,7 +248,7 @@ Friend Class frmACSkiPointCredit
 		
 		'** GXECBDOV: libération ressource **
 		GEcboRef.GConnectClose()
-		GEcboEndValidity.GConnectClose() 'FT5.5
+		GEcboEndValidity.GConnectClose()
 		On Error GoTo 0
 	End Sub
 	
