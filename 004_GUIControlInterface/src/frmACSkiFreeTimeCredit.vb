@@ -197,7 +197,7 @@ Friend Class frmACSkiFreeTimeCredit
 			Me.GEcboRef.BoundText = CStr(ACSkiFreeTimeCredit.SDRefUnit)
 			Me.mskInsurance.Text = CStr(ACSkiFreeTimeCredit.SDInsuranceCredit)
 
-            Me.chkInsurance.CheckState = IIf(ACSkiFreeTimeCredit.SDWithInsurance = GSDControl.GDeclaration.ESDInsurance.ENoInsurance, 0, 1)
+            Me.chkInsurance.CheckState = IIf(ACSkiFreeTimeCredit.SDWithInsurance = GSDControl.GDeclaration.ESDInsurance.ENoInsurance, System.Windows.Forms.CheckState.Unchecked, System.Windows.Forms.CheckState.Checked)
 
             ' Overhaul is only read in Connect mode; if that read fails, the checkbox keeps its
             ' current state.

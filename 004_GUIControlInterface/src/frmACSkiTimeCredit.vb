@@ -173,7 +173,7 @@ Friend Class frmACSkiTimeCredit
 		
 		'Setting the database
 		GEcboRef.DatabaseName = GGlobal.UI.MDataBaseName
-        GEcboRef.Domain = CStr(11)
+        GEcboRef.Domain = CStr(GDeclaration.EDataDomain.EACSkiRefUnit)
 
         lblSDInternalRef.Text = CStr(VSDInternalRef)
         lblSDDomain.Text = VSDLabel
