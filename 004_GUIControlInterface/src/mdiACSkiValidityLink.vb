@@ -273,19 +273,19 @@ Partial Friend Class mdiACSkiValidityLink
 	End Sub
 	
 	Private Sub LoadComboControl()
-		Dim SDCode As String
+		Dim sSQL As String
 		' The code is padded to 6 characters so labels line up. For example, "AB" shows as "AB"
 		' plus four spaces, then a space and the label. The trimmed internal ref is the bound
 		' value read back through BoundText.
-		SDCode = "SELECT LTRIM(rtrim(SDInternalRef)) AS InternalRef, Left(SDCode + '     ', 6) + ' ' + SDLabel AS Label"
+		sSQL = "SELECT LTRIM(rtrim(SDInternalRef)) AS InternalRef, Left(SDCode + '     ', 6) + ' ' + SDLabel AS Label"
 		
-		SDCode = SDCode & " FROM ACSkiValidity"
+		sSQL = sSQL & " FROM ACSkiValidity"
 		
-		SDCode = SDCode & " WHERE SDDomainCode=" & VSDDomainCode
+		sSQL = sSQL & " WHERE SDDomainCode=" & VSDDomainCode
 		
-		SDCode = SDCode & " ORDER BY SDInternalRef"
+		sSQL = sSQL & " ORDER BY SDInternalRef"
 		GcboSDInternalRef.DSN = GGSDC.DSN
-		GcboSDInternalRef.SQL = SDCode
+		GcboSDInternalRef.SQL = sSQL
 		GcboSDInternalRef.BoundColumn = "InternalRef"
 		GcboSDInternalRef.ListField = "Label"
 	End Sub
@@ -388,7 +388,7 @@ Partial Friend Class mdiACSkiValidityLink
     End Sub
 	
 	Private Sub GetValidityLinks(ByVal collLink As GCollectionGGenValidityLink)
-		Dim AllProductTypes As Boolean
+		Dim FilterByProductType As Boolean
 		Dim AllUsages As Boolean
 		Dim My_Usage As Short
 		
@@ -396,7 +396,7 @@ Partial Friend Class mdiACSkiValidityLink
 		Dim rs As GBasic.GMDBResultSet
         
 		'full link or not
-		AllProductTypes = (gcboProductType.Text.Trim <> "")
+		FilterByProductType = (gcboProductType.Text.Trim <> "")
 		' Usage text holding "*" or "?" is a pattern, not a number. Each usage in a ticket's
 		' MinUnit to MaxUnit range that matches it with Like becomes a separate link. For example,
 		' "1?" against a range of 5 to 14 yields usages 10 to 14.
@@ -410,7 +410,7 @@ Partial Friend Class mdiACSkiValidityLink
         ' MinUnit and MaxUnit are returned only for patterns. For a plain usage, the range test is
         ' done in SQL instead.
         If AllUsages Then Sql &= ",MinUnit,MaxUnit"
-        If AllProductTypes Then Sql &= ",ProductType_Code,ProductType_CompanyCode"
+        If FilterByProductType Then Sql &= ",ProductType_Code,ProductType_CompanyCode"
 
         Sql &= " FROM Ticket" & " WHERE "
 		
@@ -440,7 +440,7 @@ Partial Friend Class mdiACSkiValidityLink
 		End If
 		
 		'if not is link for all producttype
-		If AllProductTypes Then
+		If FilterByProductType Then
 			If gcboProductType.SelectedIndex >= 0 Then
 				Sql = Sql & " AND ProductType_Code" & GBasic.GBString.VBtoSQLEgal(gcboProductType.GetSelectedCode)
 				Sql = Sql & " AND ProductType_CompanyCode" & GBasic.GBString.VBtoSQLEgal(gcboProductType.GetSelectedSuffix)
@@ -462,7 +462,7 @@ Partial Friend Class mdiACSkiValidityLink
 					link.Unit_Code = GBasic.GBString.ConvertFromSQL(.rdoColumns("Unit_Code").Value)
 					link.Unit_CompanyCode = GBasic.GBString.ConvertFromSQL(.rdoColumns("Unit_CompanyCode").Value)
 
-                    If AllProductTypes Then
+                    If FilterByProductType Then
                         link.ProductType_Code = GBasic.GBString.ConvertFromSQL(.rdoColumns("ProductType_Code").Value)
                         link.ProductType_CompanyCode = GBasic.GBString.ConvertFromSQL(.rdoColumns("ProductType_CompanyCode").Value)
                     Else
@@ -564,8 +564,8 @@ Partial Friend Class mdiACSkiValidityLink
 	End Function
 	
     Private Function ValidityInG7(ByVal ACSkiValidityLink As GACSkiValidityLink) As Boolean
-        Dim MUnit As Integer
-        Dim SMUnit As Integer
+        Dim MinUnit As Integer
+        Dim MaxUnit As Integer
 
         Dim sql As String
         sql = "SELECT MinUnit,MaxUnit"
@@ -595,9 +595,9 @@ Partial Friend Class mdiACSkiValidityLink
         ' fits MinUnit 1 to MaxUnit 5. With no matching row, or when the query fails, the result
         ' stays False.
         Do While Not rs.EOF
-            MUnit = rs.rdoColumns("MinUnit").Value
-            SMUnit = rs.rdoColumns("MaxUnit").Value
-            If MUnit <= ACSkiValidityLink.GUsage And ACSkiValidityLink.GUsage <= SMUnit Then
+            MinUnit = rs.rdoColumns("MinUnit").Value
+            MaxUnit = rs.rdoColumns("MaxUnit").Value
+            If MinUnit <= ACSkiValidityLink.GUsage And ACSkiValidityLink.GUsage <= MaxUnit Then
                 ValidityInG7 = True
                 Exit Do
             End If
