@@ -137,7 +137,7 @@ Partial Friend Class mdiACSkiValidityLink
 		GGlobal.MDIMainWindow.Cursor = System.Windows.Forms.Cursors.WaitCursor
         
         'center MDI
-        GGlobal.MDIMainWindow.CenterMDI(CType(Me, System.Windows.Forms.Form))
+        GGlobal.MDIMainWindow.CenterMDI(Me)
         
         'cashier
         AllowUp = GGlobal.UI.Cashier.Allow("SCDACSkiValidityLinkUpd")
