@@ -200,7 +200,7 @@ Friend Class mdiAutoGenerate
     End Sub
 
     Private Sub mdiAutoGenerate_Closed(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Closed
-        Dim ObjTmp As frmACSkiTicketList
+        Dim FrmList As frmACSkiTicketList
 
         ' Removes this window's key before the list is possibly reopened below.
         GGlobal.MDIMainWindow.MDIs.Remove(MDIKey)
@@ -213,8 +213,8 @@ Friend Class mdiAutoGenerate
         If GGlobal.UI.ReturnList Then 'retour a la liste
             If GGlobal.MDIMainWindow.IsOpen("mdiAutoGenerate") = False Then
                 Me.Hide()
-                ObjTmp = New frmACSkiTicketList
-                ObjTmp.ShowDialog()
+                FrmList = New frmACSkiTicketList
+                FrmList.ShowDialog()
             End If
         End If
     End Sub
@@ -227,8 +227,8 @@ Friend Class mdiAutoGenerate
         Dim V As GSDControl.GACSkiValidity
         Dim existe As Boolean
         Dim i As Short
-        Dim j As Integer
-        Dim ID As Integer
+        Dim SDInternalRef As Integer
+        Dim HashPos As Integer
 
         Cs = New GSDControl.GCollectionGACSkiCustomerType
         Vs = New GSDControl.GCollectionGACSkiValidity
@@ -257,10 +257,10 @@ Friend Class mdiAutoGenerate
                     ' Items read "label#ref", and the ref is the text after the first "#".
                     ' Example: "AD (Adulte)#12" has "#" at 12 and length 14, so Right(…, 2) gives
                     ' "12". A "#" inside the label would break this parse.
-                    ID = VB.InStr(VB6.GetItemString(lstCustomerType, i), "#")
-                    j = CInt(VB.Right(VB6.GetItemString(lstCustomerType, i), Len(VB6.GetItemString(lstCustomerType, i)) - ID))
+                    HashPos = VB.InStr(VB6.GetItemString(lstCustomerType, i), "#")
+                    SDInternalRef = CInt(VB.Right(VB6.GetItemString(lstCustomerType, i), Len(VB6.GetItemString(lstCustomerType, i)) - HashPos))
                     C = New GSDControl.GACSkiCustomerType
-                    existe = UpgradeSupport.GGSDC.FindCustomerType(j, C)
+                    existe = UpgradeSupport.GGSDC.FindCustomerType(SDInternalRef, C)
                     If existe Then
                         Cs.Add(C, CStr(C.SDInternalRef), Nothing, Nothing)
                     End If
@@ -285,10 +285,10 @@ Friend Class mdiAutoGenerate
                     V = Nothing
                     Exit For
                 Else
-                    ID = VB.InStr(VB6.GetItemString(lstValidity, i), "#")
-                    j = CInt(VB.Right(VB6.GetItemString(lstValidity, i), Len(VB6.GetItemString(lstValidity, i)) - ID))
+                    HashPos = VB.InStr(VB6.GetItemString(lstValidity, i), "#")
+                    SDInternalRef = CInt(VB.Right(VB6.GetItemString(lstValidity, i), Len(VB6.GetItemString(lstValidity, i)) - HashPos))
                     V = New GSDControl.GACSkiValidity
-                    existe = UpgradeSupport.GGSDC.FindValidity(j, V)
+                    existe = UpgradeSupport.GGSDC.FindValidity(SDInternalRef, V)
                     If existe Then
                         Vs.Add(V, CStr(V.SDInternalRef), Nothing, Nothing)
                     End If
@@ -321,7 +321,7 @@ Friend Class mdiAutoGenerate
         Dim classVL As VLinkCollection
 
         Dim NbGen As Integer
-        Dim NbExist As Integer
+        Dim NbCreated As Integer
 
         ' Built before the transactions begin, from the validity links as they stand at that
         ' point.
@@ -405,7 +405,7 @@ Friend Class mdiAutoGenerate
                                 ACSkiTicket.ACSkiCustomerType_SDInternalRef = C.SDInternalRef
                                 ACSkiTicket.ACSkiValidity_SDInternalRef = V.SDInternalRef
 
-                                ' NbExist is raised only when a ticket is saved. NbGen - NbExist
+                                ' NbCreated is raised only when a ticket is saved. NbGen - NbCreated
                                 ' is therefore the number that were already present. Example: 5
                                 ' matched and 3 saved reports 3 created and 2 existing.
                                 If IsExist(ACSkiTicket) = False Then
@@ -433,7 +433,7 @@ Friend Class mdiAutoGenerate
                                         ' transactions and discards every ticket of this run.
                                         If ACSkiTicket.AddNew(False) Then
                                             If UpgradeSupport.GGSD370.AddNewTicket(ACSkiTicket, False) Then
-                                                NbExist = NbExist + 1
+                                                NbCreated = NbCreated + 1
                                             Else
                                                 GoTo ErrorHandler
                                             End If
@@ -467,10 +467,10 @@ NextTicket:
             MsgBox(GGlobal.MMessage.FindMessage(GDeclaration.EUIControlDomain.EUICDAutoGenerate, ELabel.MsgNotFoundInG7), MsgBoxStyle.Information, Me.Text)
         Else
             Dim Msg As String
-            Msg = GGlobal.MMessage.FindMessage(GDeclaration.EUIControlDomain.EUICDAutoGenerate, ELabel.MsgNumberOfCreated) & " " & CStr(NbExist)
+            Msg = GGlobal.MMessage.FindMessage(GDeclaration.EUIControlDomain.EUICDAutoGenerate, ELabel.MsgNumberOfCreated) & " " & CStr(NbCreated)
             ' The existing count is shown only when some matched tickets were not saved.
-            If NbGen <> NbExist Then
-                Msg = Msg & vbCrLf & GGlobal.MMessage.FindMessage(GDeclaration.EUIControlDomain.EUICDAutoGenerate, ELabel.MsgNumberOfExistings) & " " & CStr(NbGen - NbExist)
+            If NbGen <> NbCreated Then
+                Msg = Msg & vbCrLf & GGlobal.MMessage.FindMessage(GDeclaration.EUIControlDomain.EUICDAutoGenerate, ELabel.MsgNumberOfExistings) & " " & CStr(NbGen - NbCreated)
             End If
             MsgBox(Msg, MsgBoxStyle.Information, Me.Text)
         End If
