@@ -519,7 +519,7 @@ ErrorHandler:
         Dim Exist As Boolean
 
         Vv = New GSDControl.GACSkiValidityLink
-        Exist = UpgradeSupport.GGSDC.FindFirstValidityLink(CShort(DomainCode), Vv)
+        Exist = UpgradeSupport.GGSDC.FindFirstValidityLink(DomainCode, Vv)
         Do While Exist
             If Vv.ACSkiValidity_SDInternalRef = CV Then
                 CVs.Add(Vv, Nothing, Nothing, Nothing)
