@@ -174,8 +174,7 @@ End Function
       ' Answering No cancels the close before the MDI key is removed, so the dialog stays
       ' registered.
       If Me.Modify And Not Me.Create Then
-          Dim typeMessage As GUI.GDeclaration.ETypeMessageBox = GUI.GDeclaration.ETypeMessageBox.YesNo
-          If GUI.GMessageBox.Display(typeMessage) = vbNo Then
+          If GUI.GMessageBox.Display(GUI.GDeclaration.ETypeMessageBox.YesNo) = vbNo Then
               e.Cancel = True
               Exit Sub
           End If
