@@ -1,5 +1,61 @@
 Partial Friend Class frmConfig
 	Inherits System.Windows.Forms.Form
+    Public WithEvents txtHS2ServerName As GXMask.GMask
+    Public WithEvents cmdHS2ServerDirectory As System.Windows.Forms.Button
+    Public WithEvents txtHS2ServerPort As GXMask.GMask
+    Public WithEvents _optHS2Dest_1 As System.Windows.Forms.RadioButton
+    Public WithEvents _optHS2Dest_0 As System.Windows.Forms.RadioButton
+    Public WithEvents txtHS2CompanyID As GXMask.GMask
+    Public WithEvents txtHS2ApplicationID As GXMask.GMask
+    Friend WithEvents SSTab1 As System.Windows.Forms.TabControl
+    Public WithEvents lblHS2ReceiverID As System.Windows.Forms.Label
+    Public WithEvents lblHS2IssuerID As System.Windows.Forms.Label
+    Public WithEvents txtHS2IssuerID As GXMask.GMask
+    Public WithEvents txtHS2ReceiverID As GXMask.GMask
+    Friend WithEvents TabPageSki As System.Windows.Forms.TabPage
+    Public WithEvents lblWeb As System.Windows.Forms.Label
+    Public WithEvents lblApplID As System.Windows.Forms.Label
+    Public WithEvents txtWebServer As System.Windows.Forms.TextBox
+    Public WithEvents fraDefaultCompany As System.Windows.Forms.GroupBox
+    Friend WithEvents tvDomains As System.Windows.Forms.TreeView
+    Public WithEvents lblMoreInfoPhotoControl As System.Windows.Forms.Label
+    Public WithEvents gcmbPhotoControl As GXComboBox.GComboBox
+    Friend WithEvents lblDayChange As System.Windows.Forms.Label
+    Public WithEvents mskDayChange As GXMask.GMask
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents panelBarcodePosition As System.Windows.Forms.Panel
+    Friend WithEvents panelMoreInfoPhotoControl As System.Windows.Forms.Panel
+    Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents fraDAZ As System.Windows.Forms.GroupBox
+    Friend WithEvents lblDAZDatabase As System.Windows.Forms.Label
+    Friend WithEvents lblDAZServer As System.Windows.Forms.Label
+    Public WithEvents cmdSkiTestConnection As System.Windows.Forms.Button
+    Friend WithEvents cmbDAZDatabase As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbDAZServer As System.Windows.Forms.ComboBox
+    Friend WithEvents panelReadSerialNumberOnly As System.Windows.Forms.Panel
+    Friend WithEvents chkReadOnlyCoder As System.Windows.Forms.CheckBox
+    Public WithEvents lblOccRegion As System.Windows.Forms.Label
+    Friend WithEvents updOccRegion As System.Windows.Forms.NumericUpDown
+    Friend WithEvents updApplId As System.Windows.Forms.NumericUpDown
+    Friend WithEvents fraOccSettings As System.Windows.Forms.GroupBox
+    Friend WithEvents optOccSeasonUniqueAuto As System.Windows.Forms.RadioButton
+    Friend WithEvents optOccSeasonUniqueManual As System.Windows.Forms.RadioButton
+    Public WithEvents lblOccSeasonUnique As System.Windows.Forms.Label
+    Friend WithEvents updOccSeasonUnique As System.Windows.Forms.NumericUpDown
+    Friend WithEvents txtDAZPassword As System.Windows.Forms.TextBox
+    Friend WithEvents lblDAZPassword As System.Windows.Forms.Label
+    Friend WithEvents lblBlockingDAZ As System.Windows.Forms.Label
+    Friend WithEvents cmbBlockingDAZ As System.Windows.Forms.ComboBox
+    Friend WithEvents panelSecureMode As System.Windows.Forms.Panel
+    Friend WithEvents GEComboSecureMode As GXECombo.GECombo
+    Friend WithEvents lblSecureMode As System.Windows.Forms.Label
+    Friend WithEvents chkReverseUidISO14443A As System.Windows.Forms.CheckBox
+
+    Friend WithEvents chkCompatibilityChipIdISO14443 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkOpenBitmapsV3 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkQRCodePF4 As System.Windows.Forms.CheckBox
+    Friend WithEvents TabPageHS2 As System.Windows.Forms.TabPage
 #Region "Windows Form Designer generated code "
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
 		Me.components = New System.ComponentModel.Container
