@@ -11,7 +11,7 @@ Public Class GDeviceTests
     End Sub
 
     ''' <summary>
-    ''' L10: every device that Save writes is read back by Init; the printers are also read as the
+    ''' Every device that Save writes is read back by Init; the printers are also read as the
     ''' remote printers of another site.
     ''' </summary>
     <Fact>
@@ -110,7 +110,7 @@ Public Class GDeviceTests
     End Sub
 
     ''' <summary>
-    ''' L11: requests wait, are found, are held back by a pause and are cancelled; photos are
+    ''' Requests wait, are found, are held back by a pause and are cancelled; photos are
     ''' deleted by pattern.
     ''' </summary>
     <Fact>
@@ -150,7 +150,7 @@ Public Class GDeviceTests
     End Sub
 
     ''' <summary>
-    ''' L12: the last number is kept per company and cash desk; a new one replaces it.
+    ''' The last number is kept per company and cash desk; a new one replaces it.
     ''' </summary>
     <Fact>
     Public Sub LastTicketNumberPerCashDesk()
@@ -169,7 +169,7 @@ Public Class GDeviceTests
     End Sub
 
     ''' <summary>
-    ''' L13: chip lists, check digit, serial numbers, style conversion and the other item lists.
+    ''' Chip lists, check digit, serial numbers, style conversion and the other item lists.
     ''' </summary>
     <Fact>
     Public Sub ChipsAndItemLists()
