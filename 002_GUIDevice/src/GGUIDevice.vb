@@ -15,7 +15,7 @@ Friend Class GGUIDevice
 
         Init = UpgradeSupport.GGPLApplication_definst.Init()
 
-        Init = UpgradeSupport.GUIGUIGlobal_definst.GU.Init()
+        Init = UpgradeSupport.GUIGUIGlobal_definst.GU.Init() And Init
         ' The splash is unloaded at the end of Init on every path, including failures.
         UpgradeSupport.GUIGUIGlobal_definst.GU.ShowSplash(GPLApplication.ApplicationEnum.EUIMobileType)
 
