@@ -73,17 +73,21 @@ Friend Class frmConfig
                 GGlobal.UI.PictureName = Trim(Me.mskLogo.Text)
                 ' The main window background is changed here only for cashiers who are not admin.
                 If Not GGlobal.UI.Cashier.IsAdmin() Then
+                    Dim oldImage As System.Drawing.Image = GGlobal.MDIMainWindow.BackgroundImage
                     If GGlobal.UI.PictureName <> "" Then
                         Try
                             ' A missing or unreadable picture file clears the background instead
                             ' of raising an error.
-                            GGlobal.MDIMainWindow.BackgroundImage = System.Drawing.Image.FromFile(GGlobal.UI.PictureName)
+                            Using img As System.Drawing.Image = System.Drawing.Image.FromFile(GGlobal.UI.PictureName)
+                                GGlobal.MDIMainWindow.BackgroundImage = New System.Drawing.Bitmap(img)
+                            End Using
                         Catch
                             GGlobal.MDIMainWindow.BackgroundImage = Nothing
                         End Try
                     Else
                         GGlobal.MDIMainWindow.BackgroundImage = Nothing
                     End If
+                    If oldImage IsNot Nothing Then oldImage.Dispose()
                 End If
             End If
         End If
