@@ -28,9 +28,13 @@ Public Class frmConfigCamera
         frm._webcamDevice = webcamDevice
         frm.cmdFormat.Visible = VfwOk
         frm.cmdSource.Visible = VfwOk
-        frm.ShowDialog()
-        ' ShowDialog blocks until the form closes, so this reports whether the preview started.
-        Return frm._webcamOk
+        Try
+            frm.ShowDialog()
+            ' ShowDialog blocks until the form closes, so this reports whether the preview started.
+            Return frm._webcamOk
+        Finally
+            frm.Dispose()
+        End Try
     End Function
 
     Private Function ConnectDevice() As Boolean
