@@ -19,7 +19,7 @@ Public Class frmDBList
     ''' renommé plus grand sens
     ''' </history>
     Public Shared Function ShowList(ByVal DBGrid As C1.Win.C1TrueDBGrid.C1TrueDBGrid, ByVal title As String, ByVal items As Object(), ByVal defaultItem As Object, ByVal showEmptyString As Boolean) As Object
-        Dim li As New frmDBList
+        Using li As New frmDBList
         Dim current As Point = GetCurrentCellLocation(DBGrid)
         li.Text = title
         li.StartPosition = FormStartPosition.Manual
@@ -44,6 +44,7 @@ Public Class frmDBList
         Else
             Return li.lstItems.SelectedItem
         End If
+        End Using
     End Function
 
     ''' <summary>
