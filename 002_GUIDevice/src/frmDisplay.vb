@@ -197,6 +197,7 @@ Friend Class frmDisplay
             End If
             If bClose Then
                 bClose = GDeviceGDevGlobal_definst.GDev.Save
+                e.Cancel = Not bClose
             End If
         End If
     End Sub
