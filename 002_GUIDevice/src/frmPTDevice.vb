@@ -341,7 +341,7 @@ Friend Class frmPTDevice
                 ' IsIPComm has already checked that the part after the colon parses as an integer.
                 Integer.TryParse(commSplit(1), updIPPort.Value)
             End If
-        ElseIf mode = GPaymentTerminal.CommModeEnum.Other Then
+        ElseIf (mode And GPaymentTerminal.CommModeEnum.Other) <> 0 Then
             optOtherComm.Checked = True
             txtOtherComm.Text = commChannel
         End If
@@ -559,6 +559,7 @@ Friend Class frmPTDevice
             ' The null-conditional is needed because the constructor may throw before _ptTest is
             ' assigned. At that point it is still Nothing from the previous test.
             MessageBox.Show($"Error Init Payment Terminal: {_ptTest?.LastError}" + vbNewLine + vbNewLine + "Also check PaymentTerminal.log" + vbNewLine + ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            _ptTest?.Dispose()
             _ptTest = Nothing
             Return
         End Try
