@@ -196,7 +196,10 @@ Friend Class frmPhotoDevice
 			End If
 			
 			' Reached directly after OK, since UserChooseCancel is False then.
-			If Saved Then Saved = UpgradeSupport.GDeviceGDevGlobal_definst.GDev.Save
+			If Saved Then
+				Saved = UpgradeSupport.GDeviceGDevGlobal_definst.GDev.Save
+				If Not Saved Then e.Cancel = True
+			End If
 		End If
 		
 	End Sub
