@@ -93,8 +93,8 @@ Friend Class frmPhysicalPrinterList
 			If P.PrinterTypeCode = GDevice.GDeclaration.EPrinterType.EKD35 Then
 				Dim PrintD As GDevice.GPrinterDriver
 				PrintD = GPrinterFactory.GGPrinterFactory.CreatePrinterDriver(P)
-				' Exiting here also skips the Save and the UpdateContext call below.
-				If PrintD Is Nothing Then Exit Sub
+				' Without a driver the config step is skipped, but the Save and UpdateContext below still run.
+				If PrintD IsNot Nothing Then
 				Dim GX1 As String
 				GX1 = ""
 				' DeleteConfig runs only if Init succeeds, but the driver is disposed either way.
@@ -102,6 +102,7 @@ Friend Class frmPhysicalPrinterList
 					PrintD.DeleteConfig()
 				End If
 				PrintD.Dispose()
+				End If
 			End If
 			' Saves the printer removal and any driver change together, after both are done.
 			UpgradeSupport.GDeviceGDevGlobal_definst.GDev.Save()
