@@ -452,7 +452,7 @@ Friend Class mdiPrinter
                 Case OPT_URL
 
                     fraConnectURL.Visible = True
-                    ValidField = ValidField And System.Uri.IsWellFormedUriString(txtURL.Text, UriKind.RelativeOrAbsolute)
+                    ValidField = ValidField And System.Uri.IsWellFormedUriString(txtURL.Text, UriKind.Absolute)
             End Select
 
             ValidField = ValidField And GUIGUIGlobal_definst.GU.IsFieldValid(GNumDecalX.Text <> "", lblDecalX)
@@ -938,6 +938,7 @@ Friend Class mdiPrinter
 
             If bContinue Then
                 bContinue = GDeviceGDevGlobal_definst.GDev.Save()
+                If Not bContinue Then e.Cancel = True
             End If
         End If
 
