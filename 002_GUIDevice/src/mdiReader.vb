@@ -669,6 +669,10 @@ Friend Class mdiReader
             If Answer Then
                 ' Only the OK path reaches this with Answer still True.
                 Answer = UpgradeSupport.GDeviceGDevGlobal_definst.GDev.Save()
+                ' A failed save keeps the window open.
+                If Not Answer Then
+                    e.Cancel = True
+                End If
             End If
         End If
 
