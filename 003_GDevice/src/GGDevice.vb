@@ -260,6 +260,7 @@ Public Class GGDevice
                Return False
            End Try
 
+           Try
            ' This is the company list for all support sections: companies with print supports
            ' plus those used only for display, without duplicates. Its order fixes the N of
            ' CompanyN, CancelCompanyN and ViewCompanyN, so the same N names the same company in
@@ -426,8 +427,10 @@ Public Class GGDevice
            File.WriteLine(SaveLine)
 
            File.Flush()
-           File.Close()
-           File.Dispose()
+           Finally
+               File.Close()
+               File.Dispose()
+           End Try
 
            Return True
 
