@@ -40,7 +40,7 @@ Friend Class GGUIControlInterface
         'Init Private Launch Module
         ok = GGPL.Init
 
-        ok = GU.Init
+        ok = ok And GU.Init
         If Not autorun Then
             GU.ShowSplash(ApplicationEnum.GGUIControlInterface)
         End If
@@ -579,6 +579,7 @@ Friend Class GGUIControlInterface
             found = GGSD370.FindFirstSection(Sec)
             Do While found
                 ok = Sec.AddNew()
+                If Not ok Then Exit Do
                 found = GGSD370.FindNextSection(Sec)
             Loop
         End If
