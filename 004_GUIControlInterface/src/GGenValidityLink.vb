@@ -14,11 +14,15 @@ Public Class GGenValidityLink
         Me.Usage = Usage
     End Sub
     ''' <summary>
-    ''' Fields are joined without a separator, so ("AB","C",...) and ("A","BC",...) with the rest
-    ''' equal give the same key and count as one link.
+    ''' Each text field is preceded by its length, so ("AB","C",...) and ("A","BC",...) with the rest
+    ''' equal give different keys and count as separate links.
     ''' </summary>
     Friend Function GetKey() As String
-        Return ProductType_Code + ProductType_CompanyCode + Unit_Code + Unit_CompanyCode + Usage.ToString()
+        Return Len(ProductType_Code).ToString() + ":" + ProductType_Code + _
+               Len(ProductType_CompanyCode).ToString() + ":" + ProductType_CompanyCode + _
+               Len(Unit_Code).ToString() + ":" + Unit_Code + _
+               Len(Unit_CompanyCode).ToString() + ":" + Unit_CompanyCode + _
+               Usage.ToString()
     End Function
     ''' <summary>
     ''' All fields are strings or a Short, so the copy shares no mutable state.
