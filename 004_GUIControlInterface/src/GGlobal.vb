@@ -95,7 +95,7 @@ Module GGlobal
 
                         UI.CurrentMode = EUICMConnect
 
-                        If str.Substring(0, 4).ToLower = "auto" Then
+                        If str.ToLower.StartsWith("auto") Then
                             param = str
                             autorun = True
                         End If
@@ -216,6 +216,7 @@ Module GGlobal
     Private Sub RunAutomatic(ByVal cm As String)
         Dim NTask As New NotifyIcon
         Dim ret As Boolean
+        Try
 
         NTask.Icon = GGPL.GetApplicationIcon(GPLApplication.ApplicationEnum.GDTAImport)
         NTask.Text = GGPL.GetApplicationName(GPLApplication.ApplicationEnum.GDTAImport)
@@ -247,7 +248,9 @@ Module GGlobal
             End If
         End If
 
-        NTask.Dispose()
+        Finally
+            NTask.Dispose()
+        End Try
     End Sub
 
     ''' <summary>
@@ -380,8 +383,8 @@ Module GGlobal
             Else 'no column company
                 ' Without the company configuration, the company column and its mask stay in the
                 ' layout but are hidden. The next mask then moves on by only siz + 1.
-                If arrMaskComp IsNot Nothing AndAlso arrMaskComp(i) IsNot Nothing AndAlso arrCol(i).withCompany Then
-                    arrMaskComp(i).Visible = False
+                If arrCol(i).withCompany Then
+                    If arrMaskComp IsNot Nothing AndAlso arrMaskComp(i) IsNot Nothing Then arrMaskComp(i).Visible = False
                     T.Splits(0).DisplayColumns(coli).Visible = False
                 End If
 
