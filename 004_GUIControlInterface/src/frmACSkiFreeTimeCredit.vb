@@ -48,13 +48,13 @@ Friend Class frmACSkiFreeTimeCredit
             lEnabled = False
         End If
 
-        If Trim(Me.mskUnit.Text) <> "" Then
+        If lEnabled And Trim(Me.mskUnit.Text) <> "" Then
             lEnabled = True
         Else
             lEnabled = False
         End If
 
-        If Trim(Me.GEcboRef.BoundText) <> "" Then
+        If lEnabled And Trim(Me.GEcboRef.BoundText) <> "" Then
             lEnabled = True
         Else
             lEnabled = False
@@ -251,11 +251,11 @@ Friend Class frmACSkiFreeTimeCredit
 		Modify = True
 		
 		' Keeps the checkbox tied to the counter. Entering 3 checks it, and entering 0 clears it.
-		If CDbl(Me.mskInsurance.Text) <> 0 Then
+		If Trim(Me.mskInsurance.Text) <> "" AndAlso CDbl(Me.mskInsurance.Text) <> 0 Then
             Me.chkInsurance.CheckState = System.Windows.Forms.CheckState.Checked
 		End If
 		
-		If CDbl(Me.mskInsurance.Text) = 0 Then
+		If Trim(Me.mskInsurance.Text) <> "" AndAlso CDbl(Me.mskInsurance.Text) = 0 Then
             Me.chkInsurance.CheckState = System.Windows.Forms.CheckState.Unchecked
         End If
 
