@@ -42,7 +42,7 @@ Friend Class frmACSkiHourCredit
         Else
             MContext = False
         End If
-        If Trim(GEcboRef.BoundText) <> "" Then
+        If MContext And Trim(GEcboRef.BoundText) <> "" Then
             MContext = True
         Else
             MContext = False
