@@ -52,12 +52,12 @@ Friend Class frmACSkiNoConsTimeCredit
 		Else
 			OK = False
 		End If
-		If VB.Trim(GEcboRef.BoundText) <> "" Then
+		If OK And VB.Trim(GEcboRef.BoundText) <> "" Then
 			OK = True
 		Else
 			OK = False
 		End If
-		If VB.Trim(mskUnitOn.Text) <> "" Then
+		If OK And VB.Trim(mskUnitOn.Text) <> "" Then
 			OK = True
 		Else
 			OK = False
