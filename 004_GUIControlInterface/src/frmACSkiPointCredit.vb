@@ -54,13 +54,19 @@ Friend Class frmACSkiPointCredit
             UpdatedCheck = False
         End If
 
-        If Trim(mskUnit.Text) <> "" Then
+        If UpdatedCheck And Trim(mskUnit.Text) <> "" Then
             UpdatedCheck = True
         Else
             UpdatedCheck = False
         End If
 
-        If Trim (GEcboRef.BoundText ) <> "" Then
+        If UpdatedCheck And Trim (GEcboRef.BoundText ) <> "" Then
+            UpdatedCheck = True
+        Else
+            UpdatedCheck = False
+        End If
+
+        If UpdatedCheck And Trim(GEcboEndValidity.BoundText) <> "" Then
             UpdatedCheck = True
         Else
             UpdatedCheck = False
