@@ -23,8 +23,8 @@ Friend Class frmACSkiSectionCredit
 	Public VSDDomain As Short
 	
 	''' <summary>
-	''' Set only by the section, crossing and period change handlers. This class handles no change
-	''' event from mskUnit or GEcboRef.
+	''' Set only by the section, crossing, period, unit count and expiry reference change
+	''' handlers.
 	''' </summary>
 	Private Modify As Boolean
 	Private Create As Boolean
@@ -391,6 +391,16 @@ Friend Class frmACSkiSectionCredit
     End Sub
 
     Private Sub GECboPeriod2_Change(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles GEcboPeriod2.Change
+        Modify = True
+        UpdateContext()
+    End Sub
+
+    Private Sub GEcboRef_Change(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles GEcboRef.Change
+        Modify = True
+        UpdateContext()
+    End Sub
+
+    Private Sub mskUnit_Change(ByVal eventSender As System.Object, ByVal eventArgs As GXNumeric.GNumeric.ChangeEventArgs) Handles mskUnit.Change
         Modify = True
         UpdateContext()
     End Sub
