@@ -47,7 +47,7 @@ Friend Class frmACSkiTimeCredit
 			ValidData = False
 		End If
 
-        If Trim(GEcboRef.BoundText) <> "" Then
+        If ValidData And (Trim(GEcboRef.BoundText) <> "") Then
             ValidData = True
         Else
             ValidData = False
