@@ -576,10 +576,11 @@ Bad:
         If Not First Then
             GGlobal.ChangeCurRows(CStr(MyDomain), "")
             Cursor = System.Windows.Forms.Cursors.WaitCursor
+            LoadCombo()
+            GcboVC.BoundText = ""
             MyList.Req = MakeReq()
             RefreshList()
             UpdateContext()
-            LoadCombo()
             Cursor = System.Windows.Forms.Cursors.Default
         End If
         First = False
@@ -682,7 +683,9 @@ Bad:
             UpdateContext()
             e.Handled = True
         ElseIf e.KeyCode = Keys.Delete And e.Modifiers = Keys.None Then
-            CmdDelete_Click(cmdDelete, New EventArgs)
+            If cmdDelete.Enabled Then
+                CmdDelete_Click(cmdDelete, New EventArgs)
+            End If
             e.Handled = True
         End If
 
