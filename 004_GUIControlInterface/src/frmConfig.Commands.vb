@@ -303,8 +303,9 @@ CmdDeleteErr:
         If Result.Status = GHandShake.GResponseView.StatusEnum.Ok Then
             MsgBox(GGlobal.MMessage.FindMessage(24, 43), MsgBoxStyle.Information) ' Hand shake 2 is alive
         Else
-            Dim sError As String = Result.GBError.message.Message & " " & Result.GBError.Info & " " & Result.GBError.System
+            Dim sError As String = ""
             If Not Result.GBError Is Nothing Then
+                sError = Result.GBError.message.Message & " " & Result.GBError.Info & " " & Result.GBError.System
                 UpgradeSupport.GGSDHS2.LogGError(Result.GBError)
             End If
             MsgBox(GGlobal.MMessage.FindMessage(24, 44) & vbNewLine & sError, MsgBoxStyle.Exclamation) ' Hand shake 2 seems to be down
@@ -333,7 +334,11 @@ CmdDeleteErr:
             .HS2ReceiverID = CInt(Me.txtHS2ReceiverID.Text)
             .HS2Directory.Value = Me.txtHS2ServerDirectory.Text
             .HS2ServerName.Value = Me.txtHS2ServerName.Text
-            .HS2ServerPort = CInt(Me.txtHS2ServerPort.Text)
+            If Me.txtHS2ServerPort.Text <> "" Then
+                .HS2ServerPort = CInt(Me.txtHS2ServerPort.Text)
+            Else
+                .HS2ServerPort = 0
+            End If
             ' The test always uses file transfer, whichever destination is chosen on the form.
             .HS2TransmitType = GHandShake.GGlobal.EACHS2TransmitType.HS2Transmit_File
             Return GHandShake.GRequest.Test(ConfHS2)
