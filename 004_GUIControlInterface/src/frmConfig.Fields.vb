@@ -326,7 +326,7 @@ Partial Friend Class frmConfig
     Private Function GetAllParent(ByVal companyCode As GBasic.GBString) As GACSkiPool()
         'retourne tous les select du domains
         Dim domains As New List(Of Integer)
-        Dim pools As List(Of GACSkiPool) = Nothing
+        Dim pools As New List(Of GACSkiPool)
 
         SearchDomainChecked(Me.tvDomains.Nodes, domains)
 
