@@ -204,24 +204,28 @@ Friend Class frmControlInterface
 		Dim List As frmACSkiCustomerTypeList
 		List = New frmACSkiCustomerTypeList
 		List.ShowDialog()
+		List.Dispose()
 	End Sub
 	
 	Public Sub mnuACSkiCTMatchingTicketing_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuACSkiCTMatchingTicketing.Click
 		Dim List As frmACSkiCustomerTypeLinkList
 		List = New frmACSkiCustomerTypeLinkList
 		List.ShowDialog()
+		List.Dispose()
 	End Sub
 	
 	Public Sub mnuACSkiVList_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuACSkiVList.Click
 		Dim List As frmACSkiValidityList
 		List = New frmACSkiValidityList
 		List.ShowDialog()
+		List.Dispose()
 	End Sub
 	
 	Public Sub mnuACSkiVMatchingTicketing_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuACSkiVMatchingTicketing.Click
 		Dim List As frmACSkiValidityLinkList
 		List = New frmACSkiValidityLinkList
 		List.ShowDialog()
+		List.Dispose()
 	End Sub
 	
 	Public Sub mnuControlActualization_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuControlActualization.Click
@@ -253,6 +257,7 @@ Friend Class frmControlInterface
 		Dim Config As frmConfig
 		Config = New frmConfig
 		Config.ShowDialog()
+		Config.Dispose()
 	End Sub
 	
 	Public Sub mnuControlExit_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuControlExit.Popup
@@ -296,6 +301,7 @@ Friend Class frmControlInterface
 		Dim Data As frmHS2Data
 		Data = New frmHS2Data
 		Data.ShowDialog()
+		Data.Dispose()
 	End Sub
 	
 	Public Sub mnuMainHelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuMainHelp.Click
@@ -308,6 +314,7 @@ Friend Class frmControlInterface
 		
 		List = New frmACSkiTicketList
 		List.ShowDialog()
+		List.Dispose()
 	End Sub
 	
 	''' <summary>
@@ -387,42 +394,50 @@ Friend Class frmControlInterface
 	Private Sub ToolStripButtonConfig_Click(sender As Object, e As EventArgs) Handles ToolStripButtonConfig.Click
 		Dim Config As frmConfig = New frmConfig()
 		Config.ShowDialog()
+		Config.Dispose()
 	End Sub
 
 	Private Sub ToolStripButtonPersonCategory_Click(sender As Object, e As EventArgs) Handles ToolStripButtonPersonCategory.Click
 		Dim List As frmACSkiCustomerTypeList = New frmACSkiCustomerTypeList()
 		List.ShowDialog()
+		List.Dispose()
 	End Sub
 
 	Private Sub ToolStripButtonPersonCorrespond_Click(sender As Object, e As EventArgs) Handles ToolStripButtonPersonCorrespond.Click
 		Dim List As frmACSkiCustomerTypeLinkList = New frmACSkiCustomerTypeLinkList()
 		List.ShowDialog()
+		List.Dispose()
 	End Sub
 
 
 	Private Sub ToolStripButtonValidityCategory_Click(sender As Object, e As EventArgs) Handles ToolStripButtonValidityCategory.Click
 		Dim List As frmACSkiValidityList = New frmACSkiValidityList()
 		List.ShowDialog()
+		List.Dispose()
 	End Sub
 
 	Private Sub ToolStripButtonValidityCorrespond_Click(sender As Object, e As EventArgs) Handles ToolStripButtonValidityCorrespond.Click
 		Dim List As frmACSkiValidityLinkList = New frmACSkiValidityLinkList()
 		List.ShowDialog()
+		List.Dispose()
 	End Sub
 
 	Private Sub ToolStripButtonTicket_Click(sender As Object, e As EventArgs) Handles ToolStripButtonTicket.Click
 		Dim List As frmACSkiTicketList = New frmACSkiTicketList()
 		List.ShowDialog()
+		List.Dispose()
     End Sub
 
 	Private Sub ToolStripButtonHandShake_Click(sender As Object, e As EventArgs) Handles ToolStripButtonHandShake.Click
 		Dim Data As frmHS2Data = New frmHS2Data()
 		Data.ShowDialog()
+		Data.Dispose()
 	End Sub
 
 	Private Sub mnuACDTAConfig_Click(sender As Object, e As EventArgs) Handles mnuACDTAConfig.Click
 		Dim config As frmACDTAConfig = New frmACDTAConfig
 		config.ShowDialog()
+		config.Dispose()
 	End Sub
 
 	Private Sub MnuContractorImport_Click(sender As Object, e As EventArgs) Handles MnuContractorImport.Click
@@ -432,6 +447,7 @@ Friend Class frmControlInterface
 			.Destination = frmDTADisplay.Usage.ContractorImport
 		}
 		display.ShowDialog()
+		display.Dispose()
 	End Sub
 
 	Private Sub MnuB2BExport_Click(sender As Object, e As EventArgs) Handles MnuB2BExport.Click
@@ -439,6 +455,7 @@ Friend Class frmControlInterface
 			.Destination = frmDTADisplay.Usage.B2BExport
 		}
 		display.ShowDialog()
+		display.Dispose()
 	End Sub
 
 	''' <summary>
@@ -538,11 +555,13 @@ Friend Class frmControlInterface
     Private Sub mnuOccCashDeskMap_Click(sender As Object, e As EventArgs) Handles mnuOccCashDeskMap.Click
 		Dim m As frmOccCashDeskList = New frmOccCashDeskList()
 		m.ShowDialog()
+		m.Dispose()
 	End Sub
 
 	Private Sub mnuSupportedChipType_Click(sender As Object, e As EventArgs) Handles mnuSupportedChipType.Click
 		Dim m As frmSupportedChipType = New frmSupportedChipType()
 		m.ShowDialog()
+		m.Dispose()
 	End Sub
 
 End Class
