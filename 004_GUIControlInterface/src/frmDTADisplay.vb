@@ -131,6 +131,7 @@ Public Class frmDTADisplay
     Private Sub ExportB2B()
         Dim nbContractCustomers As Integer = 0
         Dim Res As Boolean
+        Dim TransferFailed As Boolean = False
 
         If (DTALink.GDTAImp.ConnectContact()) Then
             txtProcess.AppendText(GGlobal.MMessage.FindMessage(MyDomain, Me.ELabel.LblProcessingB2B) & ControlChars.NewLine & ControlChars.NewLine)
@@ -160,6 +161,7 @@ Public Class frmDTADisplay
                 ' The loop stops at the first transfer that returns False, and later customers are
                 ' not sent. The name line below is written after every attempt.
                 Res = DTALink.GDTAImp.Exporter.TransfertAndUpdate(objContr)
+                TransferFailed = Not Res
                 txtProcess.AppendText(GGlobal.MMessage.FindMessage(MyDomain, Me.ELabel.LblTransfertB2B) & " " & objContr.Name.Value & ControlChars.NewLine)
                 If Res Then
                     Res = GData.GContractCustomerCollection.GetInstance().FindNextContractCustomer(objContr)
@@ -169,7 +171,7 @@ Public Class frmDTADisplay
             ' A zero count means the first search found no customer for this company.
             If (nbContractCustomers = 0) Then
                 txtProcess.AppendText(GGlobal.MMessage.FindMessage(MyDomain, Me.ELabel.lblNoB2B) & ControlChars.NewLine & ControlChars.NewLine)
-            Else
+            ElseIf Not TransferFailed Then
                 txtProcess.AppendText(GGlobal.MMessage.FindMessage(MyDomain, Me.ELabel.lblB2BEndSuccessful) & ControlChars.NewLine & ControlChars.NewLine)
             End If
         Else
