@@ -101,7 +101,9 @@ Friend Class frmHS2Data
             If rnode.Checked Then
                 ' A checked root is stored as one "*" row covering the whole category, keyed by
                 ' its node name.
-                g7.AddNew(Company.Code, rnode.Name, "*", rnode.Text)
+                If Not g7.Find(Company.Code, rnode.Name, "*") Then
+                    g7.AddNew(Company.Code, rnode.Name, "*", rnode.Text.TrimStart("*"c))
+                End If
 
             Else
                 If g7.Find(Company.Code, rnode.Name, "*") Then
@@ -136,12 +138,12 @@ Friend Class frmHS2Data
                     ' Skips "code : " to get the label sent to the server. For example, "PG1 :
                     ' Adults" with code length 3 starts at 7, giving "Adults". cpLabel is the text
                     ' after ": " and is what is stored locally.
-                    Label = Mid(Label, Len(Code) + 4)
+                    Label = Mid(Label.TrimStart("*"c), Len(Code) + 4)
 
                     cpLabel = Mid(node.Text, InStr(node.Text, ":") + 2)
                 Else
-                    Label = node.Text
-                    cpLabel = node.Text
+                    Label = node.Text.TrimStart("*"c)
+                    cpLabel = node.Text.TrimStart("*"c)
                 End If
 
                 If node.Checked Then
