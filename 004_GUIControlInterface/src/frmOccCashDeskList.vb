@@ -396,7 +396,9 @@ Public Class frmOccCashDeskList
             e.Handled = True
         ElseIf e.KeyCode = Keys.Delete And e.Modifiers = Keys.None Then
             ' The Delete key goes through the same confirmation and deletion path as the button.
-            cmdDelete_Click(cmdDelete, New EventArgs)
+            If cmdDelete.Enabled Then
+                cmdDelete_Click(cmdDelete, New EventArgs)
+            End If
             e.Handled = True
         End If
     End Sub
