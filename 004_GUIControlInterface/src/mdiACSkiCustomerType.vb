@@ -341,6 +341,7 @@ Partial Friend Class mdiACSkiCustomerType
                     With New frmACSkiCustomerTypeLinkList
 
                         .ShowDialog()
+                        .Dispose()
 
                     End With
 
@@ -349,6 +350,7 @@ Partial Friend Class mdiACSkiCustomerType
                     With New frmACSkiCustomerTypeList
 
                         .ShowDialog()
+                        .Dispose()
 
                     End With
 
