@@ -106,9 +106,9 @@ Friend Class mdiAutoGenerate
             Loop
         End If
         RdoLoadCustomerType.Close()
-        ' Adds one for the "all" entry inserted before the query rows, so AutoGenerate's index
-        ' loop reaches the last item.
-        NbrCT = NbrCT + 1
+        ' Counts the list items, including the "all" entry inserted before the query rows. Rows
+        ' with a null label are not listed, so the query's row count can be too high.
+        NbrCT = lstCustomerType.Items.Count
     End Sub
 	
 	Private Sub LoadValidityList()
@@ -130,7 +130,7 @@ Friend Class mdiAutoGenerate
             Loop
         End If
         RdoLoadValidity.Close()
-        ' Adds one for the "all" entry, as for customer types.
+        ' Adds one for the "all" entry inserted before the query rows.
         NbrV = NbrV + 1
     End Sub
 	
