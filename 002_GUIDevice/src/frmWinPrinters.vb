@@ -87,7 +87,10 @@ Friend Class frmWinPrinters
                     Exit Sub
                 End If
             End If
-            If Ask Then Ask = UpgradeSupport.GDeviceGDevGlobal_definst.GDev.Save()
+            If Ask Then
+                Ask = UpgradeSupport.GDeviceGDevGlobal_definst.GDev.Save()
+                If Not Ask Then e.Cancel = True
+            End If
         End If
     End Sub
 

@@ -225,6 +225,7 @@ Friend Class mdiPrinterDist
             End If
             If Answer = True Then
                 Answer = GDeviceGDevGlobal_definst.GDev.Save()
+                If Not Answer Then e.Cancel = True
             End If
         End If
     End Sub
