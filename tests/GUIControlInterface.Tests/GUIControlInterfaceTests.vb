@@ -225,6 +225,10 @@ Public Class GUIControlInterfaceTests
             F.VSDDomain = 1
             F.Show()
             FillAll(F)
+            ' OK waits for the number of units, whichever field the window checks last.
+            F.mskUnit.Text = ""
+            Assert.False(F.cmdOK.Enabled)
+            F.mskUnit.Text = "1"
             F.cmdOK.PerformClick()
             Dim Table As String = Credit.Value.Name.Substring(8)
             Assert.Equal(1, Count("SELECT COUNT(*) FROM ACSki" & Table & " WHERE ACSkiValidity_SDInternalRef=" & Ref))
@@ -297,10 +301,18 @@ Public Class GUIControlInterfaceTests
         L.Show()
         Assert.True(L.TDBGrid1.RowCount > 0)
         L.Close()
+        ' A customer type without a label is not listed; each one listed can still be chosen.
+        Dim NoLabel As New GACSkiCustomerType With {.SDInternalRef = 19998, .SDDomainCode = 1, .SDRightCode = 98}
+        Assert.True(NoLabel.AddNew())
         Dim T As New mdiAutoGenerate With {.TSDDomainCode = 1}
         T.Show()
+        T.lstCustomerType.SetSelected(0, False)
+        For i As Integer = 1 To T.lstCustomerType.Items.Count - 1
+            T.lstCustomerType.SetSelected(i, True)
+        Next
         Answer("OK")
         T.cmdOK.PerformClick()
+        Assert.True(NoLabel.Delete())
         Assert.True(Count("SELECT COUNT(*) FROM Ticket", "SD370") > 2)
     End Sub
 

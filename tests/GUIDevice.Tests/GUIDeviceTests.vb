@@ -398,6 +398,11 @@ Public Class GUIDeviceTests
         F.cmdOK.PerformClick()
         Assert.Equal("SIM", DeviceIni("PaymentTerminal", "PTType_Code"))
         Assert.Equal(Folder, DeviceIni("PaymentTerminal", "Param"))
+        ' The terminal also has serial and network channels; its stored channel shows again.
+        Dim Again As New frmPTDevice
+        Again.Show()
+        Assert.Equal(Folder, Again.txtOtherComm.Text)
+        Again.Close()
         Using T As New PaymentTerminalTest(GDevice.GPT.FindPT)
             T.Init()
             T.TestPayment(1.2D)
