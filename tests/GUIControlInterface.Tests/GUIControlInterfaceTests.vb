@@ -522,9 +522,18 @@ Public Class GUIControlInterfaceTests
         F.TreeView1.Nodes.Find("Price_Group-PG", True)(0).Checked = True
         Answer("OK")
         F.cmdRefresh.PerformClick()
-        Server.Stop()
         Assert.Equal(1, Count("SELECT COUNT(*) FROM ACHS2G7Data WHERE Category='Price_Group' AND Code='PG'"))
         Assert.Contains("Price_Group", IO.File.ReadAllText(Record))
+        ' A label changed since the last send shows pending, and is sent again without the mark.
+        Dim MDB As New GBasic.GMDB
+        Assert.True(MDB.Init("Control") AndAlso MDB.ExecuteQuery("UPDATE ACHS2G7Data SET G7Label='Old' WHERE Code='PG'"))
+        MDB.Close()
+        Dim Again As New frmHS2Data
+        Again.Show()
+        Answer("OK")
+        Again.cmdRefresh.PerformClick()
+        Server.Stop()
+        Assert.EndsWith(";PG;Standard", IO.File.ReadAllLines(Record).Last())
     End Sub
 
     <Fact>
