@@ -75,6 +75,7 @@ Friend Class frmDevice
     Public Sub mnuDisplay_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDisplay.Click
         Dim dialog As New frmDisplay()
         dialog.ShowDialog()
+        dialog.Dispose()
     End Sub
 
     Public Sub mnuHelpSummary_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpSummary.Click
@@ -84,6 +85,7 @@ Friend Class frmDevice
     Public Sub mnuOption_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuOption.Click
         Dim dialog As New frmConfig()
         dialog.ShowDialog()
+        dialog.Dispose()
     End Sub
 
     Public Sub mnuPrinters_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPrinters.Click
@@ -98,21 +100,25 @@ Friend Class frmDevice
     Public Sub mnuSupports_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSupports.Click
         Dim dialog As New frmSupportList()
         dialog.ShowDialog()
+        dialog.Dispose()
     End Sub
 
     Public Sub mnuWinPrinters_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuWinPrinters.Click
         Dim dialog As New frmWinPrinters()
         dialog.ShowDialog()
+        dialog.Dispose()
     End Sub
 
     Public Sub mnuPhotoDevice_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPhotoDevice.Click
         Dim dialog As New frmPhotoDevice()
         dialog.ShowDialog()
+        dialog.Dispose()
     End Sub
 
     Public Sub mnuPTDevice_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPTDevice.Click
         Dim dialog As New frmPTDevice()
         dialog.ShowDialog()
+        dialog.Dispose()
     End Sub
 
     Public Sub mnuDeviceExit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDeviceExit.Click
@@ -239,6 +245,7 @@ Friend Class frmDevice
     Private Sub ToolStripButtonConfig_Click(sender As Object, e As EventArgs) Handles ToolStripButtonConfig.Click
         Dim dialog As New frmConfig()
         dialog.ShowDialog()
+        dialog.Dispose()
     End Sub
 
     Private Sub ToolStripButtonPrinter_Click(sender As Object, e As EventArgs) Handles ToolStripButtonPrinter.Click
@@ -252,26 +259,31 @@ Friend Class frmDevice
     Private Sub ToolStripButtonSupport_Click(sender As Object, e As EventArgs) Handles ToolStripButtonSupport.Click
         Dim dialog As New frmSupportList()
         dialog.ShowDialog()
+        dialog.Dispose()
     End Sub
 
     Private Sub ToolStripButtonCamera_Click(sender As Object, e As EventArgs) Handles ToolStripButtonCamera.Click
         Dim dialog As New frmPhotoDevice()
         dialog.ShowDialog()
+        dialog.Dispose()
     End Sub
 
     Private Sub ToolStripButtonPaymentReader_Click(sender As Object, e As EventArgs) Handles ToolStripButtonPaymentReader.Click
         Dim dialog As New frmPTDevice()
         dialog.ShowDialog()
+        dialog.Dispose()
     End Sub
 
     Private Sub ToolStripButtonDisplay_Click(sender As Object, e As EventArgs) Handles ToolStripButtonDisplay.Click
         Dim dialog As New frmDisplay()
         dialog.ShowDialog()
+        dialog.Dispose()
     End Sub
 
     Private Sub ToolStripButtonWindowPrinter_Click(sender As Object, e As EventArgs) Handles ToolStripButtonWindowPrinter.Click
         Dim dialog As New frmWinPrinters()
         dialog.ShowDialog()
+        dialog.Dispose()
     End Sub
 
     Private Sub mnuTouchScreen_Click(sender As Object, e As EventArgs) Handles mnuTouchScreen.Click
@@ -286,15 +298,18 @@ Friend Class frmDevice
     Private Sub mnuCashDrawer_Click(sender As Object, e As EventArgs) Handles mnuCashDrawer.Click
         Dim dialog As New frmCashDrawer()
         dialog.ShowDialog()
+        dialog.Dispose()
     End Sub
 
     Private Sub ToolStripButtonCashDrawer_Click(sender As Object, e As EventArgs) Handles ToolStripButtonCashDrawer.Click
         Dim dialog As New frmCashDrawer()
         dialog.ShowDialog()
+        dialog.Dispose()
     End Sub
 
     Private Sub mnuFiscalDevice_Click(sender As Object, e As EventArgs) Handles mnuFiscalDevice.Click
         Dim dialog As New frmFiscalDevice()
         dialog.ShowDialog()
+        dialog.Dispose()
     End Sub
 End Class
