@@ -720,6 +720,7 @@ bye:
 				Me.Hide()
 				Dim ctlfrm As New frmACSkiCustomerTypeLinkList
 				ctlfrm.ShowDialog()
+				ctlfrm.Dispose()
 			End If
 		End If
 

@@ -1030,6 +1030,7 @@ Partial Friend Class mdiACSkiTicket
                 Me.Hide()
                 Dim list As New frmACSkiTicketList
                 list.ShowDialog()
+                list.Dispose()
             End If
         End If
 	End Sub

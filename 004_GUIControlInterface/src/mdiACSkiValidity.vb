@@ -378,10 +378,12 @@ Friend Class mdiACSkiValidity
 					Dim FrmList As frmACSkiValidityLinkList
 					FrmList = New frmACSkiValidityLinkList
 					FrmList.ShowDialog()
+					FrmList.Dispose()
 				Else
 					Dim FrmList As frmACSkiValidityList
 					FrmList = New frmACSkiValidityList
 					FrmList.ShowDialog()
+					FrmList.Dispose()
 				End If
 			End If
 		End If

@@ -217,6 +217,7 @@ Partial Friend Class mdiACSkiValidityLink
 				Me.Hide()
 				Dim LstVLink As New frmACSkiValidityLinkList
 				LstVLink.ShowDialog()
+				LstVLink.Dispose()
 			End If
 		End If
         

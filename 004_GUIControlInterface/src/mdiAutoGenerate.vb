@@ -215,6 +215,7 @@ Friend Class mdiAutoGenerate
                 Me.Hide()
                 FrmList = New frmACSkiTicketList
                 FrmList.ShowDialog()
+                FrmList.Dispose()
             End If
         End If
     End Sub

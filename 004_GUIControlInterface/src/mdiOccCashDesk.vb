@@ -187,6 +187,7 @@ End Function
               Me.Hide()
               Dim frmOccCashDeskList As frmOccCashDeskList = New frmOccCashDeskList()
               frmOccCashDeskList.ShowDialog()
+              frmOccCashDeskList.Dispose()
           End If
       End If
   End Sub
