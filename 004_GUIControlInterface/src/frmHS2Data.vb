@@ -143,7 +143,7 @@ Friend Class frmHS2Data
                     cpLabel = Mid(node.Text, InStr(node.Text, ":") + 2)
                 Else
                     Label = node.Text.TrimStart("*"c)
-                    cpLabel = node.Text.TrimStart("*"c)
+                    cpLabel = Label
                 End If
 
                 If node.Checked Then
