@@ -2260,8 +2260,13 @@ LBL_IsPhotoExist:
                     Request = Request & " AND CauseDate>=" & OperationDate.DateTimeVBtoSQL(GGlobal.GGCI.BaseType)
                     Res = GGlobal.GGCI.ExecuteQueryWithResult(Request, myResult, Nbr)
                 End If
-                ' The client code comes from the first row of whichever query ran last.
-                Client_Code.SQLToVB(myResult.rdoColumns("Client_Code").Value)
+                ' The client code comes from the first row of whichever query ran last, and is
+                ' empty when that query found none.
+                If Nbr <> 0 Then
+                    Client_Code.SQLToVB(myResult.rdoColumns("Client_Code").Value)
+                Else
+                    Client_Code.Value = ""
+                End If
             Else
                 Client_Code.Value = ""
             End If
@@ -2760,9 +2765,10 @@ LBL_IsPhotoExist:
                     Case "CExternalRef"
                         currentValue = currentCExternalRef
                     Case "BirthDate"
+                        currentValue = Nothing
                         tempGBDate = currentBirthDate
                 End Select
-                Dim tempCriteria As String = CStr(IIf(Not currentValue Is Nothing, currentValue.TranslateLikeCriteria(False), Nothing))
+                Dim tempCriteria As String = If(Not currentValue Is Nothing, currentValue.TranslateLikeCriteria(False), tempGBDate.DateTimeVBtoSQL(GGlobal.GGCI.BaseType))
                 If Not tempCriteria Is Nothing AndAlso tempCriteria.Length = 1 Then tempCriteria = "'" & tempCriteria & "'"
                 Dim tempString2 As String = sortColumn + IIf(sortDirections(key) = GBasic.GDeclaration.ESortDirection.ESDAscending, "<", ">") + IIf(Not tempCriteria Is Nothing, tempCriteria, tempGBDate)
                 If tempWhereClause.Length > 0 Then
@@ -2773,7 +2779,7 @@ LBL_IsPhotoExist:
                 tempWhereClause.Append(tempString2)
                 ' Equality on this key is added after the term is built, so the term for a key
                 ' never requires equality on that same key.
-                tempWhereClause1.Append(sortColumn + currentValue.VBtoSQLEgal)
+                tempWhereClause1.Append(sortColumn + If(Not currentValue Is Nothing, currentValue.VBtoSQLEgal, "=" + tempCriteria))
             Next
         End If
         If tempWhereClause1.Length > 0 Then

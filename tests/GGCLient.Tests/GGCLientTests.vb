@@ -85,6 +85,11 @@ Public Class GGCLientTests
         Dim Holder As New GBString
         Assert.True(M.FindClientFromOperationDate(C.CompanyCode, New GBString("B-L2"), New GBDate(Now), Holder))
         Assert.Equal("C1", Holder.Value)
+        ' A badge given back before the operation date has no holder at that date.
+        NewBadge(C, "B-L2X", False)
+        Assert.True(GGCI.ExecuteQuery("UPDATE BadgeHisto SET CauseDate=@p0 WHERE NumBadge='B-L2X'", #2024-06-01#))
+        Assert.True(M.FindClientFromOperationDate(C.CompanyCode, New GBString("B-L2X"), New GBDate(Now), Holder))
+        Assert.Equal("", Holder.Value)
     End Sub
 
     <Fact>
@@ -196,6 +201,12 @@ Public Class GGCLientTests
         Assert.Equal(120, Filtered)
         Assert.Equal({"P051", "P100"}, {Table.Rows(0)("Name"), Table.Rows(49)("Name")})
         Assert.Equal(3, M.GetObjectsPadPage(New GBString("PG"), ByName("Name", "P*"), Nothing, Nothing, Ascending, Nothing, False, "PG|C101"))
+        ' Sorted by birth date, the older clients come first.
+        For i As Integer = 1 To 120
+            Assert.True(GGCI.ExecuteQuery("UPDATE Client SET BirthDate=@p0 WHERE CompanyCode='PG' AND Code=@p1", #2000-01-01#.AddDays(-i), "C" & i.ToString("000")))
+        Next
+        Dim ByBirthDate As New Dictionary(Of String, GBasic.GDeclaration.ESortDirection) From {{"BirthDate", GBasic.GDeclaration.ESortDirection.ESDAscending}}
+        Assert.Equal(3, M.GetObjectsPadPage(New GBString("PG"), ByName("Name", "P*"), Nothing, Nothing, ByBirthDate, Nothing, False, "PG|C020"))
     End Sub
 
     <Fact>
