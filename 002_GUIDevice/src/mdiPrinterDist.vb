@@ -252,13 +252,12 @@ Friend Class mdiPrinterDist
             Conf.Init(GBasicGBGlobal_definst.GB.ConcatDirectoryFile(Connect, "INI\GSeason.ini"))
             Dim seasonCode As String = ""
             Conf.ReadString("Season", "Code", "", seasonCode, False)
-            ' A site with no season code, or with the same code as the active season, is rejected
+            ' A site with no season code, or with another code than the active season, is rejected
             ' and nothing is listed.
-            If seasonCode = "" Or seasonCode = GBasicGBGlobal_definst.GB.ActiveSeasonCode Then
+            If seasonCode = "" Or seasonCode <> GBasicGBGlobal_definst.GB.ActiveSeasonCode Then
                 MsgBox(GGlobal.MMessage.FindMessage(MyDomain, ELabel.ELNotSeason), , GGlobal.MMessage.FindMessage(MyDomain, ELabel.ELNotSeasonTitle))
             Else
-                ' The printer file is looked up under this program's active season code, not the
-                ' code read from the site.
+                ' The printer file is looked up under the active season code, which is the site's.
                 LPrinters = GDevice.GGDevice.FindAllDistantPrinters(GBasicGBGlobal_definst.GB.ConcatDirectoryFile(Connect, "LocalIni\" & GBasicGBGlobal_definst.GB.ActiveSeasonCode & "\GDevice.ini"))
 
                 For Each LPrinter As GDevice.GPrinter In LPrinters

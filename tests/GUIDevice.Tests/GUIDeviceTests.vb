@@ -294,14 +294,19 @@ Public Class GUIDeviceTests
     Public Sub D07_RemotePrinterListsTheOtherSiteAndSavesAnEdit()
         Dim Other As String = IO.Path.Combine(mSite, "Other")
         IO.Directory.CreateDirectory(IO.Path.Combine(Other, "INI"))
-        IO.Directory.CreateDirectory(IO.Path.Combine(Other, "LocalIni"))
+        IO.Directory.CreateDirectory(IO.Path.Combine(Other, "LocalIni", "2025"))
         IO.File.WriteAllText(IO.Path.Combine(Other, "INI", "GSeason.ini"), "[Season]" & vbLf & "Code=2025" & vbLf)
-        IO.File.WriteAllText(IO.Path.Combine(Other, "LocalIni", "GDevice.ini"), "[Device]" & vbLf & "NumberOfPrinter=1" & vbLf & "[Printer1]" & vbLf & "Type=2" & vbLf & "Name=Gate" & vbLf & "Param=LPT1," & vbLf)
+        IO.File.WriteAllText(IO.Path.Combine(Other, "LocalIni", "2025", "GDevice.ini"), "[Device]" & vbLf & "NumberOfPrinter=1" & vbLf & "[Printer1]" & vbLf & "Type=2" & vbLf & "Name=Gate" & vbLf & "Param=LPT1," & vbLf)
         Dim Remote As New GDevice.GPrinter With {.Connection = Other, .DistantPrinterCode = 1, .PrinterName = "Gate",
             .PrinterType = GDevice.GPrinterType.GetKnownPrinterType(GDevice.GDeclaration.EPrinterType._TCPDF)}
         Remote.AddNew()
         Dim F As New mdiPrinterDist With {.Code = CStr(Remote.LocalPrinterCode)}
-        ShowMdi(F)
+        ' The other site is of the active season.
+        GBasic.GBGlobal.GB.ActiveSeasonCode = "2025"
+        Using Box As New ModalAnswer(DialogResult.OK)
+            ShowMdi(F)
+        End Using
+        GBasic.GBGlobal.GB.ActiveSeasonCode = ""
         Assert.Equal(1, F.CmbPrinter.Items.Count)
         F.GMaskLib.Text = "GATE 2"
         F.CmdOk.PerformClick()
