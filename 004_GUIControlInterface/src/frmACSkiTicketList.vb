@@ -295,13 +295,12 @@ Friend Class frmACSkiTicketList
 					' Recupere le code du controle titre d'autorisation
 					TTSDInternalRef = TL.Columns.Item(CNUM).CellText(I)
 					CodeType = TL.Columns.Item(CRAWCODETYPE).CellText(I)
-					' Coding takes the row's raw code type only when it equals the previous row's.
-					' Otherwise it is set to standard ticket. The first row is compared with the
-					' enum's default value.
-					If CodeType <> LastCodeType Then
-						TicketForm.Coding = GSDControl.GDeclaration.EGCodeType.GCTStandardTicket
-					Else
+					' Coding takes the first row's raw code type, and becomes standard ticket once a
+					' row's type differs from the previous row's.
+					If cpt = 0 Then
 						TicketForm.Coding = CodeType
+					ElseIf CodeType <> LastCodeType Then
+						TicketForm.Coding = GSDControl.GDeclaration.EGCodeType.GCTStandardTicket
 					End If
 					TicketForm.Create = False
 					' The extra parentheses pass the reference by value.

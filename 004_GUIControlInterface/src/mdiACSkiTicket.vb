@@ -446,13 +446,13 @@ Partial Friend Class mdiACSkiTicket
             End If
 
             ' Computed from the ticket's type before it may be overwritten below.
-            bCodeTypeChanged = Not Simple And (ACSkiTicket.GCodeType <> SelectedCodeType)
+            bCodeTypeChanged = Not Simple And chkMultiProc.CheckState = System.Windows.Forms.CheckState.Checked And (ACSkiTicket.GCodeType <> SelectedCodeType)
             Ok = True
             AlreadyCreate = False
             ' Single mode always clears all code parameters of the ticket first. Multi mode does
-            ' so only when the ticket's type differs from the combo's. AlreadyCreate records a
-            ' successful clear, which forces AddNew below instead of Find and Update. Both
-            ' statements after Then run only when the condition holds.
+            ' so only when chkMultiProc is ticked and the ticket's type differs from the combo's.
+            ' AlreadyCreate records a successful clear, which forces AddNew below instead of Find
+            ' and Update. Both statements after Then run only when the condition holds.
             If Simple Or bCodeTypeChanged Then Ok = ACSkiTicket.DeleteAllCodeParameters(False) : AlreadyCreate = Ok
 
             If Ok Then

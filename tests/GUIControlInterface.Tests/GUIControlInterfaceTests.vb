@@ -352,6 +352,21 @@ Public Class GUIControlInterfaceTests
         Dim Ref As Integer = T.TSDInternalRefs(0)
         Assert.Equal(1, Count("SELECT COUNT(*) FROM ACSkiTicketCodeFreetime WHERE SDPointCredit=25 AND SDInternalRef=" & Ref))
         Assert.Equal(1, Count("SELECT COUNT(*) FROM Ticket WHERE GCodeType=5 AND SDPointCredit=25 AND SDInternalRef=" & Ref, "SD370"))
+        ' Of three tickets whose last two share a type, the editor opens on standard ticket.
+        Dim CT As New GACSkiCustomerType With {.SDInternalRef = 19997, .SDDomainCode = 1, .SDRightCode = 97}
+        CT.SDCode.Value = "ZZ"
+        Dim Tempo() As GACSkiTicket = {19995, 19996}.Select(Function(i) New GACSkiTicket With {.SDInternalRef = i, .SDEmiterDomain = 1, .ACSkiCustomerType_SDInternalRef = 19997, .ACSkiValidity_SDInternalRef = 10004, .GCodeType = EGCodeType.EGCodeTypeTempoSki}).ToArray
+        Assert.True(CT.AddNew() AndAlso Tempo.All(Function(K) K.AddNew()))
+        L = New frmACSkiTicketList
+        L.Show()
+        For i As Integer = L.TDBGrid1.RowCount - 3 To L.TDBGrid1.RowCount - 1
+            L.TDBGrid1.SelectedRows.Add(i)
+        Next
+        L.cmdOpen.PerformClick()
+        T = LastOpen(Of mdiACSkiTicket)()
+        Assert.Equal(EGCodeType.GCTStandardTicket, T.Coding)
+        T.Close()
+        Assert.True(Tempo.All(Function(K) K.Delete()) AndAlso CT.Delete())
         ' Made tempo ski without an hour value or minimum, it reopens showing 0.
         T = OpenFirstTicket(EGCodeType.EGCodeTypeTempoSki)
         T.mskHourValue.Text = ""
@@ -359,7 +374,19 @@ Public Class GUIControlInterfaceTests
         T.cmdOK.PerformClick()
         T = OpenFirstTicket()
         Assert.Equal("0", T.mskHourValue.Text)
-        T.Close()
+        ' Given an hour value, then opened with the next ticket and only the period group changed,
+        ' it keeps its hour value.
+        T.mskHourValue.Text = "2"
+        T.cmdOK.PerformClick()
+        L = New frmACSkiTicketList
+        L.Show()
+        L.TDBGrid1.SelectedRows.Add(0)
+        L.TDBGrid1.SelectedRows.Add(1)
+        L.cmdOpen.PerformClick()
+        T = LastOpen(Of mdiACSkiTicket)()
+        T.chkMultiPeriodGroup.Checked = True
+        T.cmdOK.PerformClick()
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM ACSkiTicketCodeTemposki WHERE GHourValue=2 AND SDInternalRef=" & Ref))
         ' The report's captions.
         L = New frmACSkiTicketList
         L.Show()
