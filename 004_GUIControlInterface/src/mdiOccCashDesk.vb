@@ -147,8 +147,8 @@ End Function
           Return
       End If
 
-      ' Only OCC desks are updated in the access-control system. The number update parses the
-      ' code with Integer.Parse, so a non-numeric code throws after the link is already stored.
+      ' Only OCC desks are updated in the access-control system. A code that is not a number
+      ' leaves the desk's number as it was.
       If sdcashdesk.CashDeskType = GSDControl.SD370CashDeskTypeEnum.OCC Then
           Dim G7CashDesk As GData.GCashDesk = GData.GDataProxy.GetCashDesk(New GBasic.GCodeAndCompany(occcashdesk.G7CashDeskCode, occcashdesk.G7CompanyCode))
 
@@ -161,7 +161,8 @@ End Function
           End If
 
           ' Modification du numero de cashdesk
-          UpgradeSupport.GGSD370.UpdateCashDeskNumber(sdcashdesk.grnr, Integer.Parse(occcashdesk.G7CashDeskCode))
+          Dim CashDeskNumber As Integer
+          If Integer.TryParse(occcashdesk.G7CashDeskCode, CashDeskNumber) Then UpgradeSupport.GGSD370.UpdateCashDeskNumber(sdcashdesk.grnr, CashDeskNumber)
 
       End If
 

@@ -621,6 +621,19 @@ Public Class GUIControlInterfaceTests
         L.cmdOpen.PerformClick()
         Assert.Equal("22", LastOpen(Of mdiOccCashDesk)().G7CashDeskCode)
         L.Close()
+        ' A cash desk whose code is not a number is mapped too, and labels its OCC desk.
+        Assert.True(MDB.Init("SD370") AndAlso MDB.ExecuteQuery("INSERT INTO CashDesk (grnr, WorkstationId, CashDeskNumber, CashDeskType, Label, SDDomain, RegionId) VALUES (2, 13, 2, 1, 'OCC desk 2', 1, 1)"))
+        Assert.True(MDB.Init("G7") AndAlso MDB.ExecuteQuery("INSERT INTO CashDesk (CompanyCode, Code, Label) VALUES ('01', 'B3', 'Desk B3')"))
+        L = New frmOccCashDeskList
+        L.Show()
+        L.cmdNew.PerformClick()
+        M = LastOpen(Of mdiOccCashDesk)()
+        M.gcomboG7CashDesk.SelectItemByCodeAndSuffix("B3", "01")
+        M.cboWorkstationId.SelectedIndex = 0
+        M.cmdOK.PerformClick()
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM ACSkiOccCashDesk WHERE WorkstationId=13 AND G7CashDeskCode='B3'"))
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM CashDesk WHERE grnr=2 AND Label='01-B3 Desk B3'", "SD370"))
+        L.Close()
         ' Offline, the map shows the local mappings without SD370's desks, read-only.
         Assert.False(GGSD370.InitSD370("", "", ""))
         GGlobal.UI.CurrentMode = EUIControlMode.EUICMNoConnect
