@@ -2769,8 +2769,8 @@ LBL_IsPhotoExist:
                         tempGBDate = currentBirthDate
                 End Select
                 Dim tempCriteria As String = If(Not currentValue Is Nothing, currentValue.TranslateLikeCriteria(False), tempGBDate.DateTimeVBtoSQL(GGlobal.GGCI.BaseType))
-                If Not tempCriteria Is Nothing AndAlso tempCriteria.Length = 1 Then tempCriteria = "'" & tempCriteria & "'"
-                Dim tempString2 As String = sortColumn + IIf(sortDirections(key) = GBasic.GDeclaration.ESortDirection.ESDAscending, "<", ">") + IIf(Not tempCriteria Is Nothing, tempCriteria, tempGBDate)
+                If tempCriteria.Length = 1 Then tempCriteria = "'" & tempCriteria & "'"
+                Dim tempString2 As String = sortColumn + IIf(sortDirections(key) = GBasic.GDeclaration.ESortDirection.ESDAscending, "<", ">") + tempCriteria
                 If tempWhereClause.Length > 0 Then
                     ' From the second key on, each term is guarded by equality on all earlier
                     ' keys, which tempWhereClause1 accumulates.
